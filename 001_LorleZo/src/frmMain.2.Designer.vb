@@ -1,0 +1,57 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents TSM_File As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Help_Content As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Help_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Help_Info As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents SC As System.Windows.Forms.SplitContainer
+    Friend WithEvents PanelLeft As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents TSB_Test2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSM_File_New As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Open As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Save As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_SaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_File_End As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Print As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_PrinterSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Separator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Help_Homepage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Help_Email As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Help_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSB_Open As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSB_Save As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSB_Separator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSB_Upload As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSB_UploadAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSB_Download As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSB_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSB_DownloadAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSM_Options_Options As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip_TabControl As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CMS_Save As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Close As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_CloseOthers As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CMS_SideBySide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_File_ProjectProperties As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_File_Separator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Target As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Target_Upload As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Target_UploadAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Target_Download As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,55 @@
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TSM_Target_DownloadAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Target_SearchAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents T_Subnet As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Login As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Separator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSB_UserName As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TSM_Options_UserManagement As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_ChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UcCatalog1 As ucCatalog
+    Friend WithEvents TSM_Options_Language As ToolStripMenuItem
+    Friend WithEvents TSM_Options_Language_DE As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Language_EN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Language_FR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Language_IT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Language_ES As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Options_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_Options_InstallDeviceTool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Target_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_View As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_View_TopoLeft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_View_Topology As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_View_Catalog As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_View_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_View_Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_View_SideBySide As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Options_Simulation As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TelegrammmonitorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusLblConnection As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintDocument1 As Drawing.Printing.PrintDocument
+    Friend WithEvents PrintForm1 As Microsoft.VisualBasic.PowerPacks.Printing.PrintForm
+    Friend WithEvents TestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_options_UnitTemperature As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_options_UnitTemperature_C As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_options_UnitTemperature_F As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_options_UnitTemperature_K As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OnlineTimer As System.Windows.Forms.Timer
+    Friend WithEvents TSM_Options_Options_Interface As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSB_SaveProtocoleFile As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TSM_View_AutoTerminal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSB_CreateZip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TSM_View_Terminal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM_Develope As ToolStripMenuItem
+    Friend WithEvents TSM_Develope_ScanProject As ToolStripMenuItem
+    Friend WithEvents SeparatorToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents DlgProjektabfrageTSM As ToolStripMenuItem
+    Friend WithEvents DevelopedeviceToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CyclicTimer As Timer
+    Friend WithEvents StatusLblInfo As ToolStripStatusLabel
+End Class

@@ -1,0 +1,65 @@
+Partial Class frmDeviceIC40
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtBxCurve1_8mA As System.Windows.Forms.TextBox
+    Friend WithEvents btnCurve1 As System.Windows.Forms.Button
+    Friend WithEvents ckBxShowCurve As System.Windows.Forms.CheckBox
+    Friend WithEvents grpBxCurve2 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCurve2 As System.Windows.Forms.Button
+    Friend WithEvents lblCurve2_20mA As System.Windows.Forms.Label
+    Friend WithEvents txtBxCurve2_20mA As System.Windows.Forms.TextBox
+    Friend WithEvents lblCurve2_16mA As System.Windows.Forms.Label
+    Friend WithEvents txtBxCurve2_16mA As System.Windows.Forms.TextBox
+    Friend WithEvents lblCurve2_12mA As System.Windows.Forms.Label
+    Friend WithEvents txtBxCurve2_12mA As System.Windows.Forms.TextBox
+    Friend WithEvents lblCurve2_8mA As System.Windows.Forms.Label
+    Friend WithEvents txtBxCurve2_8mA As System.Windows.Forms.TextBox
+    Friend WithEvents lblCurve2_4mA As System.Windows.Forms.Label
+    Friend WithEvents txtBxCurve2_4mA As System.Windows.Forms.TextBox
+    Friend WithEvents lblMidPos As System.Windows.Forms.Label
+    Friend WithEvents txtBxMid As System.Windows.Forms.TextBox
+    Friend WithEvents lblLowPos As System.Windows.Forms.Label
+    Friend WithEvents txtBxLow As System.Windows.Forms.TextBox
+    Friend WithEvents lblHighPos As System.Windows.Forms.Label
+    Friend WithEvents txtBxHigh As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_t2 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t2 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_t3 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t3 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_t5 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t5 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_t6 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t6 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_t1 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t1 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents lblParaSet As System.Windows.Forms.Label
+    Friend WithEvents cbBxParaSet As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl_t4 As System.Windows.Forms.Label
+    Friend WithEvents txtBx_t4 As System.Windows.Forms.TextBox
+    Friend WithEvents pcBxOpBehave As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents lblNegDI2 As System.Windows.Forms.Label
+    Friend WithEvents lblNegDI1 As System.Windows.Forms.Label
+    Friend WithEvents grpBxCalibNull As System.Windows.Forms.GroupBox
+    Friend WithEvents btnManRestart As System.Windows.Forms.Button
+    Friend WithEvents grpBxCalDrive As System.Windows.Forms.GroupBox
+    Friend WithEvents rbBVA As System.Windows.Forms.RadioButton
+    Friend WithEvents rbBVH As System.Windows.Forms.RadioButton
+    Friend WithEvents btnCalStop As System.Windows.Forms.Button
+    Friend WithEvents btnCalStart As System.Windows.Forms.Button
+    Friend WithEvents grpBxCalibAI As System.Windows.Forms.GroupBox
+    Friend WithEvents txtBxCalAnaIN As System.Windows.Forms.TextBox
+    Friend WithEvents btnCal20mA As System.Windows.Forms.Button
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCal4mA As System.Windows.Forms.Button
+    Friend WithEvents grpBxDevelIntRef As System.Windows.Forms.GroupBox
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+
+End Class

@@ -1,0 +1,67 @@
+Partial Class frmDeviceIC40
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents grpBxManInSim As System.Windows.Forms.GroupBox
+    Friend WithEvents txtBxManSimIn As System.Windows.Forms.TextBox
+    Friend WithEvents btnMan_minus008 As System.Windows.Forms.Button
+    Friend WithEvents btnMan_minus033 As System.Windows.Forms.Button
+    Friend WithEvents btnMan_plus008 As System.Windows.Forms.Button
+    Friend WithEvents btnMan_plus033 As System.Windows.Forms.Button
+    Friend WithEvents btnManDeaktSimIN As System.Windows.Forms.Button
+    Friend WithEvents btnManSimIN As System.Windows.Forms.Button
+    Friend WithEvents btnManSimGoToPos As System.Windows.Forms.Button
+    Friend WithEvents grpBxManPos As System.Windows.Forms.GroupBox
+    Friend WithEvents txtBxManMidPos As System.Windows.Forms.TextBox
+    Friend WithEvents txtBxManHighPos As System.Windows.Forms.TextBox
+    Friend WithEvents txtBxManLowPos As System.Windows.Forms.TextBox
+    Friend WithEvents btnManPosDeak As System.Windows.Forms.Button
+    Friend WithEvents btnSetMid As System.Windows.Forms.Button
+    Friend WithEvents btnSetLow As System.Windows.Forms.Button
+    Friend WithEvents lblManHighPos As System.Windows.Forms.Label
+    Friend WithEvents btnManPos As System.Windows.Forms.Button
+    Public WithEvents btnSetHigh As System.Windows.Forms.Button
+    Friend WithEvents lblManMidPos As System.Windows.Forms.Label
+    Friend WithEvents lblManLowPos As System.Windows.Forms.Label
+    Friend WithEvents btnManPosGoToPos As System.Windows.Forms.Button
+    Friend WithEvents btnManPosMedInc As System.Windows.Forms.Button
+    Friend WithEvents txtBxManPos As System.Windows.Forms.TextBox
+    Friend WithEvents btnManPosFastInc As System.Windows.Forms.Button
+    Friend WithEvents btnManPosSlowInc As System.Windows.Forms.Button
+    Friend WithEvents btnManPosFastDec As System.Windows.Forms.Button
+    Friend WithEvents btnManPosSlowDec As System.Windows.Forms.Button
+    Friend WithEvents btnManPosMedDec As System.Windows.Forms.Button
+    Friend WithEvents cBxManDI2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cBxManDI1 As System.Windows.Forms.CheckBox
+    Friend WithEvents LblHWPara9 As System.Windows.Forms.Label
+    Friend WithEvents CbBxHWPara9 As System.Windows.Forms.ComboBox
+    Friend WithEvents LblHWPara8 As System.Windows.Forms.Label
+    Friend WithEvents CbBxHWPara8 As System.Windows.Forms.ComboBox
+    Friend WithEvents LblHWPara7 As System.Windows.Forms.Label
+    Friend WithEvents CbBxHWPara7 As System.Windows.Forms.ComboBox
+    Friend WithEvents grpBxIOAIn As System.Windows.Forms.GroupBox
+    Friend WithEvents ilBV As System.Windows.Forms.ImageList
+    Friend WithEvents grpBxIODigIn As System.Windows.Forms.GroupBox
+    Friend WithEvents ckBxDI2inv As System.Windows.Forms.CheckBox
+    Friend WithEvents ckBxDI1inv As System.Windows.Forms.CheckBox
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents lblIOHysterese As System.Windows.Forms.Label
+    Friend WithEvents lblIOFilter As System.Windows.Forms.Label
+    Friend WithEvents grpBxIOWarnings As System.Windows.Forms.GroupBox
+    Friend WithEvents ckBxIOPosTempErr As System.Windows.Forms.CheckBox
+    Friend WithEvents ckBxIOPosErr As System.Windows.Forms.CheckBox
+    Friend WithEvents grpBxIORelRO1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpBxIORelRO2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblIORO2schwitchPoint As System.Windows.Forms.Label
+    Friend WithEvents ckBxIOAI As System.Windows.Forms.CheckBox
+    Friend WithEvents ckBxIOmaintenance As System.Windows.Forms.CheckBox
+    Friend WithEvents cbBxIORO2SwitchingPoint As System.Windows.Forms.ComboBox
+    Friend WithEvents cbBxIORO2Comp As System.Windows.Forms.ComboBox
+
+End Class
