@@ -56,6 +56,20 @@ Public Class Types
         ''' </summary>
         ''' <remarks></remarks>
         SensorActor = 6
+        ' Names the plug-ins and the main program use for these levels: the root is PLC, a device
+        ' directly under it sits at level 2 (the drop check tests the parent's level + 1).
+        ToLeft = PLC
+        V2_Major = PLC
+        PLC_PaaS_GraphIO = PLC
+        C0b = Oven
+        M0b = Zone
+        S0b = PsydoZone
+        P = Burner
+        CustomAsyncDriver = Oven
+        CustomAsyncDriverViaEth = Oven
+        Sick_FOPS_Tel = Oven
+        Sick_New_FOPS_Tel = Oven
+        Sick_FOPS_tel_over_RS232_BreakTerminated = SensorActor
     End Enum
 
     ''' <summary>
@@ -72,6 +86,24 @@ Public Class Types
         PN_OPT = 7
         EIP_OPT = 8
         MB_OPT = 9
+        PROFINET = PN
+        EtherNetIP = EIP
+        MODBUS_TCP = MB
+        Com_PROFI = PB
+        Com_ETHERNETIP = EIP
+        PC_Ethernet_PN = PN
+        PC_Ethernet_EIP = EIP
+        Ethernet = 10
+        ComInterface_ethernet = Ethernet
+        RS232 = 11
+        RS_232 = RS232
+        PC_RS232 = RS232
+        RS_422 = 12
+        RS485 = 13
+        RS_485 = RS485
+        Com_IO = 14
+        PLC_PLCSPS = 15
+        USB_ComServer = 16
     End Enum
 
     Public Enum e_Interface_Typ
@@ -103,6 +135,32 @@ Public Class Types
         INVERSCRC = 7
         NACK = 8
         ALTES_BUSMODUL = 9
+        ' The names the callers use: every success name is SUCCESS, every "no result yet" name is
+        ' NORESULT, and the link errors that mean the device is lost are 3, 4 and 5.
+        None = NORESULT
+        Err_uk = NORESULT
+        OK = SUCCESS
+        NoError = SUCCESS
+        No_Error = SUCCESS
+        et_NoErrorOccured = SUCCESS
+        er_none = SUCCESS
+        Ack = SUCCESS
+        InvalidParameter = PARAMFAULT
+        NoDeviceID = NOCOMMUNICATION
+        Timeout = NOANSWER
+        ErrTimeout = NOANSWER
+        NoRespond = NOANSWER
+        TXRX_Mismatch = DEFECTTELEGRAM
+        NotOK = NACK
+        WrongResult = 10
+        ErrReferencing = 11
+        ErrCollision = 12
+        WriteError = 13
+        WrongAddress = 14
+        er_ComPortConfigAnswerTimeOut = 15
+        er_ComPortConfigNotImplementedYet = 16
+        er_ComPortIncorrectDeviceAddress = 17
+        er_ComPortUnknownDefective = 18
     End Enum
 
     ''' <summary>
@@ -139,6 +197,9 @@ Public Class Types
         Kelvin = 0
         Celsius = 1
         Fahrenheit = 2
+        Unit_K = Kelvin
+        Unit_C = Celsius
+        Unit_F = Fahrenheit
     End Enum
 
     ''' <summary>
@@ -224,6 +285,27 @@ Public Class Types
         EK_Service = 4
         DeveloperRole = 5
         AdminRole = 6
+        ' The names the main program uses. Its menus compare roles by value: Save needs more than
+        ' OPERATOR, the Develop menu at least OWNER, user management exactly ADMIN.
+        Reader = OperatorRole
+        [OPERATOR] = OperatorRole
+        OperatingEngineer = MaintenanceRole
+        ENGINEER = MaintenanceRole
+        serviceTechnican = SpecialistRole
+        Expert = SpecialistRole
+        ProjectManager = SpecialistRole
+        WS_CLEAR = EK_Service
+        OWNER = DeveloperRole
+        Developer = DeveloperRole
+        developerGroup = DeveloperRole
+        ADMIN = AdminRole
+    End Enum
+
+    ''' <summary>
+    ''' The device windows' role gate: writing needs a CurrentUserRole above normal.
+    ''' </summary>
+    Public Enum userrole
+        normal = e_UserRole.[OPERATOR]
     End Enum
 
     ''' <summary>
@@ -421,6 +503,12 @@ Public Class Types
     Public Class clsTempAnz
         Public Unit As Integer
         Public UnitText As String
+
+        Public Enum e_TemperatureUnit
+            Kelvin = e_Temp_Unit.Kelvin
+            Celsius = e_Temp_Unit.Celsius
+            Fahrenheit = e_Temp_Unit.Fahrenheit
+        End Enum
     End Class
 
     ''' <summary>

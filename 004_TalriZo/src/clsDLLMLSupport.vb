@@ -8,7 +8,7 @@ Imports System.Xml
 ''' Translation lookup for one DLL. classnames_list and translation_list are parallel lists: index i
 ''' of one belongs to index i of the other.
 ''' </summary>
-Public Class clsDLLMLSupport
+Partial Public Class clsDLLMLSupport
     Implements iSetLanguage
 
     ''' <summary>
@@ -40,7 +40,29 @@ Public Class clsDLLMLSupport
         tr
         ''' <summary>zh-Hans - Chinese, Simplified</summary>
         zhHans
+        ''' <summary>el - Greek</summary>
+        gr
 
+        ' The names the callers use. Every iSetLanguage implementer's default must equal the
+        ' interface's (en), so the "not given" names are en too: 0 means "the current language".
+        English = en
+        Englisch = en
+        default_ = en
+        default_not_set = en
+        none = en
+        Deutsch = de
+        german = de
+        Francais = fr
+        Französisch = fr
+        Franz = fr
+        Espanol = es
+        Spanisch = es
+        Italiano = it
+        Italienisch = it
+        Portugiesisch = ptBR
+        Türkisch = tr
+        T = tr
+        Griechisch = gr
     End Enum
 #Region "private classes"
 

@@ -48,8 +48,8 @@ Public Class clsDeviceToolEnumerator
             Dim newPlugIn As iDeviceTool = _
                      objdll.CreateInstance(asmType.FullName)
             ' Both texts must match exactly, and InterfaceVersion must be "0.1".
-            If newPlugIn.BCSoftIdentification.DLLType = "Lantevex LorleZo Device Tool" And _
-                newPlugIn.BCSoftIdentification.InterfaceVersion = "0.1" Then
+            If newPlugIn.PrideToIdentification.DLLType = "Lantevex LorleZo Device Tool" And _
+                newPlugIn.PrideToIdentification.InterfaceVersion = "0.1" Then
                 ' Grows the list by one for each accepted tool.
                 ReDim Preserve pluginList(pluginList.Length)
                 pluginList(pluginList.Length - 1) = newPlugIn

@@ -25,6 +25,15 @@ Public Class clsIdentifikation
     Public sDeviceKey As String = ""
 
     Public HWConfigStr As String
+    Public KundenVariante As Integer
+    Public GeraeteSubtyp As Integer
+
+    ''' <summary>
+    ''' The code switch address as the device's display shows it: the hex digits, two at least.
+    ''' </summary>
+    Public Function showdrehcodierschalter(ByVal sHex As String) As String
+        Return sHex.PadLeft(2, "0"c)
+    End Function
 
     Public Function Anzeigename() As String
         Dim result As String

@@ -66,7 +66,7 @@ Public Interface iDevice
     ''' <param name="wPara"></param>
     ''' <param name="lPara"></param>
     ''' <remarks></remarks>
-    Sub SendMessage2Device(ByVal hndle As Integer, ByVal wMessage As Integer, ByVal wPara As Integer, ByVal lPara As Integer)
+    Sub SendMessage2Device(ByVal hndle As Integer, ByVal wMessage As Integer, ByVal wPara As Integer, ByVal lPara As Integer, Optional ByVal sPara As String = Nothing)
 
     ''' <summary>
     ''' Setzt den Busaccess von außen durch den Framework, da der Booter leicht anders funktioniert.
@@ -165,6 +165,16 @@ Public Interface iDevice
     ''' <value></value>
     ''' <remarks></remarks>
     Property LogData() As clsLogData
+
+    ''' <summary>
+    ''' The folder for WS orders (message 12 carries it too).
+    ''' </summary>
+    Property WSOrderPath() As String
+
+    ''' <summary>
+    ''' The framework's connection monitor that watches this device.
+    ''' </summary>
+    Property DeviceMonitor() As Object
 
 #End Region
 

@@ -1,6 +1,4 @@
 Imports TalriZo
-Imports TalriZo.iDevice
-Imports TalriZo.iDeviceTool
 Imports TalriZo.Types
 Public Class clsDevicePLC
     Inherits clsBaseDevice

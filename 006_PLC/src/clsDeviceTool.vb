@@ -1,5 +1,4 @@
 Imports TalriZo
-Imports TalriZo.iDeviceTool
 Imports TalriZo.Types
 
 Public Class clsDeviceTool

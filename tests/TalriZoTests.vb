@@ -1,0 +1,122 @@
+Imports System.IO
+Imports TalriZo
+Imports Xunit
+
+''' <summary>
+''' The shared library as the main program uses it: the plug-in loader over the built output
+''' folder, the dongle check, the text tables.
+''' </summary>
+Public Class TalriZoTests
+
+    ''' <summary>The folder every part builds into, beside this one (tests/bin).</summary>
+    Friend Shared ReadOnly Property OutputFolder As String
+        Get
+            Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(New Uri(GetType(TalriZoTests).Assembly.CodeBase).LocalPath), "..", "..", "bin"))
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub LoaderFindsThePlcToolInTheOutputFolder()
+        Dim tools = clsDeviceToolEnumerator.GetDeviceTools(OutputFolder)
+        Dim plc = tools.Single(Function(t) t.Info.Name = "PLC")
+        Assert.Equal(4, plc.Info.Variants.Length)
+        Assert.Equal("NC_PLC_PLCSPS", plc.Info.Variants(3).key)
+        Assert.True(plc.Info.Variants(0).IsAllowedIn(Types.e_CommStructure.PLC))
+        Dim device As iDevice = plc.GetNewDevice(3)
+        Assert.Equal("clsDevicePLC", device.GetType.Name)
+    End Sub
+
+    <Fact>
+    Public Sub LoaderRefusesAToolWithOtherIdentification()
+        Dim folder = Path.Combine(Path.GetTempPath(), "loader" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            File.Copy(GetType(TalriZoTests).Assembly.Location, Path.Combine(folder, "Tests.dll"))
+            Dim tools = clsDeviceToolEnumerator.GetDeviceTools(folder)
+            Assert.Equal({"accepted"}, tools.Select(Function(t) t.Info.Name).ToArray())
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DongleCheckFindsNoKey()
+        Dim feature As Integer = -1
+        Assert.False(New clsHaspKey().GetHaspAccess(feature))
+        Assert.Equal(0, feature)
+        Assert.Equal(0, New clsHaspKey().GetHaspUserID())
+    End Sub
+
+    <Fact>
+    Public Sub TextLookupFollowsTheLanguage()
+        Dim trans As New clsDLLMLSupport("missing.csv", "Key;en;de" & vbLf & "Save;Save;Speichern" & vbLf & "Only;Only English;")
+        Dim before = trans.CurrentLanguage
+        Try
+            trans.CurrentLanguage = clsDLLMLSupport.eLanguage.Deutsch
+            Assert.Equal("Speichern", trans.Msg("Save", ""))
+            Assert.Equal("Only English", trans.Msg("Only", ""))
+            Assert.Equal("fallback", trans.Msg("Unknown", "fallback"))
+            Assert.Equal("Unknown", trans.Msg("Unknown", ""))
+            trans.CurrentLanguage = clsDLLMLSupport.eLanguage.English
+            Assert.Equal("Save", trans.Msg("Save", ""))
+        Finally
+            trans.CurrentLanguage = before
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FormTranslationSetsCaptionControlsAndMenus()
+        Dim trans As New clsDLLMLSupport("missing.csv", "Key;en;de" & vbLf & "frmX;Window;Fenster" & vbLf & "frmX.btnOk;OK;Gut" & vbLf & "frmX.mnuFile;File;Datei" & vbLf & "frmX.mnuOpen;Open;Öffnen")
+        Using frm As New Form With {.Name = "frmX", .Text = "?"}
+            Dim btn As New Button With {.Name = "btnOk", .Text = "?"}
+            Dim other As New Label With {.Name = "lblOther", .Text = "kept"}
+            Dim panel As New Panel With {.Name = "pnl"}
+            panel.Controls.Add(btn)
+            frm.Controls.Add(panel)
+            frm.Controls.Add(other)
+            Dim menu As New ContextMenuStrip
+            Dim file As New ToolStripMenuItem With {.Name = "mnuFile"}
+            file.DropDownItems.Add(New ToolStripMenuItem With {.Name = "mnuOpen"})
+            menu.Items.Add(file)
+            trans.SetLanguage(frm, New Object() {menu}, clsDLLMLSupport.eLanguage.Deutsch)
+            Assert.Equal("Fenster", frm.Text)
+            Assert.Equal("Gut", btn.Text)
+            Assert.Equal("kept", other.Text)
+            Assert.Equal("Datei", file.Text)
+            Assert.Equal("Öffnen", file.DropDownItems(0).Text)
+            trans.SetLanguage(frm, Nothing, clsDLLMLSupport.eLanguage.English)
+            Assert.Equal("Window", frm.Text)
+        End Using
+    End Sub
+End Class
+
+''' <summary>Device tools the loader test puts into a folder of its own.</summary>
+Public Class AcceptedTool
+    Inherits clsBaseDeviceTool
+    Public Overrides Function Info() As iDeviceTool.clsDeviceToolInfo
+        Return New iDeviceTool.clsDeviceToolInfo With {.Name = "accepted"}
+    End Function
+End Class
+
+Public Class OtherVersionTool
+    Implements iDeviceTool
+    Public Function PrideToIdentification() As iDeviceTool.s_InterfaceInfo Implements iDeviceTool.PrideToIdentification
+        Return New iDeviceTool.s_InterfaceInfo With {.DLLType = "Lantevex LorleZo Device Tool", .InterfaceVersion = "0.2"}
+    End Function
+    Public Function Info() As iDeviceTool.clsDeviceToolInfo Implements iDeviceTool.Info
+        Return New iDeviceTool.clsDeviceToolInfo With {.Name = "other version"}
+    End Function
+    Public Function GetNewForm(Name As String, ByRef Device As iDevice) As Form Implements iDeviceTool.GetNewForm
+        Return Nothing
+    End Function
+    Public Function GetNewDevice(VariantNumber As Integer) As iDevice Implements iDeviceTool.GetNewDevice
+        Return Nothing
+    End Function
+    Public WriteOnly Property ConnectedFramework As iFrameworkCallback Implements iDeviceTool.ConnectedFramework
+        Set(value As iFrameworkCallback)
+        End Set
+    End Property
+    Public Function GetNewDeviceByIdent(IdentData As clsIdentifikation, ByRef variantInfo As iDeviceTool.s_Variant) As iDevice Implements iDeviceTool.GetNewDeviceByIdent
+        Return Nothing
+    End Function
+End Class
