@@ -24,6 +24,15 @@ Public Class TalriZoTests
         Assert.True(plc.Info.Variants(0).IsAllowedIn(Types.e_CommStructure.PLC))
         Dim device As iDevice = plc.GetNewDevice(3)
         Assert.Equal("clsDevicePLC", device.GetType.Name)
+        Dim framework As New RecordingFramework
+        plc.ConnectedFramework = framework
+        Using frm = plc.GetNewForm("PLC 1", device)
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal("PLC 1", frm.Text)
+            frm.Close()
+        End Using
+        Assert.Equal({"PLC 1"}, framework.Closed.ToArray())
     End Sub
 
     <Fact>
@@ -87,6 +96,23 @@ Public Class TalriZoTests
             trans.SetLanguage(frm, Nothing, clsDLLMLSupport.eLanguage.English)
             Assert.Equal("Window", frm.Text)
         End Using
+    End Sub
+End Class
+
+''' <summary>The framework side of a plug-in window's events, as the main program receives them.</summary>
+Public Class RecordingFramework
+    Implements iFrameworkCallback
+    Public ReadOnly Closed As New List(Of String)
+    Public Sub frmClosing(ID As String) Implements iFrameworkCallback.frmClosing
+        Closed.Add(ID)
+    End Sub
+    Public Sub frmGotFocus(ID As String) Implements iFrameworkCallback.frmGotFocus
+    End Sub
+    Public Sub LogbookEntry(Change As Types.clsProjectChanges) Implements iFrameworkCallback.LogbookEntry
+    End Sub
+    Public Sub GlobalException(ex As Exception) Implements iFrameworkCallback.GlobalException
+    End Sub
+    Public Sub SendMessage2Framework(hndle As Integer, wMessage As Integer, wPara As Integer, lPara As Integer) Implements iFrameworkCallback.SendMessage2Framework
     End Sub
 End Class
 
