@@ -1,0 +1,684 @@
+' Stand-in for a device (BCU560, FCU500, IC40 or UVC), not a model of one. No device can be had
+' here, so this console program answers the program's link as one device would: its values are
+' plain defaults and whatever the program writes. It binds loopback addresses only (127.0.0.0/8)
+' and sends only to the loopback sender of what it received.
+'
+' Start: mono bin/DeviceStandIn.exe TYPE [127.0.0.x] [--serial /dev/pts/N] [--station N]
+'        [--scanport N] [--delay ms]
+'
+' Ethernet, as ClsMonitorEthernet / clsComEthernet speak it:
+' - Scan port (default 1998, because the program itself holds UDP 1999 on this machine): bound on
+'   the own address and, shared with other stand-ins, on the loopback broadcast address
+'   127.255.255.255. "EKBCSOFT",1 is answered with the frame ClsScanDeviceIdent parses:
+'   "EKBCSOFT", command (4, or 132 while blinking), MAC(6), IP(4), mask(4), gateway(4),
+'   station(2, high byte first), com type(1), device name + 0, network name + 0.
+'   "EKBCSOFT",3,on,byIP,IP(4)|MAC(6) switches blinking. "EKBCSOFT",5,MAC(6),IP,mask,gateway,
+'   station(2),set flag,name sets the network (loopback addresses only) and is answered with
+'   "EKBCSOFT",5,MAC(6),result (1 = done, 8 = refused).
+' - Service channel, UDP port 2000 on the own address: {1,stHi,stLo} CONNECT -> {2,stHi,stLo};
+'   {5,stHi,stLo} IDLE -> {5,flags (bit 7 = blinking),stHi,stLo}; {3,stHi,stLo,telegram}
+'   SERVICEREQ -> {4,0,stHi,stLo,reply}; {7,stHi,stLo} ABORT. Other stations are not answered.
+'
+' Serial end (--serial): the plainest framing the telegrams allow. The program sends a telegram
+' as clsDataInterfaceChipCom builds it: [L, L bytes], L = the count of bytes after the length
+' byte (code, data, CRC8). The reply comes back the same way, [L, L bytes], except the one-byte
+' answers 0x81 (ACK) and 0x82 (error), whose first byte is 128 or more. No echo, no other bytes.
+'
+' Telegrams: [length, code, data..., clc_crc], codes 0x10 programming mode, 0x11 GetMode/idle,
+' 0x12 RequestMode, 0x13 ConfirmMode, 0x20+n/0x30+n direct read/write, 0x40+c data exchange (K1),
+' 0x50+n/0x60+n read/write info numbers (K5/K6), 0x80+t K8 services, 0x90/0x91 K9 streams,
+' 0xA0/0xA1 K10 streams.
+Imports System.Collections
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+
+Module Program
+
+    Const SIGNATURE As String = "EKBCSOFT"
+    Const SERVICEPORT As Integer = 2000
+
+    Private DeviceType As String
+    Private MyIP() As Byte = Nothing
+    Private MyMask() As Byte = {255, 0, 0, 0}
+    Private MyGateway() As Byte = {127, 0, 0, 1}
+    Private MyMac(5) As Byte
+    Private Station As UInt16 = 1
+    Private ScanPort As Integer = 1998
+    Private ReplyDelay As Integer = 0
+
+    Private Blink As Boolean = False
+    Private ProgMode As Boolean = False
+    Private AccessLevel As Byte = 0
+    Private TestMode As Byte = 0
+    Private Pin As UInt16 = 1234
+
+    Private Info As New Dictionary(Of Integer, UInt16)
+    Private Streams As New Dictionary(Of Integer, Byte())
+    Private Memory(65535) As Byte
+    Private StateLock As New Object
+
+    Private ScanSock As UdpClient = Nothing
+    Private BroadcastSock As UdpClient = Nothing
+    Private ServiceSock As UdpClient = Nothing
+
+    Function Main(ByVal args() As String) As Integer
+        Dim serialPath As String = Nothing
+        Dim address As String = Nothing
+        Dim i As Integer = 0
+        While i < args.Length
+            Select Case args(i)
+                Case "--serial"
+                    i += 1 : serialPath = args(i)
+                Case "--station"
+                    i += 1 : Station = CUShort(args(i))
+                Case "--scanport"
+                    i += 1 : ScanPort = CInt(args(i))
+                Case "--delay"
+                    i += 1 : ReplyDelay = CInt(args(i))
+                Case Else
+                    If IsNothing(DeviceType) Then
+                        DeviceType = args(i).ToUpper()
+                    Else
+                        address = args(i)
+                    End If
+            End Select
+            i += 1
+        End While
+
+        If Array.IndexOf({"BCU560", "FCU500", "IC40", "UVC"}, DeviceType) < 0 Or (IsNothing(address) And IsNothing(serialPath)) Then
+            Console.Error.WriteLine("usage: DeviceStandIn BCU560|FCU500|IC40|UVC [127.0.0.x] [--serial /dev/pts/N] [--station N] [--scanport N] [--delay ms]")
+            Return 2
+        End If
+        If Not IsNothing(address) Then
+            MyIP = ParseLoopback(address)
+            If IsNothing(MyIP) Then
+                Console.Error.WriteLine("refused: " & address & " is not a loopback address 127.0.0.1 - 127.255.255.254")
+                Return 2
+            End If
+        Else
+            MyIP = {127, 0, 0, 1}
+        End If
+        ' A locally administered MAC made from the start address; it stays when the address changes.
+        MyMac = {&H2, &H4C, MyIP(1), MyIP(2), MyIP(3), CByte(Array.IndexOf({"BCU560", "FCU500", "IC40", "UVC"}, DeviceType))}
+        InitTable()
+
+        If Not IsNothing(serialPath) Then
+            Dim t As New Thread(Sub() SerialLoop(serialPath))
+            t.IsBackground = IsNothing(address) = False
+            t.Start()
+        End If
+        If Not IsNothing(address) Then
+            ScanSock = Bind(MyIP, ScanPort, False)
+            ServiceSock = Bind(MyIP, SERVICEPORT, False)
+            Try
+                BroadcastSock = Bind({127, 255, 255, 255}, ScanPort, True)
+            Catch ex As Exception
+                Log("no loopback broadcast listener: " & ex.Message)
+            End Try
+            Log(DeviceType & " stand-in on " & IpText(MyIP) & " (scan port " & ScanPort & ", service port " & SERVICEPORT & "), MAC " & MacText(MyMac) & ", station " & Station)
+            NetworkLoop()
+        Else
+            Log(DeviceType & " stand-in on serial " & serialPath)
+        End If
+        Return 0
+    End Function
+
+#Region "Identity and the info number table"
+    ''' <summary>
+    ''' The identity info numbers clsDataInterfaceChipCom.GetIdentData reads, chosen so that the
+    ''' device type's plug-in (GetNewDeviceByIdent) recognises them: firmware string 537-541 (two
+    ''' characters a word), HW variant = character of 540's high byte + 3167 (two digits), IdentNr
+    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4011/4012, name 3886-3895,
+    ''' customer variant 3166, device type 4218 (1: a device with a bus module, so the topology offers
+    ''' its network settings), FSoE 4217, station 3958, PIN 3154, IP/mask/gateway 4206-4211, MAC
+    ''' 5110-5115; K9 stream 1 holds the network name.
+    ''' </summary>
+    Private Sub InitTable()
+        Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
+        Select Case DeviceType
+            Case "BCU560" : fw = "KS01AA560A" : hw = 60 : identNr = 84560001
+            Case "FCU500" : fw = "KS03AA500A" : hw = 0 : identNr = 84500001
+            Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
+            Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
+        End Select
+        For i As Integer = 0 To 4
+            Info(537 + i) = CUShort(Asc(fw(2 * i)) * 256 + Asc(fw(2 * i + 1)))
+        Next
+        Info(3167) = CUShort(hw)
+        Info(4005) = CUShort(identNr And &HFFFF)
+        Info(4006) = CUShort(identNr >> 16)
+        Info(4014) = Asc("A"c)
+        Info(4009) = CUShort(24 * 256 + 10)
+        Info(4011) = CUShort(1000 + MyIP(3))
+        Info(4012) = 0
+        Info(3166) = 0
+        Info(4218) = 1
+        Info(4217) = 0
+        Info(3154) = Pin
+        SetName(DeviceType & " stand-in")
+        SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
+        UpdateNetworkInfo()
+    End Sub
+
+    Private Sub UpdateNetworkInfo()
+        Info(3958) = Station
+        Info(4206) = CUShort(MyIP(0) + 256 * MyIP(1)) : Info(4207) = CUShort(MyIP(2) + 256 * MyIP(3))
+        Info(4208) = CUShort(MyMask(0) + 256 * MyMask(1)) : Info(4209) = CUShort(MyMask(2) + 256 * MyMask(3))
+        Info(4210) = CUShort(MyGateway(0) + 256 * MyGateway(1)) : Info(4211) = CUShort(MyGateway(2) + 256 * MyGateway(3))
+        For i As Integer = 0 To 5
+            Info(5110 + i) = MyMac(i)
+        Next
+    End Sub
+
+    ''' <summary>Device name: 3886-3895, two characters a word, high byte first, 0-padded.</summary>
+    Private Sub SetName(ByVal name As String)
+        name = Left(name, 20).PadRight(20, Chr(0))
+        For i As Integer = 0 To 9
+            Info(3886 + i) = CUShort((AscW(name(2 * i)) And &HFF) * 256 + (AscW(name(2 * i + 1)) And &HFF))
+        Next
+    End Sub
+
+    Private Function GetName() As String
+        Dim s As String = ""
+        For i As Integer = 0 To 9
+            Dim v As UInt16 = GetInfo(3886 + i)
+            If (v >> 8) = 0 Then Exit For
+            s &= Chr(v >> 8)
+            If (v And &HFF) = 0 Then Exit For
+            s &= Chr(v And &HFF)
+        Next
+        Return s
+    End Function
+
+    Private Sub SetNetworkName(ByVal name As String)
+        Dim b(31) As Byte
+        For i As Integer = 0 To Math.Min(name.Length, 31) - 1
+            b(i) = CByte(AscW(name(i)) And &HFF)
+        Next
+        Streams(1) = b
+    End Sub
+
+    Private Function GetNetworkName() As String
+        Dim s As String = ""
+        For Each c As Byte In GetStream(1)
+            If c = 0 Then Exit For
+            s &= Chr(c)
+        Next
+        Return s
+    End Function
+
+    Private Function GetInfo(ByVal nr As Integer) As UInt16
+        If Info.ContainsKey(nr) Then Return Info(nr)
+        Return 0
+    End Function
+
+    Private Function GetStream(ByVal id As Integer) As Byte()
+        If Not Streams.ContainsKey(id) Then
+            Dim b(255) As Byte
+            Streams(id) = b
+        End If
+        Return Streams(id)
+    End Function
+#End Region
+
+#Region "K1 data exchange replies: one function per device type, plain defaults (adjust here)"
+    ''' <summary>
+    ''' The bytes after the length byte and before the CRC. BCU560: Data(1)..Data(33) as
+    ''' clsDeviceBCU560.DataExchangeResult decodes them, all 0 (StatusCom Data(24) = 0 lets writes
+    ''' through).
+    ''' </summary>
+    Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
+        Dim data(32) As Byte
+        Return data
+    End Function
+
+    ' FCU500, IC40, UVC: layouts are being defined by their device classes; 48 zero bytes until then.
+    Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
+        Dim data(47) As Byte
+        Return data
+    End Function
+
+    Private Function K1ReplyIC40(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
+        Dim data(47) As Byte
+        Return data
+    End Function
+
+    Private Function K1ReplyUVC(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
+        Dim data(47) As Byte
+        Return data
+    End Function
+#End Region
+
+#Region "Telegrams"
+    ' Copied from clsDataInterfaceChipCom.clc_crc (polynomial 0x19B), byte for byte.
+    Private Function clc_crc(ByVal Data() As Byte) As Byte
+        Dim crc As Integer
+        Dim help As Integer
+        Dim i As Integer
+
+        crc = 0
+        For i = 0 To Data.Length - 1
+            help = Data(i)
+            For n = 1 To 8
+                crc = crc << 1
+                help = help << 1
+                If help >= 256 Then
+                    crc = crc Xor 1
+                End If
+                If crc >= 256 Then
+                    crc = crc Xor &H9B
+                End If
+                crc = crc And &HFF
+                help = help And &HFF
+            Next
+        Next
+        Return CByte(crc)
+    End Function
+
+    ' Copied from clsDataInterfaceChipCom.clc_RandomPW: the password for access levels 20/40/100/255.
+    Private Function clc_RandomPW(ByVal iPW As UInt16, ByVal iLevel As Byte) As UInt16
+        Dim x As Integer
+        Dim Key As Integer
+        Dim Seed As Integer
+        Select Case iLevel
+            Case 20
+                Seed = &H0 : Key = &HCF13
+            Case 40
+                Seed = &H0 : Key = &H8BD4
+            Case 100
+                Seed = &H0 : Key = &HA726
+            Case 255
+                Seed = &H710F : Key = &HD9AC
+            Case Else
+                Return 0
+        End Select
+        x = (iPW Xor Seed)
+        For i As Integer = 0 To 7
+            If (x And 1) = 1 Then
+                x = (x >> 1) Xor Key
+            Else
+                x = x >> 1
+            End If
+        Next
+        Return CUShort(x And &HFFFF)
+    End Function
+
+    ''' <summary>[data.Length + 1, data..., crc]</summary>
+    Private Function Frame(ByVal data() As Byte) As Byte()
+        Dim r(data.Length + 1) As Byte
+        r(0) = CByte(data.Length + 1)
+        Array.Copy(data, 0, r, 1, data.Length)
+        Dim head(data.Length) As Byte
+        Array.Copy(r, head, data.Length + 1)
+        r(data.Length + 1) = clc_crc(head)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Answers one telegram [length, code, data..., crc]. A wrong length or CRC, or an unknown
+    ''' code, gets 0x82.
+    ''' </summary>
+    Function HandleTelegram(ByVal t() As Byte) As Byte()
+        Dim ACK() As Byte = {&H81}
+        Dim NAK() As Byte = {&H82}
+        If t.Length < 3 OrElse t(0) <> t.Length - 1 Then Return NAK
+        Dim head(t.Length - 2) As Byte
+        Array.Copy(t, head, t.Length - 1)
+        If clc_crc(head) <> t(t.Length - 1) Then Return NAK
+        Dim code As Byte = t(1)
+        SyncLock StateLock
+            Select Case code
+                Case &H10 ' programming mode on (0xFF) needs an access level from a PIN
+                    If t(2) = 0 Then
+                        ProgMode = False
+                    ElseIf AccessLevel > 0 Then
+                        ProgMode = True
+                    Else
+                        Return NAK
+                    End If
+                    Return ACK
+                Case &H11 ' GetMode / idle: prog, level, test, timeout
+                    Return Frame({If(ProgMode, CByte(&HFF), CByte(0)), AccessLevel, TestMode, 0})
+                Case &H12 ' RequestMode: level, test, password
+                    If t.Length < 7 Then Return NAK
+                    Dim level As Byte = t(2)
+                    Dim pw As UInt16 = CUShort(t(4) * 256 + t(5))
+                    ' Level 0 is always granted; 0xAA55 is the fixed code the windows send for level 5.
+                    If level = 0 Or pw = GetInfo(3154) Or (level <= 5 And pw = &HAA55) Or
+                       (clc_RandomPW(GetInfo(3154), level) <> 0 And pw = clc_RandomPW(GetInfo(3154), level)) Then
+                        AccessLevel = level
+                        TestMode = t(3)
+                        If level = 0 Then ProgMode = False
+                        Return ACK
+                    End If
+                    Log("RequestMode level " & level & ": wrong PIN " & pw)
+                    Return NAK
+                Case &H13 ' ConfirmMode
+                    Return ACK
+                Case &H20 To &H2F ' direct read n bytes at address
+                    Dim adr As Integer = t(2) * 256 + t(3)
+                    Dim data(code - &H20 - 1) As Byte
+                    For i As Integer = 0 To data.Length - 1
+                        data(i) = Memory((adr + i) And &HFFFF)
+                    Next
+                    Return Frame(data)
+                Case &H30 To &H3F ' direct write n bytes at address
+                    Dim adr As Integer = t(2) * 256 + t(3)
+                    For i As Integer = 0 To code - &H30 - 1
+                        Memory((adr + i) And &HFFFF) = t(4 + i)
+                    Next
+                    Return ACK
+                Case &H40 To &H4F ' data exchange (K1)
+                    Dim cmd As Byte = code - &H40
+                    Select Case DeviceType
+                        Case "BCU560" : Return Frame(K1ReplyBCU560(cmd, t(2), t(3)))
+                        Case "FCU500" : Return Frame(K1ReplyFCU500(cmd, t(2), t(3)))
+                        Case "IC40" : Return Frame(K1ReplyIC40(cmd, t(2), t(3)))
+                        Case Else : Return Frame(K1ReplyUVC(cmd, t(2), t(3)))
+                    End Select
+                Case &H51 To &H5F ' read n info numbers -> n words, high byte first
+                    Dim n As Integer = code - &H50
+                    If t.Length < 2 * n + 3 Then Return NAK
+                    Dim data(2 * n - 1) As Byte
+                    For i As Integer = 0 To n - 1
+                        Dim v As UInt16 = GetInfo(t(2 + 2 * i) * 256 + t(3 + 2 * i))
+                        data(2 * i) = CByte(v >> 8)
+                        data(2 * i + 1) = CByte(v And &HFF)
+                    Next
+                    Return Frame(data)
+                Case &H61 To &H6F ' write n info numbers (number, value)
+                    Dim n As Integer = code - &H60
+                    If t.Length < 4 * n + 3 Then Return NAK
+                    For i As Integer = 0 To n - 1
+                        Info(t(2 + 4 * i) * 256 + t(3 + 4 * i)) = CUShort(t(4 + 4 * i) * 256 + t(5 + 4 * i))
+                    Next
+                    Return ACK
+                Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    Return Frame({0, 0, 0})
+                Case &H90 ' K9_0: size, chunk size, access
+                    Dim s() As Byte = GetStream(t(2) * 256 + t(3))
+                    Return Frame({CByte(s.Length >> 8), CByte(s.Length And &HFF), 16, 0})
+                Case &H91 ' K9_1: id, offset, count -> count bytes
+                    If t.Length < 8 Then Return NAK
+                    Dim s() As Byte = GetStream(t(2) * 256 + t(3))
+                    Dim offset As Integer = t(4) * 256 + t(5)
+                    Dim data(t(6) - 1) As Byte
+                    For i As Integer = 0 To data.Length - 1
+                        If offset + i < s.Length Then data(i) = s(offset + i)
+                    Next
+                    Return Frame(data)
+                Case &HA0 ' K10_0: size, chunk size, access
+                    Dim s() As Byte = GetStream(t(2) * 256 + t(3))
+                    Return Frame({CByte(s.Length >> 8), CByte(s.Length And &HFF), 16, 0, 0})
+                Case &HA1 ' K10_1: id, offset, count, bytes -> count accepted
+                    If t.Length < 8 OrElse t.Length < 8 + t(6) Then Return NAK
+                    Dim id As Integer = t(2) * 256 + t(3)
+                    Dim s() As Byte = GetStream(id)
+                    Dim offset As Integer = t(4) * 256 + t(5)
+                    If offset + t(6) > s.Length Then ReDim Preserve s(offset + t(6) - 1)
+                    Array.Copy(t, 7, s, offset, t(6))
+                    Streams(id) = s
+                    Return Frame({0, t(6)})
+            End Select
+        End SyncLock
+        Return NAK
+    End Function
+#End Region
+
+#Region "Ethernet"
+    Private Function ParseLoopback(ByVal text As String) As Byte()
+        Dim ip As IPAddress = Nothing
+        If Not IPAddress.TryParse(text, ip) Then Return Nothing
+        If ip.AddressFamily <> AddressFamily.InterNetwork Then Return Nothing
+        Dim b() As Byte = ip.GetAddressBytes()
+        If b(0) <> 127 Then Return Nothing
+        If (b(1) = 255 And b(2) = 255 And b(3) = 255) Or (b(1) = 0 And b(2) = 0 And b(3) = 0) Then Return Nothing
+        Return b
+    End Function
+
+    Private Function Bind(ByVal ip() As Byte, ByVal port As Integer, ByVal reuse As Boolean) As UdpClient
+        Dim u As New UdpClient(AddressFamily.InterNetwork)
+        If reuse Then u.Client.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, True)
+        u.Client.Bind(New IPEndPoint(New IPAddress(ip), port))
+        Return u
+    End Function
+
+    Private Sub NetworkLoop()
+        While True
+            Try
+                For Each u As UdpClient In {ScanSock, BroadcastSock}
+                    While Not IsNothing(u) AndAlso u.Available > 0
+                        Dim from As New IPEndPoint(IPAddress.Any, 0)
+                        Dim d() As Byte = u.Receive(from)
+                        If IPAddress.IsLoopback(from.Address) Then HandleScanFrame(d, from)
+                        ' a network change closes the socket this loop reads
+                        If Not (u Is ScanSock Or u Is BroadcastSock) Then Exit While
+                    End While
+                Next
+                While ServiceSock.Available > 0
+                    Dim from As New IPEndPoint(IPAddress.Any, 0)
+                    Dim d() As Byte = ServiceSock.Receive(from)
+                    If IPAddress.IsLoopback(from.Address) Then HandleService(d, from)
+                End While
+            Catch ex As Exception
+                Log("network: " & ex.Message)
+            End Try
+            Thread.Sleep(2)
+        End While
+    End Sub
+
+    Private Function HasSignature(ByVal d() As Byte) As Boolean
+        If d.Length < 9 Then Return False
+        For i As Integer = 0 To SIGNATURE.Length - 1
+            If d(i) <> Asc(SIGNATURE(i)) Then Return False
+        Next
+        Return True
+    End Function
+
+    Private Sub HandleScanFrame(ByVal d() As Byte, ByVal from As IPEndPoint)
+        If Not HasSignature(d) Then Return
+        Select Case d(8)
+            Case 1 ' scan
+                ScanSock.Send(ScanAnswer(), ScanAnswer().Length, from)
+            Case 3 ' blink: on, by IP, IP(4) or MAC(6)
+                If d.Length < 15 Then Return
+                Dim match As Boolean = True
+                Dim ref() As Byte = If(d(10) = &HFF, MyIP, MyMac)
+                If d.Length < 11 + ref.Length Then Return
+                For i As Integer = 0 To ref.Length - 1
+                    match = match And d(11 + i) = ref(i)
+                Next
+                If match Then
+                    Blink = d(9) = &HFF
+                    Log("blink " & If(Blink, "on", "off"))
+                End If
+            Case 5 ' network configuration for our MAC
+                If d.Length < 30 Then Return
+                For i As Integer = 0 To 5
+                    If d(9 + i) <> MyMac(i) Then Return
+                Next
+                ChangeNetwork(d, from)
+        End Select
+    End Sub
+
+    Private Function ScanAnswer() As Byte()
+        Dim f As New List(Of Byte)
+        For Each c As Char In SIGNATURE
+            f.Add(CByte(Asc(c)))
+        Next
+        SyncLock StateLock
+            f.Add(If(Blink, CByte(132), CByte(4)))
+            f.AddRange(MyMac)
+            f.AddRange(MyIP)
+            f.AddRange(MyMask)
+            f.AddRange(MyGateway)
+            f.Add(CByte(Station >> 8))
+            f.Add(CByte(Station And &HFF))
+            f.Add(0) ' com type RS-232
+            For Each c As Char In GetName()
+                f.Add(CByte(AscW(c) And &HFF))
+            Next
+            f.Add(0)
+            For Each c As Char In GetNetworkName()
+                f.Add(CByte(Asc(c)))
+            Next
+            f.Add(0)
+        End SyncLock
+        Return f.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Takes the new address (loopback only), mask, gateway, station and network name, moves its
+    ''' sockets there and answers "EKBCSOFT",5,MAC,result from the old address.
+    ''' </summary>
+    Private Sub ChangeNetwork(ByVal d() As Byte, ByVal from As IPEndPoint)
+        Dim newIP() As Byte = {d(15), d(16), d(17), d(18)}
+        Dim result As Byte = 8
+        Dim newScan As UdpClient = Nothing, newService As UdpClient = Nothing
+        If d(29) = 1 AndAlso Not IsNothing(ParseLoopback(IpText(newIP))) Then
+            Try
+                If IpText(newIP) <> IpText(MyIP) Then
+                    newScan = Bind(newIP, ScanPort, False)
+                    newService = Bind(newIP, SERVICEPORT, False)
+                End If
+                result = 1
+            Catch ex As Exception
+                Log("network change refused: " & ex.Message)
+                If Not IsNothing(newScan) Then newScan.Close()
+            End Try
+        End If
+        Dim answer As New List(Of Byte)
+        For Each c As Char In SIGNATURE
+            answer.Add(CByte(Asc(c)))
+        Next
+        answer.Add(5)
+        answer.AddRange(MyMac)
+        answer.Add(result)
+        ScanSock.Send(answer.ToArray(), answer.Count, from)
+        If result <> 1 Then
+            Log("network change to " & IpText(newIP) & " refused")
+            Return
+        End If
+        SyncLock StateLock
+            If Not IsNothing(newScan) Then
+                ScanSock.Close() : ServiceSock.Close()
+                ScanSock = newScan : ServiceSock = newService
+            End If
+            MyIP = newIP
+            MyMask = {d(19), d(20), d(21), d(22)}
+            MyGateway = {d(23), d(24), d(25), d(26)}
+            Station = CUShort(d(27) * 256 + d(28))
+            Dim name As String = ""
+            For i As Integer = 30 To d.Length - 1
+                If d(i) = 0 Then Exit For
+                name &= Chr(d(i))
+            Next
+            If name <> "" Then SetNetworkName(name)
+            UpdateNetworkInfo()
+        End SyncLock
+        Log("network changed: " & IpText(MyIP) & " mask " & IpText(MyMask) & " gateway " & IpText(MyGateway) & " station " & Station & " name " & GetNetworkName())
+    End Sub
+
+    Private Sub HandleService(ByVal d() As Byte, ByVal from As IPEndPoint)
+        If d.Length < 3 Then Return
+        If d(1) * 256 + d(2) <> Station Then
+            Log("service frame for station " & (d(1) * 256 + d(2)) & " ignored")
+            Return
+        End If
+        Dim reply() As Byte = Nothing
+        Select Case d(0)
+            Case 1 ' CONNECT
+                reply = {2, d(1), d(2)}
+                Log("connect from " & from.ToString())
+            Case 5 ' IDLE
+                reply = {5, If(Blink, CByte(&H80), CByte(0)), d(1), d(2)}
+            Case 3 ' SERVICEREQ
+                Dim t(d.Length - 4) As Byte
+                Array.Copy(d, 3, t, 0, t.Length)
+                Dim r() As Byte = HandleTelegram(t)
+                Log("rx " & BitConverter.ToString(t) & "  tx " & BitConverter.ToString(r))
+                ReDim reply(r.Length + 3)
+                reply(0) = 4 : reply(1) = 0 : reply(2) = d(1) : reply(3) = d(2)
+                Array.Copy(r, 0, reply, 4, r.Length)
+            Case 7 ' ABORT
+                Log("abort from " & from.ToString())
+        End Select
+        If Not IsNothing(reply) Then
+            If ReplyDelay > 0 Then Thread.Sleep(ReplyDelay)
+            ServiceSock.Send(reply, reply.Length, from)
+        End If
+    End Sub
+#End Region
+
+#Region "Serial end"
+    ''' <summary>
+    ''' Reads [L, L bytes] telegrams from the line and writes the reply; bytes that do not start a
+    ''' telegram (0 or 128 and more) and telegrams cut short by 200 ms of silence are dropped. The
+    ''' line is opened as a plain file (Mono's SerialPort refuses a pseudo-terminal); a reader
+    ''' thread feeds the bytes in so that the silence can be timed.
+    ''' </summary>
+    Private Sub SerialLoop(ByVal path As String)
+        While True
+            Try
+                Using port As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1)
+                    Dim bytes As New Concurrent.BlockingCollection(Of Integer)
+                    Dim reader As New Thread(Sub()
+                                                 Try
+                                                     Dim b As Integer = port.ReadByte()
+                                                     While b >= 0
+                                                         bytes.Add(b)
+                                                         b = port.ReadByte()
+                                                     End While
+                                                 Catch ex As Exception
+                                                 End Try
+                                                 bytes.Add(-1)
+                                             End Sub)
+                    reader.IsBackground = True
+                    reader.Start()
+                    Log("serial " & path & " open")
+                    While True
+                        Dim first As Integer = bytes.Take()
+                        If first < 0 Then Exit While
+                        If first = 0 Or first >= 128 Then Continue While
+                        Dim t(first) As Byte
+                        t(0) = CByte(first)
+                        Dim got As Integer = 0, b As Integer = 0
+                        While got < first AndAlso bytes.TryTake(b, 200) AndAlso b >= 0
+                            got += 1
+                            t(got) = CByte(b)
+                        End While
+                        If got < first Then
+                            Log("serial telegram cut short, dropped")
+                            If b < 0 Then Exit While
+                            Continue While
+                        End If
+                        Dim r() As Byte = HandleTelegram(t)
+                        Log("serial rx " & BitConverter.ToString(t) & "  tx " & BitConverter.ToString(r))
+                        If ReplyDelay > 0 Then Thread.Sleep(ReplyDelay)
+                        port.Write(r, 0, r.Length)
+                        port.Flush()
+                    End While
+                End Using
+                Log("serial " & path & " closed (retry in 1 s)")
+            Catch ex As Exception
+                Log("serial " & path & ": " & ex.Message & " (retry in 1 s)")
+            End Try
+            Thread.Sleep(1000)
+        End While
+    End Sub
+#End Region
+
+    Private Function IpText(ByVal b() As Byte) As String
+        Return b(0) & "." & b(1) & "." & b(2) & "." & b(3)
+    End Function
+
+    Private Function MacText(ByVal b() As Byte) As String
+        Return BitConverter.ToString(b).Replace("-", ":")
+    End Function
+
+    Private Sub Log(ByVal s As String)
+        Console.WriteLine(Now.ToString("HH:mm:ss.fff") & " " & s)
+    End Sub
+
+End Module
