@@ -219,7 +219,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            MyBase.OnPaint(e)
             Dim g As Graphics = e.Graphics
             If AntiAliasing <> AntiAliasingStyles.None Then g.SmoothingMode = SmoothingMode.AntiAlias
             Dim layouts As New List(Of AreaLayout)
@@ -238,6 +237,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     g.DrawRectangle(p, BorderlineWidth \ 2, BorderlineWidth \ 2, ClientSize.Width - BorderlineWidth, ClientSize.Height - BorderlineWidth)
                 End Using
             End If
+            MyBase.OnPaint(e)
         End Sub
 
         Private Sub PaintArea(ByVal g As Graphics, ByVal l As AreaLayout, ByVal bounds As Rectangle)
