@@ -12,7 +12,7 @@ Partial Public Class frmDeviceUVC
     ''' The id becomes both the window caption and Label1's text. The same vId is later passed with
     ''' frmGotFocus and frmClosing, so the owner can tell which device window raised them.
     ''' </summary>
-    Public WriteOnly Property Id() As String Implements TalriZo.iSetLanguage.Id
+    Public WriteOnly Property Id() As String
         Set(ByVal Value As String)
             vId = Value
             Text = vId

@@ -383,8 +383,8 @@ Partial Public Class frmDeviceUVC
         ' while that read is running.
         If DataRW(1) Then Exit Sub
         '09.11.2010 übersetzung
-        aStr1 = modFCU500.msg("stat")
-        aStr2 = modFCU500.msg("reStat")
+        aStr1 = modUVC.msg("stat")
+        aStr2 = modUVC.msg("reStat")
         If MessageBox.Show(aStr1, aStr2, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         Dim dlg As New frmPasswordDlg
         dlg.ShowDialog()

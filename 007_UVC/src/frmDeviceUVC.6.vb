@@ -37,8 +37,6 @@ Partial Public Class frmDeviceUVC
     End Enum
 
 
-    Public Delegate Sub frmClosingEventHandler(ByVal ID As String)
-    Public Delegate Sub frmGotFocusEventHandler(ByVal ID As String)
 
     Private Sub frmDeviceUVC_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         drawHysteres()
@@ -126,8 +124,8 @@ Partial Public Class frmDeviceUVC
         ' DataRW(2) is set once a reset has been started; while it is true, further clicks do
         ' nothing.
         If Not DataRW(2) Then
-            Message = modFCU500.msg("stat")
-            Caption = modFCU500.msg("reStat")
+            Message = modUVC.msg("stat")
+            Caption = modUVC.msg("reStat")
             Result = MessageBox.Show(Message, Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If Result = DialogResult.No Then
                 Exit Sub
