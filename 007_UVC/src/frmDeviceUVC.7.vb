@@ -47,6 +47,10 @@ Partial Public Class frmDeviceUVC
     Private Sub frmDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ReDim DataRW(RWOutputStat)
         ReDim aDataRead(RWOutputStat)
+        ' Mono shrinks an AutoSize (GrowAndShrink) form with a docked tab control below its
+        ' MinimumSize; the window keeps its designed size instead.
+        AutoSize = False
+        If Width < MinimumSize.Width Or Height < MinimumSize.Height Then Size = New Size(Math.Max(Width, MinimumSize.Width), Math.Max(Height, 700))
         SetLanguage(Trans.CurrentLanguage)
         FrmTextOrg = Text
         GetFW()
