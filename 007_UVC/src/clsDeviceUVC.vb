@@ -10,13 +10,13 @@ Partial Public Class clsDeviceUVC
     ''' AnzParas and AnzHWParas fix the list sizes in LoadContent, so longer file sections are
     ''' cut off.
     ''' </summary>
-    Public Const AnzParas As Integer = 45
+    Public Const AnzParas As Integer = 1
     Public Const AnzUserStat As Integer = 1
     Public Const AnzStat As Integer = 1
     Public Const AnzHistory As Integer = 2
     Public Const AnzPowermodulStat As Integer = 20
     Public Const AnzKundenName As Integer = 10
-    Public Const AnzHWParas As Integer = 8
+    Public Const AnzHWParas As Integer = 7
 
     Public K1Data As clsK1Data
     ''' <summary>
@@ -277,7 +277,7 @@ Partial Public Class clsDeviceUVC
                             ' cut at the start, then six more after the next two.
                             Str = Str.Remove(0, 2)  'del BCU-x
                             Str = Str.Remove(2, 6)  'del .rev.x
-                            Str = "BCU" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
+                            Str = "UVC" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
                         Case 3826   'ident controller BCU-FS
                             Select Case K5HWParas.ViewItemInfonumber(i).ProjectData
                                 Case 0

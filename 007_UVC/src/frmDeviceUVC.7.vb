@@ -133,6 +133,11 @@ Partial Public Class frmDeviceUVC
     ''' </summary>
     Private Sub TC_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TC.SelectedIndexChanged
         If IsNothing(DataRW) Then Exit Sub
+        ' Offline the parameter tools (validate, defaults) are shown as the parameter tab's own
+        ' handler shows them, without its first read.
+        If Not myDevice.Identification.BeOnline And TC.SelectedIndex = 1 Then
+            GrpBxParaTool.Visible = (TCParameter.SelectedTab.Name <> TbPgExtras.Name)
+        End If
         If myDevice.Identification.BeOnline Then
             Select Case TC.SelectedIndex
                 Case Is = 0

@@ -100,11 +100,11 @@ Public Class frmK1Logger
         End If
 
         If enable_uvSignal = True Then
-            ChartK1Logger.Series("Stromsignal (out)").Points.AddXY(pointIndexer, myK1.UV_Signal)
+            ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddXY(pointIndexer, myK1.UV_Signal)
         End If
 
         If enable_uvPowerSignal = True Then
-            ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddXY(pointIndexer, myK1.UV_Strom)
+            ChartK1Logger.Series("Stromsignal (out)").Points.AddXY(pointIndexer, myK1.UV_Strom)
         End If
 
         ChartK1Logger.Series("dummy").Color = Color.Transparent
@@ -406,6 +406,9 @@ Public Class frmK1Logger
 #Region "Loade Form"
 
     Private Sub frmK1Logger_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono shrinks an AutoSize (GrowAndShrink) form with docked content below its MinimumSize.
+        AutoSize = False
+        If Width < MinimumSize.Width Or Height < MinimumSize.Height Then Size = MinimumSize
         'Legende anpassen
         Dim p As Pen = New Pen(Color.Blue, 3)
         Dim p1 As Pen = New Pen(Color.Red, 3)
