@@ -153,6 +153,11 @@ Partial Public Class frmDeviceUVC
                         TCParameter_SelectedIndexChanged(Me, e)
                     End If
                     If TC.SelectedIndex = 2 Then
+                        ' The user counter list is streamed on the first visit, as the overall
+                        ' one is on its tab's first visit.
+                        If Not aDataRead(2) And Not myDevice.GetK9_Counter_Stream_Status(CounterStatus.K9_CustomCounter_Release) Then
+                            myDevice.StartStreamCounter(CounterStatus.K9_CustomCounter_Release)
+                        End If
                         TCStat_SelectedIndexChanged(Me, e)
                     End If
             End Select
