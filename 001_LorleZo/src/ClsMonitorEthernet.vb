@@ -13,7 +13,7 @@ Public Class ClsMonitorEthernet
 
 #Region "Framework - Zugriff"
     Private myFramework As iConnectionMonitorEvent = Nothing
-    Public WriteOnly Property Framework() As iConnectionMonitorEvent
+    Public WriteOnly Property Framework() As iConnectionMonitorEvent Implements iConnectionMonitor.Framework
         Set(ByVal value As iConnectionMonitorEvent)
             myFramework = value
         End Set
@@ -28,7 +28,7 @@ Public Class ClsMonitorEthernet
     ''' the same IP (CommParameters(0)), return Nothing. Only then create a monitor keyed by the
     ''' MAC.
     ''' </summary>
-    Public ReadOnly Property Serializer(ByVal device As clsIdentifikation) As clsSerializer
+    Public ReadOnly Property Serializer(ByVal device As clsIdentifikation) As clsSerializer Implements iConnectionMonitor.Item
         Get
             Dim lpMonitor As ClsMonitorEthernetSingle
             For Each scanvalue As KeyValuePair(Of String, ClsMonitorEthernetSingle) In myMonitors
@@ -309,10 +309,11 @@ Public Class ClsMonitorEthernet
     Public Sub StartMonitor() Implements iConnectionMonitor.StartMonitor
 
         ' ThreadState: 0 stopped, 1 running, 2 stop requested, 3 failed. Port 1999 is both the
-        ' local bind port and the broadcast target, and binding throws if another socket holds it.
+        ' local bind port and the scan target port; the scan goes to INI ScanAddress (255.255.255.255
+        ' broadcasts, the default 127.0.0.1 keeps it on this machine). Binding throws if another socket holds 1999.
         If ThreadState = 0 Then
             myUDPClient = New System.Net.Sockets.UdpClient(1999)
-            myEndPointSend = New System.Net.IPEndPoint(System.Net.IPAddress.Parse("255.255.255.255"), 1999)
+            myEndPointSend = New System.Net.IPEndPoint(System.Net.IPAddress.Parse(INI("ScanAddress", "127.0.0.1")), 1999)
             ThreadState = 1
 
             'Das Thread crated als Hintergrundthread die Verwaltungsinstanzen der Devices
@@ -530,7 +531,7 @@ Public Class ClsMonitorEthernet
 
     Function ChangeElsterDeviceName(ByVal target As clsIdentifikation,
                                              ByVal PIN As UInt16,
-                                             Optional ByVal device As String = "") As e_ErrorType Implements iConnectionMonitor.ChangeElsterDeviceName
+                                             Optional ByVal device As String = "") As e_ErrorType Implements iConnectionMonitor.ChangeMidafenDeviceName
         Dim monKey As String = ""
         For Each mapitem As KeyValuePair(Of String, ClsMonitorEthernetSingle) In myMonitors
             ' Matched by IP, not MAC. The first match decides, and no match gives
@@ -538,7 +539,7 @@ Public Class ClsMonitorEthernet
             If mapitem.Value.myIdent.IPAddress = target.CommParameters(0) Then
                 monKey = mapitem.Key
                 If monKey <> "" Then
-                    Return myMonitors(monKey).ChangeElsterDeviceName(target, PIN, "")
+                    Return myMonitors(monKey).ChangeMidafenDeviceName(target, PIN, "")
                 End If
             End If
         Next

@@ -6,7 +6,7 @@ Imports TalriZo.iCommunication
 Imports TalriZo.Types
 
 Public Class clsComEthernet
-    Implements TalriZo.iCommunication
+    Implements iCommunication
 
     ''' <summary>
     ''' Values of the first byte of each frame on the wire.
@@ -69,8 +69,8 @@ Public Class clsComEthernet
         Mut.ReleaseMutex()
         Return e_ErrorType.Ack
     End Function
-    Public Function InterfaceType() As e_Connector Implements iCommunication.InterfaceType
-        Return e_Connector.ETHERNET
+    Public Function InterfaceType() As iCommunication.e_Connector Implements iCommunication.InterfaceType
+        Return iCommunication.e_Connector.ETHERNET
     End Function
     Public Sub Close() Implements iCommunication.Close
         ' ThreadState is 0 before Open, 1 while running, 2 when a stop is asked for and 3 after an

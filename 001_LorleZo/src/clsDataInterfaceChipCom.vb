@@ -80,11 +80,11 @@ Public Class clsDataInterfaceChipCom
 #End Region
 
 #Region "private properties of a CommInterface"
-    Public Property CommInterface() As clsSerializer Implements iDataInterface.CommInterface
+    Public Property CommInterface() As Object Implements iDataInterface.CommInterface
         Get
             Return myCommInterface
         End Get
-        Set(ByVal Value As clsSerializer)
+        Set(ByVal Value As Object)
             myCommInterface = Value
         End Set
     End Property
@@ -262,7 +262,7 @@ Public Class clsDataInterfaceChipCom
         Return CUShort(x)
     End Function
 
-    Public Function GetPWForAccessLevel(ByVal iPW As UInt16, ByVal iLevel As Byte) As UInt16
+    Public Function GetPWForAccessLevel(ByVal iPW As UInt16, ByVal iLevel As Byte) As UInt16 Implements iDataInterface.GetPWForAccessLevel
         Return clc_RandomPW(iPW, iLevel)
     End Function
 
@@ -2140,7 +2140,7 @@ Public Class clsDataInterfaceChipCom
 
 #End Region
 
-    Public Function GetSerializer() As clsSerializer Implements iDataInterface.GetSerializer
+    Public Function GetSerializer() As Object Implements iDataInterface.GetSerializer
         Return myCommInterface
     End Function
 

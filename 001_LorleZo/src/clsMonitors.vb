@@ -46,7 +46,7 @@ Public Class ClsMonitorEthernetSingle
     Public BroadcastAnswer As Boolean = False
     Dim BlinkONFromDevice As Boolean = False
 
-    WriteOnly Property Framework As iConnectionMonitorEvent
+    WriteOnly Property Framework As iConnectionMonitorEvent Implements iConnectionMonitor.Framework
         Set(value As iConnectionMonitorEvent)
             myFramework = value
         End Set
@@ -76,7 +76,7 @@ Public Class ClsMonitorEthernetSingle
     ''' Valid only after StartMonitor has created the data interface. The device argument is not
     ''' used.
     ''' </summary>
-    ReadOnly Property Serializer(device As TalriZo.clsIdentifikation) As clsSerializer
+    ReadOnly Property Serializer(device As TalriZo.clsIdentifikation) As clsSerializer Implements iConnectionMonitor.Item
         Get
             Return myDataInterface.CommInterface
         End Get
@@ -580,13 +580,13 @@ Public Class ClsMonitorOffline
     ''' <summary>
     ''' Valid only after StartMonitor has run with a framework set.
     ''' </summary>
-    ReadOnly Property Serializer(device As TalriZo.clsIdentifikation) As clsSerializer
+    ReadOnly Property Serializer(device As TalriZo.clsIdentifikation) As clsSerializer Implements iConnectionMonitor.Item
         Get
             Return myDataInterface.CommInterface
         End Get
     End Property
 
-    WriteOnly Property Framework As iConnectionMonitorEvent
+    WriteOnly Property Framework As iConnectionMonitorEvent Implements iConnectionMonitor.Framework
         Set(value As iConnectionMonitorEvent)
             myFramework = value
         End Set

@@ -24,6 +24,8 @@ Public Interface iCommunication
 End Interface
 Public Interface iConnectionMonitor
     ReadOnly Property COMStr() As String
+    WriteOnly Property Framework() As iConnectionMonitorEvent
+    Default ReadOnly Property Item(ByVal device As clsIdentifikation) As clsSerializer
     Sub StartMonitor()
     Sub StopMonitor()
     Function GetOnlineDevices() As clsIdentifikation()

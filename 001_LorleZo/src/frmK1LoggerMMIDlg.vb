@@ -139,4 +139,10 @@ Public Class frmK1LoggerMMIDlg
 
     End Sub
 
+    Public Sub SetLanguage(Optional lang As clsDLLMLSupport.eLanguage = 0) Implements iSetLanguage.SetLanguage
+        ' Zero means no language was given, so the main language is used.
+        If lang = 0 Then lang = Trans.CurrentLanguageMain
+        Trans.SetLanguage(Me, {}, lang)
+    End Sub
+
 End Class

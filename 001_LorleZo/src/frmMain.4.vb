@@ -347,7 +347,7 @@ Partial Public Class frmMain
             ' setting. For Serial it is also needed when the configured port differs from the
             ' monitor's port.
             bRestartMonitor = (INI("ComInterface", "") = "Ethernet") And (Monitor.InterfaceType() <> iCommunication.e_Connector.ETHERNET)
-            If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Serial") And (Monitor.InterfaceType <> iCommunication.e_Connector.COM)
+            If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Serial") And (Monitor.InterfaceType <> iCommunication.e_Connector.SERIAL)
             If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Offline") And (Monitor.InterfaceType <> iCommunication.e_Connector.OFFLINE)
 
             If bRestartMonitor = False Then

@@ -49,7 +49,6 @@ Partial Class frmMain
     Private tspTop As New ToolStripPanel()
     Private tspLeft As New ToolStripPanel()
 
-    Private Const WM_DEVICECHANGE As Integer = &H219
 
     Private WithEvents ucTopology1 As New ucTopology
 

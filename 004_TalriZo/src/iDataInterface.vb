@@ -384,5 +384,26 @@ Public Interface iDataInterface
     ''' <remarks></remarks>
     Function SetXRAMPageDefault(ByVal client As iCallbackDataInterface, ByVal Page As UInt16, ByVal type As Types.e_CComPageType) As Types.e_ErrorType
 
+    ''' <summary>
+    ''' The framework's request queue (serializer) this interface sends through; typed Object
+    ''' because the queue type belongs to the main program.
+    ''' </summary>
+    Property CommInterface() As Object
+    ''' <summary>
+    ''' The same queue as CommInterface.
+    ''' </summary>
+    Function GetSerializer() As Object
+    ''' <summary>
+    ''' Drops the requests still waiting in the queue.
+    ''' </summary>
+    Sub ClearQueue()
+    ''' <summary>
+    ''' How many info numbers / direct data bytes one telegram may read or write.
+    ''' </summary>
+    Property MaxReadInfonumbers() As Integer
+    Property MaxWriteInfonumbers() As Integer
+    Property MaxReadDirectData() As Integer
+    Property MaxWriteDirectData() As Integer
+
 
 End Interface

@@ -231,6 +231,21 @@ Public Interface iFrameworkCallback
     ''' <remarks></remarks>
     Sub SendMessage2Framework(ByVal hndle As Integer, ByVal wMessage As Integer, ByVal wPara As Integer, ByVal lPara As Integer)
 
+    ''' <summary>
+    ''' Forgets the dongle key state (key type, user ID, HASP access) in the framework.
+    ''' </summary>
+    Sub ResetKeys()
+
+    ''' <summary>
+    ''' 0 stops the framework's connection monitor; any other value sets the interface up again.
+    ''' </summary>
+    Sub SendRestartInterface(ByVal startorstop As Integer)
+
+    ''' <summary>
+    ''' Adds a member to the framework's topology view.
+    ''' </summary>
+    Sub AddTopologyMember(ByRef Item As System.Windows.Forms.ListViewItem)
+
 End Interface
 
 ''' <summary>
