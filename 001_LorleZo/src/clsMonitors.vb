@@ -69,7 +69,7 @@ Public Class ClsMonitorEthernetSingle
     End Function
 
     Public Function InterfaceType() As iCommunication.e_Connector Implements iConnectionMonitor.InterfaceType
-        Return e_Connector.ETHERNET
+        Return iCommunication.e_Connector.ETHERNET
     End Function
 
     ''' <summary>
@@ -673,7 +673,7 @@ Public Class ClsMonitorOffline
     Public Sub WriteInfoNumbersResult(Result As e_ErrorType, ByRef Contents() As clsInfoNumberContent) Implements iCallbackDataInterface.WriteInfoNumbersResult
     End Sub
     Public Function InterfaceType() As iCommunication.e_Connector Implements iConnectionMonitor.InterfaceType
-        Return e_Connector.OFFLINE
+        Return iCommunication.e_Connector.OFFLINE
     End Function
 
     Public Function GetOnlineDevices() As TalriZo.clsIdentifikation() Implements iConnectionMonitor.GetOnlineDevices

@@ -98,7 +98,7 @@ Partial Public Class frmMain
     Private Sub FokusAndShowWindow()
         If TabControl1.SelectedIndex > -1 Then
             ' Tab page names are the keys into frmCollection.
-            Dim theWindow As Form = frmCollection.items(TabControl1.TabPages(TabControl1.SelectedIndex).Name)
+            Dim theWindow As Form = frmCollection.Item(TabControl1.TabPages(TabControl1.SelectedIndex).Name)
             ' A window is restored only when it is minimized. Its size is left alone otherwise.
             If theWindow.WindowState = FormWindowState.Minimized Then
                 theWindow.WindowState = FormWindowState.Normal
@@ -112,7 +112,7 @@ Partial Public Class frmMain
 
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedIndex > -1 Then
-            Dim theWindow As Form = frmCollection.items(TabControl1.TabPages(TabControl1.SelectedIndex).Name)
+            Dim theWindow As Form = frmCollection.Item(TabControl1.TabPages(TabControl1.SelectedIndex).Name)
             theWindow.BringToFront()
             Me.Refresh()
 
@@ -140,7 +140,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CMS_Close_Click(sender As Object, e As System.EventArgs) Handles CMS_Close.Click
-        Dim frm As Form = frmCollection.items(TABAtMouseDown.Name)
+        Dim frm As Form = frmCollection.Item(TABAtMouseDown.Name)
         frm.Close()
     End Sub
 
@@ -152,7 +152,7 @@ Partial Public Class frmMain
                 Dim n As Integer = .TabPages.Count - 1
                 For i As Integer = 0 To n
                     If .TabPages(i).Name <> TABAtMouseDown.Name Then
-                        Dim frm As Form = frmCollection.items(.TabPages(i).Name)
+                        Dim frm As Form = frmCollection.Item(.TabPages(i).Name)
                         frm.Close()
                         Exit For
                     End If
@@ -166,7 +166,7 @@ Partial Public Class frmMain
         With TabControl1
             Dim n As Integer = .TabPages.Count - 1
             For i As Integer = 0 To n
-                Dim frm As Form = frmCollection.items(.TabPages(i).Name)
+                Dim frm As Form = frmCollection.Item(.TabPages(i).Name)
                 frm.Close()
                 Exit For
             Next
@@ -181,7 +181,7 @@ Partial Public Class frmMain
             ' Runs backwards because closing a window removes its tab page. Indices below i stay
             ' valid that way.
             For i As Integer = n To 0 Step -1
-                Dim frm As Form = frmCollection.items(.TabPages(i).Name)
+                Dim frm As Form = frmCollection.Item(.TabPages(i).Name)
                 ' The frame tracing window stays open across project changes. Every other project
                 ' window is closed.
                 If frm.Name <> "frmFrameTracing" Then frm.Close()
@@ -194,7 +194,7 @@ Partial Public Class frmMain
     Private Sub CMS_SideBySide_Click(sender As Object, e As System.EventArgs) Handles CMS_SideBySide.Click
         ' frmCollection is indexed from 1, so item(1) is the first window. Tiling is skipped
         ' unless that window is in Normal state.
-        Dim theForm1 As Form = frmCollection.items(1)
+        Dim theForm1 As Form = frmCollection.Item(1)
         If theForm1.WindowState <> FormWindowState.Normal Then Exit Sub
         Dim w, h As Integer
         w = 0 : h = 0 : Dim hNumber As Integer
@@ -218,7 +218,7 @@ Partial Public Class frmMain
         If hNumber = 0 Then hNumber = 1
         For j As Integer = 0 To frmCollection.Count - 1
 
-            Dim theForm As Form = frmCollection.items(j + 1)
+            Dim theForm As Form = frmCollection.Item(j + 1)
             theForm.Top = (j \ hNumber) * h
             theForm.Left = (j Mod hNumber) * w
         Next
@@ -235,7 +235,7 @@ Partial Public Class frmMain
     Private Sub frmMain_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         ' Support style Windows-Mode
         For i As Integer = 0 To frmCollection.Count - 1
-            Dim theForm As Form = frmCollection.items(i + 1)
+            Dim theForm As Form = frmCollection.Item(i + 1)
             ' One wheel notch (Delta 120) moves every child window by 30 px. A negative Delta
             ' moves them up.
             theForm.Top += CInt(e.Delta / 4)

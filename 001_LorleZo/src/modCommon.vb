@@ -21,7 +21,7 @@ Friend Module modCommon
 
     Public INI As New ClsIni
     Public Project As clsProject = New clsProject
-    Public DevicesFound() As clsFoundDevice
+    Public DevicesFound As New List(Of clsFoundDevice)
     Public DeviceTools As New clsDeviceTools
     Public CentralTrace As New ClsTracer
     Public Trans As New clsMLSupport(My.Application.Info.DirectoryPath & "\MultilingualTextsBCSoft.csv", My.Resources.MultilingualTexts.ToString)
