@@ -94,7 +94,7 @@ End Class
 Public Class AcceptedTool
     Inherits clsBaseDeviceTool
     Public Overrides Function Info() As iDeviceTool.clsDeviceToolInfo
-        Return New iDeviceTool.clsDeviceToolInfo With {.Name = "accepted"}
+        Return New iDeviceTool.clsDeviceToolInfo With {.Name = "accepted", .Variants = {}}
     End Function
 End Class
 
