@@ -74,7 +74,8 @@ Partial Public Class frmMain
             End If
         End If
 
-        INI("Language", "") = Trans.CurrentLanguageMain().ToString()
+        ' Stored as the code GeteLanguage reads back (the enum's own name for a value is not one).
+        INI("Language", "") = {"de", "en", "fr", "it", "es", "pt", "gr", "tr"}.FirstOrDefault(Function(c) GeteLanguage(c) = Trans.CurrentLanguageMain())
         myIni = Nothing
         ' The file is written only after every key above has been set.
         modCommon.INI.Write_Ini()

@@ -56,11 +56,11 @@ Friend Module modCommon
         If IsNothing(FileWithPath) Then Return ""
         If FileWithPath = "" Then Return ""
 
-        If FileWithPath.Contains("\") = False Then FileWithPath = "\" & FileWithPath
+        If FileWithPath.Contains("\") = False And FileWithPath.Contains("/") = False Then FileWithPath = "\" & FileWithPath
         If FileWithPath.Contains(".") = False Then FileWithPath = FileWithPath & ".xyz"
 
         For Position = Len(FileWithPath) To 1 Step -1
-            If Mid(FileWithPath, Position, 1) = "\" Then
+            If Mid(FileWithPath, Position, 1) = "\" Or Mid(FileWithPath, Position, 1) = "/" Then
                 Exit For
             End If
         Next
@@ -84,7 +84,7 @@ Friend Module modCommon
         If FileWithPath = "" Then Return ""
 
         For Position = Len(FileWithPath) To 1 Step -1
-            If Mid(FileWithPath, Position, 1) = "\" Then
+            If Mid(FileWithPath, Position, 1) = "\" Or Mid(FileWithPath, Position, 1) = "/" Then
                 Exit For
             End If
         Next
@@ -96,7 +96,7 @@ Friend Module modCommon
         If IsNothing(Datei) Then Return ""
         If Datei = "" Then Return ""
 
-        While Not Right(Datei, 1) = "\"
+        While Not (Right(Datei, 1) = "\" Or Right(Datei, 1) = "/")
             Datei = Left(Datei, Len(Datei) - 1)
         End While
         Datei = Left(Datei, Len(Datei) - 1)
