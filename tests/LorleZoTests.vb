@@ -51,4 +51,75 @@ Public Class LorleZoTests
         Assert.Contains("NC_PLC_PLCSPS", keys)
         Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).ToArray, keys)
     End Sub
+    <Fact>
+    Public Sub SerializerRefusesWithoutLinkAndOutsideTheMonitorAndAnswersTheIdleService()
+        Dim client As New RecordingClient
+        Dim serializer As New clsSerializer
+        Assert.Equal(e_ErrorType.NoDeviceID, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        serializer.CommInterface = New EchoLink
+        serializer.RestrictCommunicationToMonitor(New RecordingClient)
+        Assert.Equal(e_ErrorType.Busy, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        serializer.RestrictCommunicationToMonitor(Nothing)
+        Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {1, &H81}, 0, 1000))
+        ' Answers are posted to the creating thread's context; wait for them.
+        For i As Integer = 1 To 100
+            If client.Answers.Count = 2 Then Exit For
+            Threading.Thread.Sleep(10)
+        Next
+        Assert.Equal({"idle 4", "service 1000"}, client.Answers.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub UdpReceiverSortsDatagramsBySender()
+        Dim device As New System.Net.Sockets.UdpClient(New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, 0))
+        Dim receiver As New ClsComUDPReceiver
+        receiver.StartReceiver()
+        Try
+            Dim handle As String = receiver.AddClient(CType(device.Client.LocalEndPoint, System.Net.IPEndPoint))
+            Dim frame() As Byte = {1, &H40, 0}
+            Assert.Equal(3, receiver.Send(frame, frame.Length, CType(device.Client.LocalEndPoint, System.Net.IPEndPoint)))
+            Dim from As New System.Net.IPEndPoint(System.Net.IPAddress.Any, 0)
+            Assert.Equal(frame, device.Receive(from))
+            device.Send({2, &H40, 0}, 3, New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, from.Port))
+            For i As Integer = 1 To 100
+                If receiver.Count(handle) > 0 Then Exit For
+                Threading.Thread.Sleep(10)
+            Next
+            Assert.Equal(New Byte() {2, &H40, 0}, receiver.Receive(handle))
+            Assert.Equal(0, receiver.Count("127.0.0.9:2000"))
+        Finally
+            receiver.StopReceiver()
+            device.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Records which callback answered which request.</summary>
+    Private Class RecordingClient
+        Implements iCallbackService
+        Public Answers As New List(Of String)
+        Public Sub ServiceResponse(ID As Integer, TXDaten() As Byte, RXDaten() As Byte, Result As e_ErrorType) Implements iCallbackService.ServiceResponse
+            Answers.Add("service " & ID)
+        End Sub
+        Public Sub IdleServiceResponse(ID As Integer, TXDaten() As Byte, RXDaten() As Byte, Result As e_ErrorType) Implements iCallbackService.IdleServiceResponse
+            Answers.Add("idle " & ID)
+        End Sub
+    End Class
+
+    ''' <summary>A link that answers every telegram at once with the telegram itself.</summary>
+    Private Class EchoLink
+        Implements iCommunication
+        Public Function InterfaceType() As iCommunication.e_Connector Implements iCommunication.InterfaceType
+            Return iCommunication.e_Connector.SERIAL
+        End Function
+        Public Function TX(client As iCallbackCommunication, daten() As Byte) As e_ErrorType Implements iCommunication.TX
+            client.RX(daten, e_ErrorType.Ack)
+            Return e_ErrorType.Ack
+        End Function
+        Public Sub Close() Implements iCommunication.Close
+        End Sub
+        Public Function Open() As e_ErrorType Implements iCommunication.Open
+            Return e_ErrorType.Ack
+        End Function
+    End Class
 End Class
