@@ -114,6 +114,12 @@ Public Class RecordingFramework
     End Sub
     Public Sub SendMessage2Framework(hndle As Integer, wMessage As Integer, wPara As Integer, lPara As Integer) Implements iFrameworkCallback.SendMessage2Framework
     End Sub
+    Public Sub ResetKeys() Implements iFrameworkCallback.ResetKeys
+    End Sub
+    Public Sub SendRestartInterface(startorstop As Integer) Implements iFrameworkCallback.SendRestartInterface
+    End Sub
+    Public Sub AddTopologyMember(ByRef Item As ListViewItem) Implements iFrameworkCallback.AddTopologyMember
+    End Sub
 End Class
 
 ''' <summary>Device tools the loader test puts into a folder of its own.</summary>
