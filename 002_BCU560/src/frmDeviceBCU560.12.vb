@@ -31,7 +31,7 @@ Partial Public Class frmDeviceBCU560
         Me.TxtBxKundenName.Text = ""
     End Sub
 
-    Private Sub BtnReadKdName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnReadKdName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadKdName.Click
         ' The flag stops a second customer-name transfer while one is running. DataRW(0) does the
         ' same for parameters.
         If Me.DataRW(1) Then
@@ -49,7 +49,7 @@ Partial Public Class frmDeviceBCU560
         End If
     End Sub
 
-    Private Sub BtnWriteKdName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BtnWriteKdName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnWriteKdName.Click
         If Me.DataRW(1) Then
             ' laeuft bereits
         Else

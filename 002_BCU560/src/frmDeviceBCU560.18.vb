@@ -368,4 +368,122 @@ Partial Public Class frmDeviceBCU560
         End If
 
     End Sub
+
+    Private Sub BtnHWConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnHWConfig.Click
+        'Hardware-Konfiguration eines neuen Offline-Geräts übernehmen
+        Dim so_as_write As Boolean
+        Dim index As Integer
+        Dim menuentry_as_is As String
+        Dim menuentry_to_be As String
+
+        If CbBxFW.SelectedIndex < 0 Then CbBxFW.SelectedIndex = CbBxFW.Items.Count - 1
+
+        ' Any hardware combo still without a selection cancels the step, with focus on it.
+        For Each combo As Control In GrpBxHWParas.Controls
+            If TypeOf combo Is ComboBox AndAlso CType(combo, ComboBox).SelectedIndex = -1 Then
+                combo.Focus()
+                Exit Sub
+            End If
+        Next
+
+        HWParas_from_dlg()
+
+        ' Defaults are set for a device without parameters, or when a register that forms the
+        ' variant (C, F, U, D) changes. Compared before Writedata is copied into ProjectData.
+        so_as_write = Not myDevice.K5Paras.ProjectdataLoaded
+        For Each iNr As UInt16 In New UInt16() {3827, 3828, 4265, 3165}
+            index = myDevice.K5HWParas.GetIndex(iNr)
+            If index >= 0 AndAlso myDevice.K5HWParas.ViewItemInfonumber(index).ProjectData <> myDevice.K5HWParas.ViewItemInfonumber(index).Writedata Then so_as_write = True
+        Next
+
+        For index = 0 To myDevice.K5HWParas.ViewItemInfonumber.Length - 1
+            myDevice.K5HWParas.ViewItemInfonumber(index).ProjectData = myDevice.K5HWParas.ViewItemInfonumber(index).Writedata
+        Next
+        myDevice.K5HWParas.ProjectdataLoaded = True
+        myDevice.ConvertLoadedData(myDevice.K5HWParas)
+
+        ' "Fw 01 xx" gives "01", which replaces the two firmware digits after the first two
+        ' characters of the FW string ("KS01AA560A").
+        menuentry_as_is = myDevice.Identification.FWString
+        menuentry_to_be = CbBxFW.Items.Item(CbBxFW.SelectedIndex).ToString
+        menuentry_to_be = menuentry_to_be.Remove(0, 3)
+        menuentry_to_be = menuentry_to_be.Remove(2, 3)
+        menuentry_as_is = menuentry_as_is.Insert(2, menuentry_to_be)
+        menuentry_as_is = menuentry_as_is.Remove(4, 2)
+        myDevice.Identification.FWString = menuentry_as_is
+
+        ' The Shown handler left only the Parameters tab and the Extras page.
+        If TC.TabPages.IndexOf(ProcessValues) < 0 Then TC.TabPages.Insert(0, ProcessValues)
+        If TC.TabPages.IndexOf(Statistics) < 0 Then TC.TabPages.Insert(2, Statistics)
+        If TCParameter.TabPages.IndexOf(TbPgBrenner) < 0 Then TCParameter.TabPages.Insert(0, TbPgBrenner)
+        If TCParameter.TabPages.IndexOf(TbPgLimits) < 0 Then TCParameter.TabPages.Insert(1, TbPgLimits)
+        If TCParameter.TabPages.IndexOf(TbPgAir) < 0 Then TCParameter.TabPages.Insert(2, TbPgAir)
+        If TCParameter.TabPages.IndexOf(TbPgTC) < 0 Then TCParameter.TabPages.Insert(3, TbPgTC)
+        If TCParameter.TabPages.IndexOf(TbPgCommon) < 0 Then TCParameter.TabPages.Insert(4, TbPgCommon)
+
+        ShowHWParas()
+        DisplayVariantParameters()
+
+        ProgBarParas.Visible = False
+        ProgBarParas.Value = 0
+
+        If so_as_write Then
+            set_default_Paras()
+            Paras_from_dlg()
+            For index = 0 To myDevice.K5Paras.ViewItemInfonumber.Length - 1
+                myDevice.K5Paras.ViewItemInfonumber(index).ProjectData = myDevice.K5Paras.ViewItemInfonumber(index).Writedata
+            Next
+            myDevice.ConvertLoadedData(myDevice.K5Paras)
+        End If
+
+        Dim project_full_name As String = myDevice.Identification.sProjectFolder
+        ' The file is "<folder>\<sDeviceKey>.devt"; without the project folder nothing is written.
+        If My.Computer.FileSystem.DirectoryExists(project_full_name) Then
+            project_full_name = project_full_name & "\" & myDevice.Identification.sDeviceKey & ".devt"
+            myDevice.SaveContent(project_full_name)
+            myDevice.K5Paras.ProjectdataLoaded = True
+            Disable_enable_buttons()
+            MessageBox.Show("Data saved")
+        Else
+            MessageBox.Show("No project saved! Please save project-file first.")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the pages the hardware code in the title asks for (C0/C1: tightness
+    ''' control), drops the debug and bus-module pages, then enables only writeable parameters.
+    ''' </summary>
+    Private Sub DynamicTabs()
+        Dim typarray() As String
+
+        If TC.TabPages.IndexOf(Debug) > -1 Then TC.TabPages.Remove(Debug)
+        If TCParameter.TabPages.IndexOf(TbPgBusmodul) > -1 Then TCParameter.TabPages.Remove(TbPgBusmodul)
+        typarray = Split(Me.Text, "(", 2)
+        If typarray.Length < 2 Then Exit Sub
+
+        If typarray(1).IndexOf("C0") > -1 Then
+            If TCParameter.TabPages.IndexOf(TbPgTC) > -1 Then TCParameter.TabPages.Remove(TbPgTC)
+        End If
+        If typarray(1).IndexOf("C1") > -1 Then
+            If TCParameter.TabPages.IndexOf(TbPgTC) < 0 Then
+                If TCParameter.TabPages.IndexOf(TbPgCommon) > -1 Then
+                    TCParameter.TabPages.Insert(TCParameter.TabPages.IndexOf(TbPgCommon), TbPgTC)
+                Else
+                    TCParameter.TabPages.Add(TbPgTC)
+                End If
+            End If
+        End If
+
+        DisableParas()      ' only writeable parameters should be enabled.
+    End Sub
+
+    ''' <summary>
+    ''' The two-character device display: centred, red while K1 reports a fault, else black.
+    ''' </summary>
+    Private Sub RTBxAnzeige_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RTBxAnzeige.TextChanged
+        RTBxAnzeige.SelectAll()
+        RTBxAnzeige.SelectionAlignment = HorizontalAlignment.Center
+        RTBxAnzeige.SelectionColor = If(Not IsNothing(myDevice) AndAlso myDevice.K1Data.AusgangStoermeldung, Color.Red, Color.Black)
+        RTBxAnzeige.DeselectAll()
+    End Sub
 End Class

@@ -115,14 +115,14 @@ Partial Public Class frmDeviceBCU560
        ' All items are walked, but only items with text get a slot and advance the row.
        For i = 0 To ListEditVisuItems.GetAnz - 1
            Dim LeftOffset As Integer
-           If Not IsNothing(ListEditVisuItems.EditVisuItems.Item(i)) Then
+           If Not IsNothing(ListEditVisuItems.EditVisuItems(i)) Then
 
                If ListEditVisuItems.EditVisuItems(i).Text <> "" Then
 
                    ' Every column is offset by item 0's edit and label widths, so item 0 must
                    ' exist. After placement those widths are 50 and 220, so column 1 starts at 5
                    ' + 50 + 5 + 220 = 280 and column 2 at 555.
-                   LeftOffset = LEFTABSTAND + iColumnCount * ListEditVisuItems.EditVisuItems.Item(0).Edit.Width + iColumnCount * (LEFTABSTAND + ListEditVisuItems.EditVisuItems.Item(0).Label.Width)
+                   LeftOffset = LEFTABSTAND + iColumnCount * ListEditVisuItems.EditVisuItems(0).Edit.Width + iColumnCount * (LEFTABSTAND + ListEditVisuItems.EditVisuItems(0).Label.Width)
 
                    ListEditVisuItems.EditVisuItems(i).Edit.Parent = aGroupBox
                    ListEditVisuItems.EditVisuItems(i).Edit.Top = LineYOffset * HEIGHTEDIT + 14

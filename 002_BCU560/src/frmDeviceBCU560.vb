@@ -211,7 +211,7 @@ Partial Public Class frmDeviceBCU560
     ''' Same 0 to 255 range as the other Byte fields here, with the same overflow behaviour on
     ''' arithmetic.
     ''' </summary>
-    Private HBMasterAdr As Byte
+    Private HBMasterAdr As Byte = 3
     Private bRegfreigabe As Boolean
     ''' <summary>
     ''' Boolean fields start False, so every flag in this group is off until code sets it.
@@ -243,11 +243,11 @@ Partial Public Class frmDeviceBCU560
     Const StreamCustomCounter As Integer = 9
 
     ''' <summary>
-    ''' Both arrays are declared without bounds and stay Nothing until a ReDim or an assignment, so
-    ''' indexing either one first throws NullReferenceException. New Boolean elements start False.
+    ''' One busy flag per job (RWParas .. StreamCustomCounter) and one read flag per data page.
+    ''' New Boolean elements start False.
     ''' </summary>
-    Private DataRW() As Boolean
-    Private aDataRead() As Boolean
+    Private DataRW(9) As Boolean
+    Private aDataRead(8) As Boolean
 
     Private vId As String
 
