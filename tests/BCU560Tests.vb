@@ -1,0 +1,126 @@
+Imports System.IO
+Imports BCU560
+Imports BCU560.modBCU500.DFU10
+Imports TalriZo
+Imports Xunit
+
+''' <summary>
+''' The BCU560 plug-in offline: loader, device file, data types, the window from project data and
+''' the hardware configuration of a new device.
+''' </summary>
+Public Class BCU560Tests
+
+    ''' <summary>Records what the window reports to the main program.</summary>
+    Private Class Framework
+        Implements iFrameworkCallback
+        Public Messages As New List(Of Integer)
+        Public Sub frmClosing(ID As String) Implements iFrameworkCallback.frmClosing
+        End Sub
+        Public Sub frmGotFocus(ID As String) Implements iFrameworkCallback.frmGotFocus
+        End Sub
+        Public Sub LogbookEntry(Change As Types.clsProjectChanges) Implements iFrameworkCallback.LogbookEntry
+        End Sub
+        Public Sub GlobalException(ex As Exception) Implements iFrameworkCallback.GlobalException
+        End Sub
+        Public Sub SendMessage2Framework(hndle As Integer, wMessage As Integer, wPara As Integer, lPara As Integer) Implements iFrameworkCallback.SendMessage2Framework
+            Messages.Add(wMessage)
+        End Sub
+    End Class
+
+    Private Shared Function DeviceFile(dev As clsDeviceBCU560) As String
+        dev.Init_ListInfonumbers(dev.K5Paras, clsDeviceBCU560.AnzParas, clsDeviceBCU560.Listtag.Paras)
+        dev.K5Paras.InitViewItem1(0, &HEEC, 36000)          ' P56 = 3600 s
+        dev.K5Paras.InitViewItem1(1, 3110, 5)
+        dev.Init_ListInfonumbers(dev.K5HWParas, clsDeviceBCU560.AnzHWParas, clsDeviceBCU560.Listtag.HWParas)
+        Dim hw = {3167, 3176, 3826, 3827, 3828, 4265, 3165, 3166}
+        Dim values = {560, 1, 3, 1, 0, 0, 0, 0}
+        For i = 0 To hw.Length - 1
+            dev.K5HWParas.InitViewItem1(i, hw(i), values(i))
+        Next
+        Dim file = Path.Combine(Path.GetTempPath(), "bcu" & Guid.NewGuid.ToString("N") & ".dev")
+        Assert.Equal(Types.e_ErrorType.OK, dev.SaveContent(file))
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub LoaderListsNineVariantsAndMakesTheDevice()
+        Dim tool = clsDeviceToolEnumerator.GetDeviceTools(TalriZoTests.OutputFolder).Single(Function(t) t.Info.Name = "BCU500")
+        Assert.Equal(9, tool.Info.Variants.Length)
+        Assert.Equal("NC_System500_BCU580", tool.Info.Variants(6).key)
+        Assert.Equal("clsDeviceBCU560", tool.GetNewDevice(6).GetType.Name)
+    End Sub
+
+    <Fact>
+    Public Sub DeviceFileKeepsParametersAndHWParas()
+        Dim file = DeviceFile(New clsDeviceBCU560 With {.Identification = New clsDeviceTool().GetNewDevice(0).Identification})
+        Try
+            Dim loaded = CType(New clsDeviceTool().GetNewDevice(0), clsDeviceBCU560)
+            Assert.Equal(Types.e_ErrorType.OK, loaded.LoadContent(file))
+            Assert.True(loaded.K5Paras.ProjectdataLoaded And loaded.K5HWParas.ProjectdataLoaded)
+            Assert.Equal(CUShort(36000), loaded.K5Paras.ViewItemInfonumber(0).ProjectData)
+            Assert.Equal(CUShort(5), loaded.K5Paras.ViewItemInfonumber(1).ProjectData)
+            Assert.Equal(CUShort(3827), loaded.K5HWParas.ViewItemInfonumber(3).InfoNumber)
+            Assert.Equal("BCU560 Fw-01 W C1 F0 U0 H0 Kx", loaded.Identification.HWConfigStr)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SixteenBitWordsAtAndAbove32768DoNotOverflow()
+        Dim dev As New clsDeviceBCU560
+        dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceBCU560.Listtag.Paras)
+        Assert.Equal(3600.0, dev.K5Paras.ConvertDataType(36000, DatenTyp.UInt16) * 0.1, 6)
+        Assert.Equal(3600.0, dev.K5Paras.ConvertDataType(36000, DatenTyp.Int16) * 0.1, 6)
+    End Sub
+
+    <Fact>
+    Public Sub WindowShowsTheHardwareAndTabsOfASavedDevice()
+        Dim file = DeviceFile(New clsDeviceBCU560 With {.Identification = New clsDeviceTool().GetNewDevice(0).Identification})
+        Try
+            Dim tool As New clsDeviceTool
+            Dim fw As New Framework
+            tool.ConnectedFramework = fw
+            Dim dev As iDevice = tool.GetNewDevice(0)
+            dev.Identification.IdentNr = 7
+            dev.LoadContent(file)
+            Using frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
+                frm.Show()
+                Assert.EndsWith("(BCU560 Fw-01 W C1 F0 U0 D0 Kx)", frm.Text)
+                Assert.Contains(5, fw.Messages)
+                Assert.True(frm.TCParameter.TabPages.Contains(frm.TbPgTC))
+                Assert.False(frm.TCParameter.TabPages.Contains(frm.TbPgBusmodul))
+                Assert.Equal(3600.0, CType(dev, clsDeviceBCU560).K5Paras.ViewItemInfonumber(0).Userdata, 6)
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HWConfigIsRefusedWhileAComboIsUnset()
+        Dim tool As New clsDeviceTool
+        tool.ConnectedFramework = New Framework
+        Dim dev As iDevice = tool.GetNewDevice(0)
+        dev.Identification.IdentNr = 7          ' not new: Shown's modal message box stays away
+        dev.Identification.sProjectFolder = Path.GetTempPath()
+        dev.Identification.sDeviceKey = "bcu" & Guid.NewGuid.ToString("N")
+        Using frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
+            frm.Show()
+            frm.TC.SelectedTab = frm.Parameters
+            frm.TCParameter.SelectedTab = frm.TbPgExtras
+            ' What Shown opens for a new device.
+            frm.BtnHWConfig.Visible = True
+            For Each cb In {frm.CbBxHWPara2, frm.CbBxHWPara3, frm.CbBxHWPara4, frm.CbBxHWPara5, frm.CbBxHWPara6, frm.CbBxHWPara7}
+                cb.Enabled = True
+                cb.SelectedIndex = 0
+            Next
+            frm.CbBxHWPara7.SelectedIndex = -1
+            frm.BtnHWConfig.PerformClick()
+            Assert.Same(frm.CbBxHWPara7, frm.ActiveControl)
+            Assert.False(CType(dev, clsDeviceBCU560).K5HWParas.ProjectdataLoaded)
+            Assert.Equal("KS01AA560A", dev.Identification.FWString)
+            Assert.False(IO.File.Exists(Path.Combine(Path.GetTempPath(), dev.Identification.sDeviceKey & ".devt")))
+        End Using
+    End Sub
+End Class
