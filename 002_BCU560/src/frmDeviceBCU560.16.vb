@@ -34,14 +34,15 @@ Partial Public Class frmDeviceBCU560
     Private Function check_P35(ByRef aCbbx As ComboBox, ByVal ParaName As String) As Boolean
         Dim Meldung As String
 
-        ' While P35 is at index 0, the given input may only hold the entry at
-        ' clc_index_ParaKlemmeXy(10). Any other entry is reset to index 0 if the user confirms.
+        ' While P35 (air flow in pre-purge) is at index 0, the given input may not hold the entry
+        ' at clc_index_ParaKlemmeXy(10) (AND with air flow). Such an entry is reset to index 0 if
+        ' the user confirms.
         If (CbbxP35.SelectedIndex <> 0) Then
             'Valid
         Else
             '部分主要是扩展柜BCU565的参数检查
 
-            If (aCbbx.SelectedIndex <> clc_index_ParaKlemmeXy(10)) Then 'Kemmenart <> 10
+            If (aCbbx.SelectedIndex = clc_index_ParaKlemmeXy(10)) Then 'Kemmenart = 10
                 Meldung = ""
                 If (Me.Text.Contains("(BCU565") = True) Then
                     Meldung = "P35 = " + CbbxP35.Text
