@@ -123,4 +123,22 @@ Public Class BCU560Tests
             Assert.False(IO.File.Exists(Path.Combine(Path.GetTempPath(), dev.Identification.sDeviceKey & ".devt")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub StatisticsProtocolGoesToTheMainProgram()
+        Dim tool As New clsDeviceTool
+        Dim fw As New Framework
+        tool.ConnectedFramework = fw
+        Dim dev As iDevice = tool.GetNewDevice(0)
+        dev.Identification.IdentNr = 7
+        Using frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
+            frm.Show()
+            frm.TC.SelectedTab = frm.Statistics
+            frm.TCStat.SelectedTab = frm.TbPgStat_ges
+            frm.BtnSaveStat.PerformClick()
+            Assert.Equal({Types.e_MessageId.SAVE_PROTOCOL_FILE}, fw.Messages.Select(Function(m) CType(m, Types.e_MessageId)).ToArray())
+            Assert.Equal(frm.Text, dev.ParameterContent(0))
+            Assert.Contains(frm.TbPgStat_Hist.Text, dev.StatisticsContent)
+        End Using
+    End Sub
 End Class
