@@ -10,23 +10,6 @@ Imports Xunit
 ''' </summary>
 Public Class BCU560Tests
 
-    ''' <summary>Records what the window reports to the main program.</summary>
-    Private Class Framework
-        Implements iFrameworkCallback
-        Public Messages As New List(Of Integer)
-        Public Sub frmClosing(ID As String) Implements iFrameworkCallback.frmClosing
-        End Sub
-        Public Sub frmGotFocus(ID As String) Implements iFrameworkCallback.frmGotFocus
-        End Sub
-        Public Sub LogbookEntry(Change As Types.clsProjectChanges) Implements iFrameworkCallback.LogbookEntry
-        End Sub
-        Public Sub GlobalException(ex As Exception) Implements iFrameworkCallback.GlobalException
-        End Sub
-        Public Sub SendMessage2Framework(hndle As Integer, wMessage As Integer, wPara As Integer, lPara As Integer) Implements iFrameworkCallback.SendMessage2Framework
-            Messages.Add(wMessage)
-        End Sub
-    End Class
-
     Private Shared Function DeviceFile(dev As clsDeviceBCU560) As String
         dev.Init_ListInfonumbers(dev.K5Paras, clsDeviceBCU560.AnzParas, clsDeviceBCU560.Listtag.Paras)
         dev.K5Paras.InitViewItem1(0, &HEEC, 36000)          ' P56 = 3600 s
@@ -79,7 +62,7 @@ Public Class BCU560Tests
         Dim file = DeviceFile(New clsDeviceBCU560 With {.Identification = New clsDeviceTool().GetNewDevice(0).Identification})
         Try
             Dim tool As New clsDeviceTool
-            Dim fw As New Framework
+            Dim fw As New RecordingFramework
             tool.ConnectedFramework = fw
             Dim dev As iDevice = tool.GetNewDevice(0)
             dev.Identification.IdentNr = 7
@@ -100,7 +83,7 @@ Public Class BCU560Tests
     <Fact>
     Public Sub HWConfigIsRefusedWhileAComboIsUnset()
         Dim tool As New clsDeviceTool
-        tool.ConnectedFramework = New Framework
+        tool.ConnectedFramework = New RecordingFramework
         Dim dev As iDevice = tool.GetNewDevice(0)
         dev.Identification.IdentNr = 7          ' not new: Shown's modal message box stays away
         dev.Identification.sProjectFolder = Path.GetTempPath()
@@ -127,7 +110,7 @@ Public Class BCU560Tests
     <Fact>
     Public Sub StatisticsProtocolGoesToTheMainProgram()
         Dim tool As New clsDeviceTool
-        Dim fw As New Framework
+        Dim fw As New RecordingFramework
         tool.ConnectedFramework = fw
         Dim dev As iDevice = tool.GetNewDevice(0)
         dev.Identification.IdentNr = 7

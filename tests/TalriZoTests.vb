@@ -103,6 +103,7 @@ End Class
 Public Class RecordingFramework
     Implements iFrameworkCallback
     Public ReadOnly Closed As New List(Of String)
+    Public ReadOnly Messages As New List(Of Integer)
     Public Sub frmClosing(ID As String) Implements iFrameworkCallback.frmClosing
         Closed.Add(ID)
     End Sub
@@ -113,6 +114,7 @@ Public Class RecordingFramework
     Public Sub GlobalException(ex As Exception) Implements iFrameworkCallback.GlobalException
     End Sub
     Public Sub SendMessage2Framework(hndle As Integer, wMessage As Integer, wPara As Integer, lPara As Integer) Implements iFrameworkCallback.SendMessage2Framework
+        Messages.Add(wMessage)
     End Sub
     Public Sub ResetKeys() Implements iFrameworkCallback.ResetKeys
     End Sub
