@@ -233,7 +233,7 @@ Module Program
         Return data
     End Function
 
-    ' FCU500, IC40, UVC: layouts are being defined by their device classes; 48 zero bytes until then.
+    ' FCU500, IC40: layouts are being defined by their device classes; 48 zero bytes until then.
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(47) As Byte
         Return data
@@ -244,8 +244,16 @@ Module Program
         Return data
     End Function
 
+    ''' <summary>
+    ''' UVC: 15 bytes as clsDeviceUVC.DataExchangeResult decodes them (its bytes 1..15): mains
+    ''' voltage 230 V, device status 1, operating status 0, 25 °C, no inputs or outputs, no UV
+    ''' signal or current, no fault code, StatusCom 0.
+    ''' </summary>
     Private Function K1ReplyUVC(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
-        Dim data(47) As Byte
+        Dim data(14) As Byte
+        data(1) = 230
+        data(2) = 1
+        data(5) = 25
         Return data
     End Function
 #End Region
