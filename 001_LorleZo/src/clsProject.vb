@@ -11,7 +11,7 @@ Imports TalriZo.Types
 ''' Das geöffnete Projekt: Projektdaten, Logbuch und die Geräte der Topologie.
 ''' Projektdatei (XML): &lt;Project&gt;&lt;Info .../&gt;&lt;Logbook&gt;&lt;Change .../&gt;&lt;/Logbook&gt;
 ''' &lt;Devices&gt;&lt;Device ...&gt;&lt;Identification .../&gt;&lt;/Device&gt;&lt;/Devices&gt;&lt;/Project&gt;.
-''' Der Inhalt jedes Gerätes steht daneben im Ordner &lt;Projektname&gt;\&lt;Key&gt;.dev.
+''' Der Inhalt jedes Gerätes steht daneben im Ordner &lt;Projektname&gt;, Datei &lt;Key&gt;.dev.
 ''' </summary>
 ''' -----------------------------------------------------------------------------
 Public Class clsProject
@@ -33,7 +33,7 @@ Public Class clsProject
 
         ''' <summary>The folder beside the project file that holds the device files.</summary>
         Public Function GetProjectDeviceDir() As String
-            Return GetPath(ProjectPath) & "\" & GetFileName(ProjectName)
+            Return Path.Combine(GetPath(ProjectPath), GetFileName(ProjectName))
         End Function
     End Class
 
@@ -131,7 +131,7 @@ Public Class clsProject
             Next
             root.Add(logbook)
 
-            Dim sDeviceDir As String = GetPath(FileName) & "\" & GetFileName(FileName)
+            Dim sDeviceDir As String = Path.Combine(GetPath(FileName), GetFileName(FileName))
             Directory.CreateDirectory(sDeviceDir)
             Dim xDevices As New XElement("Devices")
             For Each d As clsDevice In Devices
@@ -141,13 +141,13 @@ Public Class clsProject
                     New XAttribute("DeviceTool", d.DeviceTool.Info.Name),
                     New XAttribute("VariantNumber", d.VariantNumber),
                     New XAttribute("Position", CInt(d.Position)),
-                    New XAttribute("Name", d.Name),
+                    New XAttribute("Name", XmlText(d.Name)),
                     New XAttribute("ComParam", d.ComParam))
                 If Not IsNothing(d.Instance) Then
                     x.Add(IdentToXml(d.Instance.Identification))
                     If d.ParentKey <> "" Then
-                        If d.Instance.SaveContent(sDeviceDir & "\" & d.Key & ".dev") <> e_ErrorType.NoError Then
-                            MessageBox.Show("Error saving: " & sDeviceDir & "\" & d.Key & ".dev")
+                        If d.Instance.SaveContent(Path.Combine(sDeviceDir, d.Key & ".dev")) <> e_ErrorType.NoError Then
+                            MessageBox.Show("Error saving: " & Path.Combine(sDeviceDir, d.Key & ".dev"))
                         End If
                     End If
                 End If
@@ -210,7 +210,7 @@ Public Class clsProject
             Info.Changes.Add(c)
         Next
 
-        Dim sDeviceDir As String = GetPath(FileName) & "\" & GetFileName(FileName)
+        Dim sDeviceDir As String = Path.Combine(GetPath(FileName), GetFileName(FileName))
         For Each x As XElement In doc.Root.Elements("Devices").Elements("Device")
             Dim dev As New clsDevice
             dev.Key = x.@Key
@@ -234,10 +234,10 @@ Public Class clsProject
                 If Not IsNothing(Monitor) Then dev.DataInterface.CommInterface = Monitor.Item(dev.Instance.Identification)
                 dev.Instance.ConnectedDataInterface = dev.DataInterface
                 If Not IsNothing(dev.DataInterface.CommInterface) Then dev.DataInterface.CommInterface.AddClient(dev.DataInterface)
-                If File.Exists(sDeviceDir & "\" & dev.Key & ".dev") Then
-                    dev.Instance.LoadContent(sDeviceDir & "\" & dev.Key & ".dev")
-                ElseIf File.Exists(sDeviceDir & "\" & dev.Key & ".devt") Then
-                    dev.Instance.LoadContent(sDeviceDir & "\" & dev.Key & ".devt")
+                If File.Exists(Path.Combine(sDeviceDir, dev.Key & ".dev")) Then
+                    dev.Instance.LoadContent(Path.Combine(sDeviceDir, dev.Key & ".dev"))
+                ElseIf File.Exists(Path.Combine(sDeviceDir, dev.Key & ".devt")) Then
+                    dev.Instance.LoadContent(Path.Combine(sDeviceDir, dev.Key & ".devt"))
                 End If
             End If
             Devices.Add(dev)
@@ -248,8 +248,8 @@ Public Class clsProject
 
     Private Function IdentToXml(ByVal id As clsIdentifikation) As XElement
         Dim x As New XElement("Identification",
-            New XAttribute("FWString", If(id.FWString, "")),
-            New XAttribute("HWVariante", If(id.HWVariante, "")),
+            New XAttribute("FWString", XmlText(id.FWString)),
+            New XAttribute("HWVariante", XmlText(id.HWVariante)),
             New XAttribute("IdentNr", id.IdentNr),
             New XAttribute("Baustand", AscW(id.Baustand)),
             New XAttribute("KW", id.KW),
@@ -259,18 +259,24 @@ Public Class clsProject
             New XAttribute("GeraeteSubtyp", id.GeraeteSubtyp),
             New XAttribute("KundenVariante", id.KundenVariante),
             New XAttribute("FSoE_active", id.FSoE_active),
-            New XAttribute("Geraetename", If(id.Geraetename, "")),
+            New XAttribute("Geraetename", XmlText(id.Geraetename)),
             New XAttribute("CodierschalterAdr", id.CodierschalterAdr),
-            New XAttribute("InternalName", If(id.InternalName, "")),
-            New XAttribute("DefaultName", If(id.DefaultName, "")),
-            New XAttribute("NetzwerkName", If(id.NetzwerkName, "")),
-            New XAttribute("HWConfigStr", If(id.HWConfigStr, "")))
+            New XAttribute("InternalName", XmlText(id.InternalName)),
+            New XAttribute("DefaultName", XmlText(id.DefaultName)),
+            New XAttribute("NetzwerkName", XmlText(id.NetzwerkName)),
+            New XAttribute("HWConfigStr", XmlText(id.HWConfigStr)))
         If Not IsNothing(id.CommParameters) Then
             For Each s As String In id.CommParameters
-                x.Add(New XElement("CommParameter", If(s, "")))
+                x.Add(New XElement("CommParameter", XmlText(s)))
             Next
         End If
         Return x
+    End Function
+
+    ''' <summary>The text without the characters XML cannot hold (device names are padded with Chr(0)).</summary>
+    Private Function XmlText(ByVal s As String) As String
+        If IsNothing(s) Then Return ""
+        Return New String(s.Where(Function(c) AscW(c) >= 32 Or c = vbTab Or c = vbCr Or c = vbLf).ToArray)
     End Function
 
     Private Sub XmlToIdent(ByVal x As XElement, ByVal id As clsIdentifikation)
