@@ -8,7 +8,7 @@ Imports TalriZo
 Public Class frmSettings
     Implements iSetLanguage
 
-    Public iCloseResult As Integer = 1
+    Public iCloseResult As Integer = 0
 
     Private Sub frmSettings_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Exit Sub
