@@ -115,9 +115,10 @@ Public Class ClsIni
     End Sub
 
     ''' <summary>
-    ''' Puts sPath first in the recent projects (once) and keeps at most three.
+    ''' Puts sPath first in the recent projects (once) and keeps at most three. "" (no project) is not entered.
     ''' </summary>
     Public Sub AddLastOpen(ByVal sPath As String)
+        If sPath = "" Then Exit Sub
         Dim l As New List(Of String)
         l.Add(sPath)
         For Each s As String In Variables.ProjectsLastOpen

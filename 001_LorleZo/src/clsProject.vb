@@ -50,9 +50,9 @@ Public Class clsProject
     End Function
 
     ''' <summary>
-    ''' The project device the monitor reports: the same identification, or the same MAC address,
-    ''' or the same ident and serial number. bFound = False (device lost) also finds an
-    ''' incomplete identification by its MAC address only.
+    ''' The project device the monitor reports (bFound: found or lost, both matched alike): the
+    ''' same identification, or the same MAC address, or the same ident and serial number. The
+    ''' root (PLC) is no device on the link and is never returned.
     ''' </summary>
     Public Function SearchDeviceByIdent(ByVal ident As clsIdentifikation, ByVal bFound As Boolean) As clsDevice
         If IsNothing(ident) Then Return Nothing
@@ -61,7 +61,7 @@ Public Class clsProject
             Dim id As clsIdentifikation = d.Instance.Identification
             If id Is ident Then Return d
             If GetMac(id) <> "" AndAlso GetMac(id) = GetMac(ident) Then Return d
-            If bFound AndAlso id.SerialNr <> 0 AndAlso id.SerialNr = ident.SerialNr AndAlso id.IdentNr = ident.IdentNr Then Return d
+            If id.SerialNr <> 0 AndAlso id.SerialNr = ident.SerialNr AndAlso id.IdentNr = ident.IdentNr Then Return d
         Next
         Return Nothing
     End Function
