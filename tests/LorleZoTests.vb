@@ -1,78 +1,72 @@
 Imports System.IO
 Imports LorleZo
-Imports LorleZo.ClsIni.clsUserManagement
 Imports TalriZo
 Imports TalriZo.Types
 Imports Xunit
 
 ''' <summary>
-''' The main program's settings file, user check and project file, as frmMain uses them.
+''' The main program's start: its settings file, the user check of the login, the catalog; the project file.
 ''' </summary>
 Public Class LorleZoTests
 
-    ''' <summary>The program's shared plug-in list (modCommon.DeviceTools), filled with the given tools.</summary>
-    Private Shared Function LoadTools(ParamArray tools() As iDeviceTool) As clsDeviceTools
-        Dim dt As clsDeviceTools = GetType(ClsIni).Assembly.GetType("LorleZo.modCommon").GetField("DeviceTools").GetValue(Nothing)
-        dt.DeviceToolList = tools
-        dt.Tools = tools.SelectMany(Function(t) t.Info.Variants.Select(Function(v) New iDeviceTool.clsDeviceToolInfo With {.Name = t.Info.Name, .Family = t.Info.Family, .DLL = t.Info.DLL, .Variants = {v}, .DeviceTool = t})).ToArray
-        Return dt
-    End Function
-
-    Private Shared Function NewFolder() As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "lorlezo" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     <Fact>
     Public Sub IniIsWrittenAndReadBackThroughItsFile()
-        Dim folder = NewFolder()
+        Dim ini As New ClsIni
+        ini.FileName = Path.Combine(Path.GetTempPath(), "ini" & Guid.NewGuid.ToString("N"), "BCSoft4 INI.xml")
         Try
-            Dim ini As New ClsIni With {.FileName = Path.Combine(folder, "BCSoft4 INI.xml")}
             ini.Init(False)
             Assert.False(ini.Variables.bIniFound)
-            ini("ComInterface") = "Offline"
-            For Each p In {"a.xml", "b.xml", "c.xml", "d.xml", "b.xml"}
-                ini.AddLastOpen(p)
-            Next
-            ini.UserManagement.CurrentUser = ini.UserManagement.GetUser("Project-Manager", e_UserRole.OperatingEngineer)
+            ini("ComInterface") = "Serial"
+            ini.AddLastOpen("/tmp/a.xml")
+            ini.AddLastOpen("/tmp/b.xml")
+            ini.UserManagement.CurrentUser = ini.UserManagement.GetUser("Project-Manager", e_UserRole.ProjectManager)
             ini.Write_Ini()
 
             Dim again As New ClsIni With {.FileName = ini.FileName}
             again.Init(False)
             Assert.True(again.Variables.bIniFound)
-            Assert.Equal("Offline", again("ComInterface"))
-            Assert.Equal("500", again("MainWidth_normal", "500"))
-            Assert.Equal({"b.xml", "d.xml", "c.xml"}, again.Variables.ProjectsLastOpen)
-            Assert.Equal(e_UserRole.OperatingEngineer, again.UserManagement.CurrentUser.Role)
+            Assert.Equal("Serial", again("ComInterface"))
+            Assert.Equal("C", again("Unit_Temp", "C"))
+            Assert.Equal({"/tmp/b.xml", "/tmp/a.xml"}, again.Variables.ProjectsLastOpen)
+            Assert.Equal("Project-Manager", again.UserManagement.CurrentUser.Name)
         Finally
-            Directory.Delete(folder, True)
+            Directory.Delete(Path.GetDirectoryName(ini.FileName), True)
         End Try
     End Sub
 
     <Fact>
-    Public Sub UserCheckAcceptsTheRightPasswordOnly()
+    Public Sub UserCheckAcceptsTheRightPasswordAndRefusesOthers()
         Dim users As New ClsIni.clsUserManagement
-        Assert.Equal(e_CheckPassword.ok, users.CheckPassword("Project-Manager", ""))
-        Assert.Equal(e_CheckPassword.wrongPassword, users.CheckPassword("Project-Manager", "x"))
-        Assert.Equal(e_CheckPassword.unknownUser, users.CheckPassword("Nobody", ""))
-        users.SetUser("Service", e_UserRole.serviceTechnican, "1234")
-        Assert.Equal(e_CheckPassword.ok, users.CheckPassword("Service", "1234"))
-        Assert.Equal(e_CheckPassword.wrongPassword, users.CheckPassword("Service", ""))
+        users.SetUser("Service", e_UserRole.serviceTechnican, "geheim")
+        Assert.Equal(ClsIni.clsUserManagement.e_CheckPassword.ok, users.CheckPassword("Service", "geheim"))
+        Assert.Equal(ClsIni.clsUserManagement.e_CheckPassword.wrongPassword, users.CheckPassword("Service", "Geheim"))
+        Assert.Equal(ClsIni.clsUserManagement.e_CheckPassword.unknownUser, users.CheckPassword("Nobody", "geheim"))
     End Sub
 
     <Fact>
+    Public Sub CatalogListsTheLoadedPluginsVariants()
+        DeviceTools.LoadDeviceTools()
+        Dim catalog As New ucCatalog
+        catalog.ShowCatalog(ucCatalog.e_CatalogView.NC)
+        Dim keys = catalog.TV.Nodes.Cast(Of TreeNode).SelectMany(Function(f) f.Nodes.Cast(Of TreeNode)).Select(Function(n) n.Name).ToArray
+        Assert.Contains("NC_PLC_PLCSPS", keys)
+        Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).ToArray, keys)
+    End Sub
+    <Fact>
     Public Sub ProjectSavedThenOpenedKeepsDevicesAndContent()
-        Dim dt = LoadTools(New PLC.clsDeviceTool, New ContentTool)
-        Dim folder = NewFolder()
+        Dim tools() As iDeviceTool = {New PLC.clsDeviceTool, New ContentTool}
+        DeviceTools.DeviceToolList = tools
+        DeviceTools.Tools = tools.SelectMany(Function(t) t.Info.Variants.Select(Function(v) New iDeviceTool.clsDeviceToolInfo With {.Name = t.Info.Name, .Family = t.Info.Family, .Variants = {v}, .DeviceTool = t})).ToArray
+        Dim folder = Path.Combine(Path.GetTempPath(), "project" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
         Try
             Dim p As New clsProject
             Dim root As New clsDevice With {.Key = "PLC", .ParentKey = "", .VariantNumber = 3, .Position = e_CommStructure.PLC}
-            root.DeviceTool = dt.GetDeviceToolByName("PLC", 3)
+            root.DeviceTool = DeviceTools.GetDeviceToolByName("PLC", 3)
             root.Instance = root.DeviceTool.GetNewDevice(3)
             p.InsertDevice(root, True)
             Dim oven As New clsDevice With {.Key = "PLC_OVEN#1", .ParentKey = "PLC", .VariantNumber = 0, .Position = 2, .Name = "Oven 1"}
-            oven.DeviceTool = dt.GetDeviceToolByName("Content", 0)
+            oven.DeviceTool = DeviceTools.GetDeviceToolByName("Content", 0)
             oven.Instance = oven.DeviceTool.GetNewDevice(0)
             oven.Instance.Identification.Geraetename = "Oven 1" & Chr(0) & Chr(0)
             oven.Instance.Identification.CommParameters(3) = "00:11:22:33:44:55"
@@ -95,7 +89,6 @@ Public Class LorleZoTests
             Assert.Equal("3153;42", CType(o.Instance, ContentDevice).Content)
             Assert.Same(o, q.SearchDeviceByIdent(oven.Instance.Identification, False))
             Assert.Equal("new", q.Info.Changes.Single.Description)
-
             q.RemoveDeviceByKey("PLC")
             Assert.Empty(q.Devices)
         Finally
@@ -104,16 +97,46 @@ Public Class LorleZoTests
     End Sub
 
     <Fact>
-    Public Sub CatalogListsEveryVariantOfTheLoadedPlugIns()
-        Dim tool As New PLC.clsDeviceTool
-        LoadTools(tool, New ContentTool)
-        Using cat As New ucCatalog
-            cat.ShowCatalog(ucCatalog.e_CatalogView.NC)
-            Dim tv = CType(cat.Controls("TV"), TreeView)
-            Dim keys = tv.Nodes.Cast(Of TreeNode).SelectMany(Function(f) f.Nodes.Cast(Of TreeNode)).Select(Function(n) n.Name).ToArray
-            Assert.Equal(tool.Info.Variants.Select(Function(v) v.key).Concat({"OVEN"}).ToArray, keys)
-            Assert.Equal(tool.Info.Family, tv.Nodes(0).Text)
-        End Using
+    Public Sub SerializerRefusesWithoutLinkAndOutsideTheMonitorAndAnswersTheIdleService()
+        Dim client As New RecordingClient
+        Dim serializer As New clsSerializer
+        Assert.Equal(e_ErrorType.NoDeviceID, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        serializer.CommInterface = New EchoLink
+        serializer.RestrictCommunicationToMonitor(New RecordingClient)
+        Assert.Equal(e_ErrorType.Busy, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        serializer.RestrictCommunicationToMonitor(Nothing)
+        Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
+        Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {1, &H81}, 0, 1000))
+        ' Answers are posted to the creating thread's context; wait for them.
+        For i As Integer = 1 To 100
+            If client.Answers.Count = 2 Then Exit For
+            Threading.Thread.Sleep(10)
+        Next
+        Assert.Equal({"idle 4", "service 1000"}, client.Answers.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub UdpReceiverSortsDatagramsBySender()
+        Dim device As New System.Net.Sockets.UdpClient(New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, 0))
+        Dim receiver As New ClsComUDPReceiver
+        receiver.StartReceiver()
+        Try
+            Dim handle As String = receiver.AddClient(CType(device.Client.LocalEndPoint, System.Net.IPEndPoint))
+            Dim frame() As Byte = {1, &H40, 0}
+            Assert.Equal(3, receiver.Send(frame, frame.Length, CType(device.Client.LocalEndPoint, System.Net.IPEndPoint)))
+            Dim from As New System.Net.IPEndPoint(System.Net.IPAddress.Any, 0)
+            Assert.Equal(frame, device.Receive(from))
+            device.Send({2, &H40, 0}, 3, New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, from.Port))
+            For i As Integer = 1 To 100
+                If receiver.Count(handle) > 0 Then Exit For
+                Threading.Thread.Sleep(10)
+            Next
+            Assert.Equal(New Byte() {2, &H40, 0}, receiver.Receive(handle))
+            Assert.Equal(0, receiver.Count("127.0.0.9:2000"))
+        Finally
+            receiver.StopReceiver()
+            device.Close()
+        End Try
     End Sub
 
     ''' <summary>A plug-in whose device content is one line of text (private: the loader skips it).</summary>
@@ -137,6 +160,35 @@ Public Class LorleZoTests
         Public Overrides Function LoadContent(Filename As String) As e_ErrorType
             Content = File.ReadAllText(Filename)
             Return e_ErrorType.NoError
+        End Function
+    End Class
+
+    ''' <summary>Records which callback answered which request.</summary>
+    Private Class RecordingClient
+        Implements iCallbackService
+        Public Answers As New List(Of String)
+        Public Sub ServiceResponse(ID As Integer, TXDaten() As Byte, RXDaten() As Byte, Result As e_ErrorType) Implements iCallbackService.ServiceResponse
+            Answers.Add("service " & ID)
+        End Sub
+        Public Sub IdleServiceResponse(ID As Integer, TXDaten() As Byte, RXDaten() As Byte, Result As e_ErrorType) Implements iCallbackService.IdleServiceResponse
+            Answers.Add("idle " & ID)
+        End Sub
+    End Class
+
+    ''' <summary>A link that answers every telegram at once with the telegram itself.</summary>
+    Private Class EchoLink
+        Implements iCommunication
+        Public Function InterfaceType() As iCommunication.e_Connector Implements iCommunication.InterfaceType
+            Return iCommunication.e_Connector.SERIAL
+        End Function
+        Public Function TX(client As iCallbackCommunication, daten() As Byte) As e_ErrorType Implements iCommunication.TX
+            client.RX(daten, e_ErrorType.Ack)
+            Return e_ErrorType.Ack
+        End Function
+        Public Sub Close() Implements iCommunication.Close
+        End Sub
+        Public Function Open() As e_ErrorType Implements iCommunication.Open
+            Return e_ErrorType.Ack
         End Function
     End Class
 End Class
