@@ -20,7 +20,13 @@ Partial Class frmFrameTracing
         Me.ChkBxTrace = New System.Windows.Forms.CheckBox()
         Me.BtnClear = New System.Windows.Forms.Button()
         Me.LbTrace = New System.Windows.Forms.ListBox()
+        Me.components = New System.ComponentModel.Container()
+        Me.TmrRegister = New System.Windows.Forms.Timer(Me.components)
         Me.SuspendLayout()
+        '
+        'TmrRegister
+        '
+        Me.TmrRegister.Interval = 1000
         '
         'ChkBxTrace
         '
@@ -67,4 +73,5 @@ Partial Class frmFrameTracing
     Friend WithEvents ChkBxTrace As System.Windows.Forms.CheckBox
     Friend WithEvents BtnClear As System.Windows.Forms.Button
     Friend WithEvents LbTrace As System.Windows.Forms.ListBox
+    Friend WithEvents TmrRegister As System.Windows.Forms.Timer
 End Class

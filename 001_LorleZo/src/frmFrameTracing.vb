@@ -1,8 +1,10 @@
 Imports TalriZo
 
 ''' <summary>
-''' Telegram monitor: registers with CentralTrace for the senders below, switches DoTrace on
-''' while it is open and lists every frame sent (TX) and received (RX) in hex.
+''' Telegram monitor: registers with CentralTrace for the senders below and for each link's
+''' sender (the serializers trace under the serial port, "Offline" or the device's IP address;
+''' devices come and go, so the registration is renewed every second), switches DoTrace on while
+''' it is open and lists every frame sent (TX) and received (RX) in hex.
 ''' </summary>
 Public Class frmFrameTracing
     Implements iTrace
@@ -18,11 +20,35 @@ Public Class frmFrameTracing
     Private Delegate Sub AddLineDelegate(ByVal sLine As String)
 
     Private Sub frmFrameTracing_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        For Each s As String In TraceSenders
-            CentralTrace.addTracerInstance(s, Me)
-        Next
+        RegisterSenders()
         CentralTrace.DoTrace = ChkBxTrace.Checked
+        TmrRegister.Enabled = True
         SetLanguage()
+    End Sub
+
+    Private Sub RegisterSenders()
+        Dim senders As New List(Of String)(TraceSenders)
+        senders.Add("Offline")
+        senders.Add(INI("SerialPort", ""))
+        If Not IsNothing(Monitor) Then
+            If Not IsNothing(Monitor.GetOnlineDevices()) Then
+                For Each id As clsIdentifikation In Monitor.GetOnlineDevices()
+                    If Not IsNothing(id) AndAlso Not IsNothing(id.CommParameters) Then senders.Add(id.CommParameters(0))
+                Next
+            End If
+            If Not IsNothing(Monitor.GetNetworkDevices()) Then
+                For Each s As ClsScanDeviceIdent In Monitor.GetNetworkDevices()
+                    senders.Add(s.IPAddress)
+                Next
+            End If
+        End If
+        For Each s As String In senders
+            If s <> "" Then CentralTrace.addTracerInstance(s, Me)
+        Next
+    End Sub
+
+    Private Sub TmrRegister_Tick(sender As Object, e As EventArgs) Handles TmrRegister.Tick
+        RegisterSenders()
     End Sub
 
     Public Sub TraceFrame(ByVal Sender As String, ByVal bReceive As Boolean, ByVal Daten() As Byte) Implements iTrace.TraceFrame
@@ -52,6 +78,7 @@ Public Class frmFrameTracing
     End Sub
 
     Private Sub frmFrameTracing_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        TmrRegister.Enabled = False
         CentralTrace.DoTrace = False
         If Not IsNothing(myFramework) Then myFramework.frmClosing(Id)
     End Sub
