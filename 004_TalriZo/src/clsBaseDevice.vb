@@ -26,8 +26,9 @@ Public Class clsBaseDevice
 
     Private vIdentification As clsIdentifikation
     Private vTempAnz As New Types.clsTempAnz With {.Unit = Types.e_Temp_Unit.Celsius, .UnitText = "°C"}
-    Private vParameterContent As New List(Of String)
-    Private vStatisticsContent As New List(Of String)
+    ' Nothing until the device window fills them from parameters/statistics read out.
+    Private vParameterContent As List(Of String)
+    Private vStatisticsContent As List(Of String)
     Private vLogData As New clsLogData With {.K1Data = New List(Of Integer), .K1LoggerElements = New Dictionary(Of String, clsK1Logger)}
 
     Public Sub New()
