@@ -1,6 +1,7 @@
 ' Stand-in for Visual Basic PowerPacks' PrintForm (not to be had here): the members the main
-' program sets and calls. Print draws the form (DrawToBitmap) on one page through a
-' PrintDocument, to the printer or, with PrintToPreview, into a print preview window.
+' program sets and calls. Print takes the form as it shows on the screen (Mono's DrawToBitmap
+' paints the form without its controls) and draws it on one page through a PrintDocument, to the
+' printer or, with PrintToPreview, into a print preview window whose print button prints it.
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
@@ -35,7 +36,13 @@ Public Class PrintForm
     Public Sub Print()
         If Form Is Nothing Then Throw New InvalidOperationException("No form to print")
         Dim bmp As New Bitmap(Form.Width, Form.Height)
-        Form.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+        Form.Refresh()
+        Application.DoEvents()
+        ' An MDI child's Location is in its MDI client's coordinates.
+        Dim origin As Point = If(Form.Parent Is Nothing, Form.Location, Form.Parent.PointToScreen(Form.Location))
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.CopyFromScreen(origin, Point.Empty, bmp.Size)
+        End Using
         Dim doc As New PrintDocument
         doc.DocumentName = DocumentName
         doc.PrinterSettings = PrinterSettings
@@ -49,6 +56,17 @@ Public Class PrintForm
         If PrintAction = PrintAction.PrintToPreview Then
             Using dlg As New PrintPreviewDialog
                 dlg.Document = doc
+                ' Mono's preview window has a ToolBar whose print button (Tag 0) does nothing.
+                For Each c As Control In dlg.Controls
+                    If TypeOf c Is ToolBar Then
+                        AddHandler CType(c, ToolBar).ButtonClick, Sub(s As Object, e As ToolBarButtonClickEventArgs)
+                                                                        If TypeOf e.Button.Tag Is Integer AndAlso CInt(e.Button.Tag) = 0 Then
+                                                                            doc.PrintController = New StandardPrintController
+                                                                            doc.Print()
+                                                                        End If
+                                                                    End Sub
+                    End If
+                Next
                 dlg.ShowDialog()
             End Using
         Else
