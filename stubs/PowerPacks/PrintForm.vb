@@ -35,11 +35,14 @@ Public Class PrintForm
 
     Public Sub Print()
         If Form Is Nothing Then Throw New InvalidOperationException("No form to print")
-        Dim bmp As New Bitmap(Form.Width, Form.Height)
+        ' An MDI child's Location is in its MDI client's coordinates; only its part inside the
+        ' client shows.
+        Dim area As New Rectangle(Form.Location, Form.Size)
+        If Form.Parent IsNot Nothing Then area.Intersect(Form.Parent.ClientRectangle)
+        Dim bmp As New Bitmap(area.Width, area.Height)
         Form.Refresh()
         Application.DoEvents()
-        ' An MDI child's Location is in its MDI client's coordinates.
-        Dim origin As Point = If(Form.Parent Is Nothing, Form.Location, Form.Parent.PointToScreen(Form.Location))
+        Dim origin As Point = If(Form.Parent Is Nothing, area.Location, Form.Parent.PointToScreen(area.Location))
         Using g As Graphics = Graphics.FromImage(bmp)
             g.CopyFromScreen(origin, Point.Empty, bmp.Size)
         End Using
