@@ -112,7 +112,8 @@ Public Class LorleZoTests
             If client.Answers.Count = 2 Then Exit For
             Threading.Thread.Sleep(10)
         Next
-        Assert.Equal({"idle 4", "service 1000"}, client.Answers.ToArray)
+        ' xunit's context runs posted answers on worker threads, in no fixed order.
+        Assert.Equal({"idle 4", "service 1000"}, client.Answers.OrderBy(Function(a) a).ToArray)
     End Sub
 
     <Fact>
