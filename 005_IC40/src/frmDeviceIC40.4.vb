@@ -84,7 +84,7 @@ Partial Public Class frmDeviceIC40
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub frmIC40_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmIC40_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The poll timer is stopped first, so no process-value tick runs while the edit lists
         ' are being released.
         TimerProzesswerte.Enabled = False
@@ -119,7 +119,7 @@ Partial Public Class frmDeviceIC40
     End Sub
 
 
-    Private Sub frmIC40_GotFocus(sender As Object, e As EventArgs)
+    Private Sub frmIC40_GotFocus(sender As Object, e As EventArgs) Handles Me.GotFocus
         RaiseEvent frmGotFocus(vId)
     End Sub
 

@@ -142,7 +142,7 @@ Partial Public Class frmDeviceIC40
         End If
     End Sub
 
-    Private Sub frmDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnManPosDeak.Tag = 0
         grpBxManPos.Tag = 0
         ' SetLanguage runs before FrmTextOrg is stored, so the saved title is already
@@ -342,10 +342,10 @@ Partial Public Class frmDeviceIC40
         ProcessValues_Resize(sender, e)
     End Sub
 
-    Private Sub frmDeviceIC40_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmDeviceIC40_LocationChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LocationChanged
     End Sub
 
-    Private Sub frmDeviceIC40_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub frmDeviceIC40_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Runs on each repaint, so the panel is hidden and the title rebuilt whenever the form
         ' is drawn.
         PanelOnline.Visible = False
@@ -366,7 +366,7 @@ Partial Public Class frmDeviceIC40
         NewPanelHeight = CInt(TCStat.Height / 4 - PanelOffset)
     End Function
 
-    Private Sub frmIC40_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmIC40_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim resizeOffset As Integer
         resizeOffset = Width() - TabMain.Width
         TabMain.Width = Width() - resizeOffset

@@ -514,17 +514,34 @@ Partial Public Class frmDeviceIC40
 #End Region
 
     ''' <summary>
-    ''' The ANSI entry point is used, so keys and values outside the system code page are not read
-    ''' correctly.
+    ''' Managed reader for configparas.ini with the answers of the Windows call: the value of key
+    ''' lpSchlüsselName in section [lpApplicationName] (names without regard to case, blanks
+    ''' trimmed, lines starting with ";" skipped) or lpDefault, cut to nSize - 1 characters, into
+    ''' lpReturnedString; returns the number of characters written.
     ''' </summary>
-    Private Declare Function GetPrivateProfileString _
-           Lib "kernel32" Alias "GetPrivateProfileStringA" _
-           (ByVal lpApplicationName As String,
+    Private Function GetPrivateProfileString(ByVal lpApplicationName As String,
             ByVal lpSchlüsselName As String,
             ByVal lpDefault As String,
-            ByVal lpReturnedString As String,
+            ByRef lpReturnedString As String,
             ByVal nSize As Integer,
             ByVal lpFileName As String) As Int32
+        Dim value As String = lpDefault
+        Dim inSection As Boolean = False
+        For Each line As String In File.ReadAllLines(lpFileName, System.Text.Encoding.Default)
+            Dim l As String = line.Trim()
+            If l.StartsWith("[") AndAlso l.EndsWith("]") Then
+                inSection = String.Equals(l.Substring(1, l.Length - 2).Trim(), lpApplicationName, StringComparison.OrdinalIgnoreCase)
+            ElseIf inSection AndAlso Not l.StartsWith(";") AndAlso l.Contains("=") Then
+                If String.Equals(l.Substring(0, l.IndexOf("=")).Trim(), lpSchlüsselName, StringComparison.OrdinalIgnoreCase) Then
+                    value = l.Substring(l.IndexOf("=") + 1).Trim()
+                    Exit For
+                End If
+            End If
+        Next
+        If value.Length > nSize - 1 Then value = value.Substring(0, nSize - 1)
+        lpReturnedString = value
+        Return value.Length
+    End Function
 
 
 End Class

@@ -64,12 +64,6 @@ Partial Public Class frmDeviceIC40
 #Region "Declarations HighLevelAPI"
     ' Declarations für HighLevelAPI
     ' --- Deklarationen für configparas.ini
-    Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, _
-    ByVal lpSchlüsselName As String, _
-    ByVal lpDefault As String, _
-    ByVal lpReturnedString As String, _
-    ByVal nSize As Integer, _
-    ByVal lpFileName As String) As Integer
 #End Region
 #End Region
 
