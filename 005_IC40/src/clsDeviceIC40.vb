@@ -10,13 +10,13 @@ Public Class clsDeviceIC40
     ''' AnzParas and AnzHWParas fix the list sizes in LoadContent, so longer file sections are
     ''' cut off.
     ''' </summary>
-    Public Const AnzParas As Integer = 45
+    Public Const AnzParas As Integer = 42
     Public Const AnzUserStat As Integer = 1
     Public Const AnzStat As Integer = 1
     Public Const AnzHistory As Integer = 2
     Public Const AnzPowermodulStat As Integer = 20
     Public Const AnzKundenName As Integer = 10
-    Public Const AnzHWParas As Integer = 8
+    Public Const AnzHWParas As Integer = 10
 
     Public K1Data As clsK1Data
     ''' <summary>
@@ -204,18 +204,20 @@ Public Class clsDeviceIC40
         4479, 4480, 4481, 4482, 4483, 4484, 4485, 4486, 4487, 4488, 4489, 4490, 4514, 4515, 4516}
 
     ''' <summary>
-    ''' Mode 1 fills aList with the IC40 parameter info numbers (16 bit, gain 1); a list that
-    ''' already holds them keeps its data.
+    ''' Mode 1 gives aList the IC40 parameter info numbers (16 bit, gain 1); project data loaded
+    ''' from a device file into the old list is kept by info number.
     ''' </summary>
     Public Sub setInfoNrDataInit(ByVal Mode As Integer, ByRef aList As clsListInfonumbers)
         If Mode <> 1 Then Exit Sub
-        If aList.getanz = IC40ParaInfoNumbers.Length AndAlso aList.ViewItemInfonumber(0).InfoNumber = IC40ParaInfoNumbers(0) Then Exit Sub
-        Dim loaded As Boolean = aList.ProjectdataLoaded
+        Dim old As clsListInfonumbers = aList
         Init_ListInfonumbers(aList, IC40ParaInfoNumbers.Length, Listtag.Paras)
         For i As Integer = 0 To IC40ParaInfoNumbers.Length - 1
             aList.InitViewItem(i, IC40ParaInfoNumbers(i), 2, 1.0, 0.0, 0.0, 65535.0, 4, 0)
+            If Not IsNothing(old) AndAlso old.GetIndex(IC40ParaInfoNumbers(i)) >= 0 Then
+                aList.ViewItemInfonumber(i).ProjectData = old.ViewItemInfonumber(old.GetIndex(IC40ParaInfoNumbers(i))).ProjectData
+            End If
         Next
-        aList.ProjectdataLoaded = loaded
+        If Not IsNothing(old) Then aList.ProjectdataLoaded = old.ProjectdataLoaded
     End Sub
 
     ''' <summary>

@@ -508,20 +508,41 @@ Partial Public Class frmDeviceIC40
         End If
     End Sub
 
+    ''' <summary>
+    ''' Runs checkValue over every parameter box; valid when each one keeps Tag 0.
+    ''' </summary>
     Private Function validate_Paras() As Boolean
-        Dim Index As Integer = 0
+        Dim boxes() As Control = {txtBx_t1, txtBx_t2, txtBx_t3, txtBx_t4, txtBx_t5, txtBx_t6,
+            txtBxCurve1_4mA, txtBxCurve1_8mA, txtBxCurve1_12mA, txtBxCurve1_16mA, txtBxCurve1_20mA,
+            txtBxCurve2_4mA, txtBxCurve2_8mA, txtBxCurve2_12mA, txtBxCurve2_16mA, txtBxCurve2_20mA,
+            txtBxHigh, txtBxMid, txtBxLow, txtBxIORO1Max, txtBxIORO1Min, txtBxIORO2Max, txtBxIORO2Min,
+            txtBxLimitDirection, txtBxLimitFullCycle, txtBxLimitRelay, txtBxOpen, txtBxClose, txtBxIOFilter, txtBxIOHysterese}
         Dim Validate As Boolean = True
-        Index = TCParameter.TabPages.IndexOf(TbPgLimits)
-
-        Return True
+        For Each box As Control In boxes
+            checkValue(box, EventArgs.Empty)
+            If box.Tag <> 0 Then Validate = False
+        Next
+        Return Validate
     End Function
 
+    ''' <summary>Factory settings: open/close behaviour, linear curves, no delays.</summary>
     Private Sub set_default_Paras()
-        Set_Default_Disabled_Paras()
-    End Sub
-
-    Private Sub Set_Default_Disabled_Paras()
-
+        SetIndex(cbBxOpBehave, 1)
+        txtBxHigh.Text = "100 %" : txtBxMid.Text = "50 %" : txtBxLow.Text = "0 %"
+        For Each box As TextBox In New TextBox() {txtBx_t1, txtBx_t2, txtBx_t3, txtBx_t4, txtBx_t5, txtBx_t6}
+            box.Text = "0 s"
+        Next
+        txtBxOpen.Text = "25 s" : txtBxClose.Text = "25 s"
+        txtBxCurve1_4mA.Text = "0 %" : txtBxCurve1_20mA.Text = "100 %"
+        txtBxCurve2_4mA.Text = "100 %" : txtBxCurve2_20mA.Text = "0 %"
+        btnCurve1_Click(Me, EventArgs.Empty)
+        btnCurve2_Click(Me, EventArgs.Empty)
+        SetIndex(cbBxIORO1SwitchingPoint, 0) : SetIndex(cbBxIORO1Comp, 0)
+        SetIndex(cbBxIORO2SwitchingPoint, 1) : SetIndex(cbBxIORO2Comp, 0)
+        txtBxIORO1Max.Text = "100 %" : txtBxIORO1Min.Text = "0 %"
+        txtBxIORO2Max.Text = "100 %" : txtBxIORO2Min.Text = "0 %"
+        txtBxIOFilter.Text = "1 s" : txtBxIOHysterese.Text = (0.1).ToString & " mA"
+        txtBxLimitRelay.Text = "100000" : txtBxLimitDirection.Text = "100000" : txtBxLimitFullCycle.Text = "100000"
     End Sub
 
     Private Function check_Paras() As Boolean
