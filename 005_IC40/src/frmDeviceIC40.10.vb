@@ -123,6 +123,7 @@ Partial Public Class frmDeviceIC40
         Else
             btnCommissioning.Text = msg("0verlassen")
         End If
+        viewParasStartUp()
     End Sub
 
     ''' <summary>
@@ -134,6 +135,10 @@ Partial Public Class frmDeviceIC40
         Dim bSets As Boolean = TabMain.SelectedTab Is TbPgParameters And TCParameter.SelectedTab Is TbPgLimits And cbBxParaSet.Items.Count > 0
         cbBxParaSet.Visible = bSets
         lblParaSet.Visible = bSets
+        Dim bNot As Boolean = TCParameter.SelectedTab IsNot TbPgExtras
+        GrpBxParasDev.Visible = bNot
+        GrpBxParaTool.Visible = bNot
+        GrpBxParasFile.Visible = bNot
     End Sub
 
     ''' <summary>
@@ -818,19 +823,16 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     Private Sub TCParameter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TCParameter.SelectedIndexChanged
-        ' The first five tabs trigger one automatic parameter read. aDataRead(0) is set even when
-        ' the read did not start, so it is not retried automatically.
-        If TCParameter.SelectedIndex < 5 Then
+        ' Online, the first five tabs trigger one automatic parameter read. aDataRead(0) is set
+        ' even when the read did not start, so it is not retried automatically.
+        If TCParameter.SelectedIndex < 5 And myDevice.Identification.BeOnline Then
             If Not aDataRead(0) Then
                 BtnParasRead_Click(Me, e)
                 aDataRead(0) = True
             End If
         End If
         ' The device, tool and file group boxes are hidden only on the Extras tab.
-        Dim bNot As Boolean = (TCParameter.SelectedTab.Name <> TbPgExtras.Name)
-        GrpBxParasDev.Visible = bNot
-        GrpBxParaTool.Visible = bNot
-        GrpBxParasFile.Visible = bNot
+        viewParasStartUp()
     End Sub
 
     Private Sub TCStat_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TCStat.SelectedIndexChanged
