@@ -175,6 +175,11 @@ Public Class clsDeviceIC40
     ''' 4 bytes low first, day, month, year - 2000, hour, minute, second, 0, CRC8 over bytes 0-10).
     ''' </summary>
     Public Const ID_K9_WarnResetDate As Integer = 35
+    ' Read IDs of the IC40 lists of extreme values and time counters.
+    Public Const ID_K5_MaxValue As Integer = 12
+    Public Const ID_K5_TimeCnt As Integer = 13
+    Public Const ID_K5_UserMaxValue As Integer = 14
+    Public Const ID_K5_UserTimeCnt As Integer = 15
     Public K9WarnResetDate(35) As Byte
     Public WarnResetDate_ready As Boolean = False
 
@@ -640,6 +645,18 @@ Public Class clsDeviceIC40
         K1Data = New clsK1Data
         ' Entry 0 tells the window whether a K1 answer came (1) since it asked.
         LogData.K1Data.Add(0)
+        ' Extreme temperatures (raw words, shown through clc_temp) and operating hours (low,
+        ' high word), device-wide and since the user's reset, as the window's text lists name them.
+        Init_ListInfonumbers(K5MaxValue, 2)
+        Init_ListInfonumbers(K5UserMaxValue, 2)
+        Init_ListInfonumbers(K5TimeCnt, 2)
+        Init_ListInfonumbers(K5UserTimeCnt, 2)
+        For i As Integer = 0 To 1
+            K5MaxValue.InitViewItem(i, CUShort(4390 + i), 2, 1.0, 0.0, 0.0, 65535.0, 5, 0)
+            K5UserMaxValue.InitViewItem(i, CUShort(4393 + i), 2, 1.0, 0.0, 0.0, 65535.0, 5, 0)
+            K5TimeCnt.InitViewItem(i, CUShort(3458 + i), 2, 1.0, 0.0, 0.0, 65535.0, 5, 0)
+            K5UserTimeCnt.InitViewItem(i, CUShort(3758 + i), 2, 1.0, 0.0, 0.0, 65535.0, 5, 0)
+        Next
         K5Identdata = New clsListInfonumbers
         Init_ListInfonumbers(K5Identdata, 9, Listtag.Idendata)
         K5Identdata.InitViewItem(0, 4009, 2, 1.0, 0.0, 0.0, 65535.0, 4, 0)
@@ -1005,6 +1022,9 @@ Public Class clsDeviceIC40
     Public Function StartReadCompleteUserStat() As Boolean
         Dim ret As Boolean = False
 
+        StartReadInfoNrList(K5UserMaxValue, ID_K5_UserMaxValue, "")
+        StartReadInfoNrList(K5UserTimeCnt, ID_K5_UserTimeCnt, "")
+
         StateUserStatRW = eStatePara.None
         If CustomCounter_stream_ready Then
             For i As Integer = 0 To K5UserStat.getanz - 1
@@ -1039,6 +1059,9 @@ Public Class clsDeviceIC40
     ''' </summary>
     Public Function StartReadCompleteRalravioStat() As Boolean
         Dim ret As Boolean = False
+
+        StartReadInfoNrList(K5MaxValue, ID_K5_MaxValue, "")
+        StartReadInfoNrList(K5TimeCnt, ID_K5_TimeCnt, "")
 
         If Counter_stream_ready Then
             For i As Integer = 0 To K5Stat.getanz - 1
@@ -1134,6 +1157,9 @@ Public Class clsDeviceIC40
     ''' </summary>
     Public Function StartStreamCounter(ByVal StreamID As UInt16) As Boolean
         Dim ret As Boolean
+
+        ' IC40: &H10 releases both counter lists, the device's (12) and the user's (13).
+        If StreamID = &H10 Then Return StartStreamCounter(12) And StartStreamCounter(13)
 
         ret = CBool(myDataInterface.ReadK9_1(Me, StreamID, 0, 4, 100))
 
@@ -1812,6 +1838,15 @@ Public Class clsDeviceIC40
             Case ID_K5_History
                 SetInfoNumberToList(K5History, C)
 
+            Case ID_K5_MaxValue
+                SetInfoNumberToList(K5MaxValue, C)
+            Case ID_K5_TimeCnt
+                SetInfoNumberToList(K5TimeCnt, C)
+            Case ID_K5_UserMaxValue
+                SetInfoNumberToList(K5UserMaxValue, C)
+            Case ID_K5_UserTimeCnt
+                SetInfoNumberToList(K5UserTimeCnt, C)
+
             Case ID_K5_PowerModulStat
                 SetInfoNumberToList(K5PowerModulStat, C)
 
@@ -2129,6 +2164,11 @@ Public Class clsDeviceIC40
                 Return Counter_stream_ready
             Case 13
                 Return CustomCounter_stream_ready
+            ' The IC40 window asks for the pair its counter release (&H10) streams: 17 device, 18 user.
+            Case 17
+                Return Counter_stream_ready
+            Case 18
+                Return CustomCounter_stream_ready
             Case Else
                 Return False
         End Select
@@ -2253,6 +2293,14 @@ Public Class clsDeviceIC40
                     StateStatCompleteRalravioStat = eStateStat.ReadingCounter
                 End If
             End If
+        End If
+
+        If ID = ID_K9_WarnResetDate Then
+            ' Warn-reset dates: the packet goes to its offset; the last byte read makes them ready.
+            For i As Integer = 0 To Data.Length - 1
+                If offset + i <= K9WarnResetDate.Length - 1 Then K9WarnResetDate(offset + i) = Data(i)
+            Next
+            If offset + Data.Length >= K9WarnResetDate.Length Then WarnResetDate_ready = True
         End If
 
         If ID = 13 Then

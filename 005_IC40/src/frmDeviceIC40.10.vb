@@ -1847,6 +1847,20 @@ Partial Public Class frmDeviceIC40
 
 
 
+        If Me.DataRW(RWWarnReset) = True Then
+            ' Warn-reset dates (stream 35) read: shown once complete.
+            If Me.myDevice.WarnResetDate_ready Then
+                Me.DataRW(RWWarnReset) = False
+                ShowWarnResetDates()
+            End If
+        End If
+
+        If Me.DataRW(BlockArrangeEdit) = True Then
+            ' Set by the maintenance timer: the statistics edits are laid out again.
+            Me.DataRW(BlockArrangeEdit) = False
+            TbPgStat_ges_Resize(Me, EventArgs.Empty)
+        End If
+
         ' Buttons are refreshed every tick, after all flags for this tick have been updated.
         Me.Disable_enable_buttons()
         ' Every branch above may have switched the timer off, but this loop decides the final
