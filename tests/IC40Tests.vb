@@ -74,4 +74,18 @@ Public Class IC40Tests
         Assert.Equal(141.0, loaded.K5Paras.GetValue(4516))
     End Sub
 
+    <Fact>
+    Public Sub K1AnswerIsDecodedAndAcknowledged()
+        Dim dev As New clsDeviceIC40
+        dev.DataExchangeResult(Types.e_ErrorType.OK, New Byte() {0, 2, &H51, 4, 2, &HED, 7, &H21, 1, 0, 120, &HFF, &H38, 19, 136, 0, 25, 0})
+        Assert.Equal(1, dev.LogData.K1Data(0))
+        Assert.Equal(CByte(&HED), dev.K1Data.WCodeShort)
+        Assert.Equal(12.0, dev.K1Data.analogEingang / 10)
+        Assert.Equal(CShort(-200), dev.K1Data.xIST)
+        Assert.Equal(CShort(5000), dev.K1Data.xSOLL)
+        Assert.Equal(25.0, dev.K1Data.Temperature)
+        dev.DataExchangeResult(Types.e_ErrorType.OK, New Byte() {0, 2})
+        Assert.False(dev.K1Data.DataValid)
+    End Sub
+
 End Class

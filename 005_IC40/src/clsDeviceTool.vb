@@ -3,7 +3,6 @@ Imports TalriZo
 
 Public Class clsDeviceTool
     Inherits clsBaseDeviceTool
-    Implements iCallbackDataInterface
 
     ''' <summary>
     ''' Filled in completely by the constructor and returned unchanged by Info.
@@ -95,82 +94,6 @@ Public Class clsDeviceTool
         Return tmpDevice
     End Function
 
-
-    Public Sub ConfirmModeResult(ByVal Result As Types.e_ErrorType, ByVal Data As Byte) Implements iCallbackDataInterface.ConfirmModeResult
-
-    End Sub
-
-    Public Sub DataExchangeResult(ByVal Result As Types.e_ErrorType, ByVal Data() As Byte) Implements iCallbackDataInterface.DataExchangeResult
-
-    End Sub
-
-    Public Sub DirectReadResult(ByVal Result As Types.e_ErrorType, ByVal Data() As Byte) Implements iCallbackDataInterface.DirectReadResult
-
-    End Sub
-
-    Public Sub DirectRead_ID_Result(ByVal Result As Types.e_ErrorType, ByVal ID As UInt16, ByRef Data() As Types.clsDirectDataContent) Implements iCallbackDataInterface.DirectRead_ID_Result
-
-    End Sub
-
-    Public Sub DirectWriteResult(ByVal Result As Types.e_ErrorType) Implements iCallbackDataInterface.DirectWriteResult
-
-    End Sub
-
-    Public Sub DirectWrite_ID_Result(ByVal Result As Types.e_ErrorType, ByVal ID As UInt16, ByRef Data() As Types.clsDirectDataContent) Implements iCallbackDataInterface.DirectWrite_ID_Result
-
-    End Sub
-
-    Public Sub GetModeResult(ByVal Result As Types.e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte) Implements iCallbackDataInterface.GetModeResult
-
-    End Sub
-
-    Public Sub ReadInfoNumbersResult(ByVal Result As Types.e_ErrorType, ByRef Contents() As Types.clsInfoNumberContent) Implements iCallbackDataInterface.ReadInfoNumbersResult
-
-    End Sub
-
-    Public Sub ReadInfoNumbers_ID_Result(ByVal Result As Types.e_ErrorType, ByVal ID As UInt16, ByRef Contents() As Types.clsInfoNumberContent) Implements iCallbackDataInterface.ReadInfoNumbers_ID_Result
-
-    End Sub
-
-    Public Sub RequestModeResult(ByVal Result As Types.e_ErrorType, ByVal ShortAck As Boolean, ByVal RandomValue As UInt16) Implements iCallbackDataInterface.RequestModeResult
-
-    End Sub
-
-    Public Sub ServiceRequestResult(ByVal Result As Types.e_ErrorType, ByVal Data1 As Byte, ByVal Data2 As Byte) Implements iCallbackDataInterface.ServiceRequestResult
-
-    End Sub
-
-    Public Sub ServiceRequestResponseResult(ByVal Result As Types.e_ErrorType, ByVal TelType As Byte, ByVal Cmd As UInt16, ByVal Para1 As Byte, ByVal Para2 As Byte, ByVal Data1 As Byte, ByVal Data2 As Byte, ByVal Data3 As Byte) Implements iCallbackDataInterface.ServiceRequestResponseResult
-
-    End Sub
-
-    Public Sub ReadK9_1_ResponseResult(ByVal Result As Types.e_ErrorType, ByVal ID As UInt16, ByVal offset As UInt16, ByVal Data() As Byte) Implements iCallbackDataInterface.ReadK9_1_ResponseResult
-
-    End Sub
-
-    Public Sub SetProgrammingModeResult(ByVal Result As Types.e_ErrorType, ByVal Data As Byte) Implements iCallbackDataInterface.SetProgrammingModeResult
-
-    End Sub
-
-    Public Sub WriteInfoNumbersResult(ByVal Result As Types.e_ErrorType, ByRef Contents() As Types.clsInfoNumberContent) Implements iCallbackDataInterface.WriteInfoNumbersResult
-
-    End Sub
-
-    Public Sub WriteInfoNumbers_ID_Result(ByVal Result As Types.e_ErrorType, ByVal ID As UInt16, ByRef Contents() As Types.clsInfoNumberContent) Implements iCallbackDataInterface.WriteInfoNumbers_ID_Result
-
-    End Sub
-    Public Sub RX(ByVal Result As Types.e_ErrorType, ByVal Data() As Byte) Implements iCallbackDataInterface.RX
-
-    End Sub
-
-    Public Sub IdentResult(ByVal Result As Types.e_ErrorType, ByVal IdentData As TalriZo.clsIdentifikation) Implements iCallbackDataInterface.IdentResult
-
-    End Sub
-
-    Public Sub GetIdleServiceResult(ByVal Result As Types.e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte) Implements iCallbackDataInterface.GetIdleServiceResult
-
-    End Sub
-
     ''' <summary>
     ''' Recognises a connected device by its firmware string alone. A missing string or one without
     ''' "040" returns Nothing, and variantInfo is then left as the caller passed it. On a match the
@@ -192,19 +115,4 @@ Public Class clsDeviceTool
         Return tmpDevice
     End Function
 
-    Public Sub ReadK9_1_FSOE_Result(ByVal Result As TalriZo.Types.e_ErrorType, ByVal ID As UShort, ByVal offset As UShort, ByVal Data() As Byte) Implements TalriZo.iCallbackDataInterface.ReadK9_1_FSOE_Result
-
-    End Sub
-
-    Public Sub ReadK9_0_FSOE_Result(ByVal Result As TalriZo.Types.e_ErrorType, ByVal ID As UShort, ByVal Len As UShort, ByVal nn As Byte, ByVal access As Byte) Implements TalriZo.iCallbackDataInterface.ReadK9_0_FSOE_Result
-
-    End Sub
-
-    Public Sub ReadK10_0_FSOE_Result(ByVal Result As TalriZo.Types.e_ErrorType, ByVal ID As UShort, ByVal Len As UShort, ByVal nn As Byte, ByVal access As Byte) Implements TalriZo.iCallbackDataInterface.ReadK10_0_FSOE_Result
-
-    End Sub
-
-    Public Sub WriteK10_1_FSOE_Result(ByVal Result As TalriZo.Types.e_ErrorType, ByVal ID As UShort, ByVal offset As UShort, ByVal Anz As Byte) Implements TalriZo.iCallbackDataInterface.WriteK10_1_FSOE_Result
-
-    End Sub
 End Class
