@@ -28,8 +28,6 @@ Public Class clsDeviceIC40
     Public UserCounterEdit As clsListEditVisuItems
     Public RalravioStatEdit As clsListEditVisuItems
     Public RalravioCounterEdit As clsListEditVisuItems
-    Public PowerModulCounterEdit As clsListEditVisuItems
-    Public ProcessEdit As clsListEditVisuItems
 
     Public K5Paras As clsListInfonumbers
     Public K5UserStat As clsListInfonumbers
@@ -796,71 +794,8 @@ Public Class clsDeviceIC40
 
     End Function
 
-    Public Function StartReadKdName() As Boolean
-        Dim ret As Boolean
-
-        ret = StartReadInfoNrList(K5KundenName, ID_K5_KundenName, "")
-
-        If ret Then
-            StateKdNameRW = eStatePara.Reading
-
-        Else
-            StateKdNameRW = eStatePara.Abort
-            MessageStateKdNameRW = "Error in StartReadKdName"
-
-        End If
-
-        Return ret
-
-    End Function
 
 
-    ''' <summary>
-    ''' Packs the name two characters per item, first character in the high byte: "AB" gives 65
-    ''' * 256 + 66 = 16706. Shorter names are padded with spaces, and characters beyond two per
-    ''' item are not sent. The write itself starts only later, after the identity check, the
-    ''' access check and the switch to programming mode.
-    ''' </summary>
-    Public Function StartWriteKdName(ByRef aName As String) As Boolean
-        Dim ret As Boolean
-        Dim s As String = aName
-        Dim data As UInt16
-
-        If aName.Length < (2 * K5KundenName.ViewItemInfonumber.Length) Then
-            For i As Integer = aName.Length To (2 * K5KundenName.ViewItemInfonumber.Length) - 1
-                s &= " "
-
-            Next
-
-        End If
-
-        For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
-            data = AscW(s(2 * i))
-            data *= 256
-            data += AscW(s(2 * i + 1))
-            K5KundenName.ViewItemInfonumber(i).Writedata = data
-
-        Next
-        'notwendig um unlock passwort zu erhalten
-        'setzen von K1 oder K5_Ident
-        'beim Empfangsresult eine Frage Typ K2 senden, Ack von Device verblibt
-        'und senden von K1 oder K5_Ident inclusive Passw. MSB zerst anschl. LSB
-        Need_ProgMode_ON = True
-        ' Writes need access level 10 and programming mode on. GetModeResult and
-        ' SetProgrammingModeResult act on these two fields.
-        Need_Accesslevel = 10
-        ret = StartReadInfoNrList(K5Identdata, ID_K5_Identdata, "")
-
-        If ret Then
-            StateKdNameRW = eStatePara.Writing
-
-        Else
-            StateKdNameRW = eStatePara.Abort
-            MessageStateKdNameRW = "Error reading Ident-data"
-
-        End If
-
-    End Function
 
     ''' <summary>
     ''' Decodes the name from Userdata, high byte first. Bytes &amp;H15..&amp;H7F become
@@ -1250,13 +1185,6 @@ Public Class clsDeviceIC40
     End Function
 
 
-    Public Function StartReadPowermodulStat() As Boolean
-        Dim ret As Boolean
-
-        ret = StartReadInfoNrList(K5PowerModulStat, ID_K5_PowerModulStat, "Error in StartReadK5PowerModulStat")
-
-        Return ret
-    End Function
     ''' <summary>
     ''' An empty list is never ready. For writes, every item must be valid. For reads, a valid
     ''' last item also counts as ready, even if earlier items are not.
@@ -2513,20 +2441,6 @@ Public Class clsDeviceIC40
 
         End Sub
 
-        Public Sub SetLabel(ByVal iInfoNr As UInt16, ByVal aText As String)
-            Dim ndx As Integer
-
-            For ndx = 0 To GetAnz() - 2
-                If EditVisuItems(ndx).Infonumber = iInfoNr Then
-                    EditVisuItems(ndx).Label.Text = aText
-                    Exit For
-
-                End If
-
-            Next
-
-
-        End Sub
 
 
         ''' <summary>
@@ -2549,63 +2463,8 @@ Public Class clsDeviceIC40
 
         End Sub
 
-        ''' <summary>
-        ''' ndx must be below GetAnz() - 1, because the trailing slot is empty. Only the upper
-        ''' bound is checked.
-        ''' </summary>
-        Public Sub VisibleItem(ByVal ndx As Integer, ByVal bVisible As Boolean)
 
 
-            If ndx <= EditVisuItems.Count - 1 Then
-
-                EditVisuItems(ndx).Edit.Visible = bVisible
-                EditVisuItems(ndx).Label.Visible = bVisible
-
-
-            End If
-
-        End Sub
-
-        ''' <summary>
-        ''' Returns -1 when the info number is not present.
-        ''' </summary>
-        Public Function GetItemNdx(ByVal iInfoNr As UInt16) As Integer
-            Dim ndx As Integer
-            Dim retNdx As Integer = -1
-
-            For ndx = 0 To GetAnz() - 2
-                If EditVisuItems(ndx).Infonumber = iInfoNr Then
-                    retNdx = ndx
-                    Exit For
-
-                End If
-
-            Next
-
-            Return retNdx
-
-
-        End Function
-
-        Public Function GetIndexText(ByVal ndx As Integer) As String
-
-
-
-            If ndx <= EditVisuItems.Count - 1 Then
-                If Not IsNothing(EditVisuItems(ndx)) Then
-
-                    Return EditVisuItems(ndx).Label.Text
-                Else
-                    Return "unknown!"
-
-                End If
-
-            Else
-
-                Return "unknown!"
-
-            End If
-        End Function
         Public Sub SetIndexText(ByVal ndx As Integer, ByVal Text As String)
 
 
@@ -2917,67 +2776,6 @@ Public Class clsDeviceIC40
 
 
         End Sub
-        ''' <summary>
-        ''' Changes only the item's settings. Unlike InitViewItem, Userdata is not recomputed
-        ''' with the new Gain and Offset.
-        ''' </summary>
-        Public Sub InitVisuParas(ByVal aInfoNr As UInt16,
-                                                        ByVal aDataType As Byte,
-                                                        ByVal aGain As Double,
-                                                        ByVal aOffset As Double,
-                                                        ByVal aMinlimit As Double,
-                                                        ByVal aMaxlimit As Double,
-                                                        ByVal aVisuPara1 As UInt16,
-                                                        ByVal aVisuPara2 As UInt16)
-            Dim ndx As UInteger
-
-            For ndx = 0 To CType(ViewItemInfonumber.Length - 1, UInteger)
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    ViewItemInfonumber(ndx).DataType = aDataType
-                    ViewItemInfonumber(ndx).Gain = aGain
-                    ViewItemInfonumber(ndx).Offset = aOffset
-                    ViewItemInfonumber(ndx).Minlimit = aMinlimit
-                    ViewItemInfonumber(ndx).Maxlimit = aMaxlimit
-                    ViewItemInfonumber(ndx).VisuPara1 = aVisuPara1
-                    ViewItemInfonumber(ndx).VisuPara2 = aVisuPara2
-
-
-                    Exit For
-                End If
-            Next
-
-        End Sub
-        ''' <summary>
-        ''' Integer part, then VisuPara2 decimals after a comma, both truncated: 12.75 with
-        ''' VisuPara2 1 gives "12,7". Returns "--" when the number is not in the list.
-        ''' </summary>
-        Public Function ShowAsStr(ByVal aInfoNr As UInt16) As String
-            Dim result As String = "--"
-            Dim NVal, temp As Double
-            Dim ndx As Integer
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-
-                    NVal = ViewItemInfonumber(ndx).Userdata
-
-                    temp = Math.Truncate(NVal)
-                    result = temp.ToString
-                    If ViewItemInfonumber(ndx).VisuPara2 > 0 Then
-
-                        NVal = (NVal - Math.Truncate(NVal)) * Math.Pow(10, ViewItemInfonumber(ndx).VisuPara2)
-                        temp = Math.Truncate(NVal)
-                        result &= "," & (temp).ToString
-
-
-                    End If
-                    Exit For
-                End If
-            Next
-
-            Return result
-
-        End Function
         Public Function getanz() As Integer
             Dim anz As Integer = ViewItemInfonumber.Length
 
@@ -3007,37 +2805,6 @@ Public Class clsDeviceIC40
             Return ValuableData
 
         End Function
-        Public Function getLimitString(ByVal aInfoNr As UInt16) As String
-            Dim ndx As Integer
-            Dim result As String = "--"
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    result = ViewItemInfonumber(ndx).Minlimit.ToString & "..." & _
-                                                                 ViewItemInfonumber(ndx).Maxlimit.ToString
-                    Exit For
-
-                End If
-
-            Next
-
-            Return result
-
-        End Function
-        Public Sub SetLimits(ByVal aInfoNr As UInt16,
-                                              ByVal dMinLimit As Double,
-                                              ByVal dMaxLimit As Double)
-            Dim ndx As Integer
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    ViewItemInfonumber(ndx).Minlimit = dMinLimit
-                    ViewItemInfonumber(ndx).Maxlimit = dMaxLimit
-                    Exit For
-                End If
-            Next
-
-        End Sub
 
     End Class
 
