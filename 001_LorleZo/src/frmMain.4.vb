@@ -74,7 +74,8 @@ Partial Public Class frmMain
             End If
         End If
 
-        INI("Language", "") = Trans.CurrentLanguageMain().ToString()
+        ' Stored as the code GeteLanguage reads back (the enum's own name for a value is not one).
+        INI("Language", "") = {"de", "en", "fr", "it", "es", "pt", "gr", "tr"}.FirstOrDefault(Function(c) GeteLanguage(c) = Trans.CurrentLanguageMain())
         myIni = Nothing
         ' The file is written only after every key above has been set.
         modCommon.INI.Write_Ini()
@@ -347,7 +348,7 @@ Partial Public Class frmMain
             ' setting. For Serial it is also needed when the configured port differs from the
             ' monitor's port.
             bRestartMonitor = (INI("ComInterface", "") = "Ethernet") And (Monitor.InterfaceType() <> iCommunication.e_Connector.ETHERNET)
-            If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Serial") And (Monitor.InterfaceType <> iCommunication.e_Connector.COM)
+            If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Serial") And (Monitor.InterfaceType <> iCommunication.e_Connector.SERIAL)
             If bRestartMonitor = False Then bRestartMonitor = (INI("ComInterface", "") = "Offline") And (Monitor.InterfaceType <> iCommunication.e_Connector.OFFLINE)
 
             If bRestartMonitor = False Then
