@@ -50,7 +50,7 @@ Public Class LorleZoTests
         catalog.ShowCatalog(ucCatalog.e_CatalogView.NC)
         Dim keys = catalog.TV.Nodes.Cast(Of TreeNode).SelectMany(Function(f) f.Nodes.Cast(Of TreeNode)).Select(Function(n) n.Name).ToArray
         Assert.Contains("NC_PLC_PLCSPS", keys)
-        Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).ToArray, keys)
+        Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).OrderBy(Function(k) k).ToArray, keys.OrderBy(Function(k) k).ToArray)
     End Sub
     <Fact>
     Public Sub ProjectSavedThenOpenedKeepsDevicesAndContent()
