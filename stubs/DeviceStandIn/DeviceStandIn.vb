@@ -233,14 +233,22 @@ Module Program
         Return data
     End Function
 
-    ' FCU500, IC40: layouts are being defined by their device classes; 48 zero bytes until then.
+    ' FCU500: its layout is being defined by its device class; 48 zero bytes until then.
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(47) As Byte
         Return data
     End Function
 
+    ''' <summary>
+    ''' IC40: 17 bytes as clsDeviceIC40.DataExchangeResult decodes them (its bytes 1..17): device
+    ''' status 1, no codes, inputs or outputs set, analog input 4.0 mA, positions 0 %, 25 °C,
+    ''' StatusCom 0.
+    ''' </summary>
     Private Function K1ReplyIC40(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
-        Dim data(47) As Byte
+        Dim data(16) As Byte
+        data(0) = 1
+        data(9) = 40
+        data(15) = 25
         Return data
     End Function
 
