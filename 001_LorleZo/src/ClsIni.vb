@@ -9,7 +9,7 @@ Imports TalriZo.Types
 ''' <summary>
 ''' Die Programmeinstellungen (Schlüssel/Wert), die zuletzt geöffneten Projekte und die Benutzer.
 ''' Sie stehen in der XML-Datei c_FileName_DTini im Ordner c_PathUserData:
-''' &lt;BCSoft4&gt;&lt;Key Name="..."&gt;Wert&lt;/Key&gt;...&lt;User Name Role Password/&gt;...&lt;/BCSoft4&gt;
+''' &lt;c_Titel&gt;&lt;Key Name="..."&gt;Wert&lt;/Key&gt;...&lt;User Name Role Password/&gt;...&lt;/c_Titel&gt;
 ''' </summary>
 ''' -----------------------------------------------------------------------------
 Public Class ClsIni
@@ -98,7 +98,7 @@ Public Class ClsIni
         Item("UserName") = UserManagement.CurrentUser.Name
         Item("UserRole") = CInt(UserManagement.CurrentUser.Role).ToString
 
-        Dim root As New XElement("BCSoft4")
+        Dim root As New XElement(c_Titel)
         For Each k As KeyValuePair(Of String, String) In Keys
             root.Add(New XElement("Key", New XAttribute("Name", k.Key), k.Value))
         Next
