@@ -1,4 +1,4 @@
-Imports TalriZo
+﻿Imports TalriZo
 Imports TalriZo.Types
 
 Public Class clsDeviceTool
@@ -102,10 +102,13 @@ Public Class clsDeviceTool
     End Sub
 
     ''' <summary>
-    ''' Every variant number yields the same clsDevicePLC.
+    ''' Every variant number yields the same clsDevicePLC, named after its variant (the topology
+    ''' labels the PLC root with the device name).
     ''' </summary>
     Public Overloads Overrides Function GetNewDevice(ByVal VariantNumber As Integer) As iDevice
-        Return New clsDevicePLC
+        Dim NewDevice As New clsDevicePLC
+        NewDevice.Identification.Geraetename = vDeviceToolInfo.Variants(VariantNumber).Name
+        Return NewDevice
     End Function
 
     'Herstellerspezifische Hardwareerkennung:
