@@ -118,6 +118,8 @@ Public Class ClsIni
     ''' Puts sPath first in the recent projects (once) and keeps at most three.
     ''' </summary>
     Public Sub AddLastOpen(ByVal sPath As String)
+        ' A file refused as no project leaves the project without a path: nothing to remember.
+        If sPath = "" Then Exit Sub
         Dim l As New List(Of String)
         l.Add(sPath)
         For Each s As String In Variables.ProjectsLastOpen

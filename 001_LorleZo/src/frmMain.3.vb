@@ -812,6 +812,8 @@ Partial Public Class frmMain
     Private Sub TSM_File_New_Click(sender As Object, e As System.EventArgs) Handles TSM_File_New.Click
 
         CloseCurrentProject()
+        ' As for Open: a cancelled save leaves the old project (path or edit flag) and no new one.
+        If Project.Info.ProjectPath <> "" Or Project.FlagEdited Then Exit Sub
 
         Dim varSupp As New clsDevice
         Dim Select_Device_Number As Integer = -1

@@ -1,0 +1,109 @@
+Imports System.IO
+Imports LorleZo
+Imports TalriZo.Types
+Imports UVC
+Imports Xunit
+
+''' <summary>
+''' Projects as the main program keeps them: the project file with its device folder, the drop
+''' rule of the topology, a file that is no project.
+''' </summary>
+Public Class ProjectTests
+
+    ''' <summary>A project as File → New and a drop of the UVC under the PLC root leave it.</summary>
+    Private Shared Function NewProject() As clsProject
+        DeviceTools.LoadDeviceTools()
+        Dim p As New clsProject
+        Dim plc As New clsDevice With {.Key = "PLC", .VariantNumber = DeviceCategory.PLC, .Position = e_CommStructure.V2_Major}
+        plc.DeviceTool = DeviceTools.GetDeviceToolByName("PLC", DeviceCategory.PLC)
+        plc.Instance = plc.DeviceTool.GetNewDevice(plc.VariantNumber)
+        p.InsertDevice(plc, True)
+        Dim uvc As New clsDevice With {.Key = "PLC_NC_Sensor_UVC#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "Burner1"}
+        uvc.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_Sensor_UVC", uvc.VariantNumber).DeviceTool
+        uvc.Instance = uvc.DeviceTool.GetNewDevice(uvc.VariantNumber)
+        uvc.Instance.Identification.Geraetename = "Burner1"
+        Dim d = CType(uvc.Instance, clsDeviceUVC)
+        d.Init_ListInfonumbers(d.K5Paras, 1, clsDeviceUVC.Listtag.Paras)
+        d.K5Paras.InitViewItem(0, 4366, 2, 1, 0, 2000, 8000, 4, 0)
+        d.K5Paras.ViewItemInfonumber(0).Busdata = 6000
+        p.InsertDevice(uvc, True)
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub SaveThenOpenKeepsDevicesKeysNamesPositionsAndContent()
+        Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim file = dir & "/plant.xml"
+            Assert.True(NewProject().WriteProjectFile(file))
+            Assert.True(System.IO.File.Exists(dir & "/plant/PLC_NC_Sensor_UVC#1.dev"))
+
+            Dim p As New clsProject
+            Assert.True(p.LoadProjectFile(file))
+            Assert.Equal({"PLC", "PLC_NC_Sensor_UVC#1"}, p.Devices.Select(Function(x) x.Key).ToArray)
+            Assert.Equal("PLC/SPS", p.Devices(0).Instance.Identification.Geraetename)
+            Dim uvc = p.SearchDeviceByKey("PLC_NC_Sensor_UVC#1")
+            Assert.Equal({"PLC", "Burner1", "Burner1"}, {uvc.ParentKey, uvc.Name, uvc.Instance.Identification.Geraetename})
+            Assert.Equal(e_CommStructure.C0b, uvc.Position)
+            Assert.Equal(6000US, CType(uvc.Instance, clsDeviceUVC).K5Paras.ViewItemInfonumber(0).ProjectData)
+            Assert.NotNull(uvc.DataInterface)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TopologyRefusesADropWhereTheVariantIsNotAllowed()
+        Project = NewProject()
+        Dim host As New Form
+        Dim topo As New ucTopology With {.Dock = DockStyle.Fill}
+        host.Controls.Add(topo)
+        host.Show()
+        Try
+            topo.ShowTopology()
+            Assert.Equal("PLC/SPS", topo.TV.Nodes(0).Text)
+            Assert.Equal(DragDropEffects.Copy, DragOver(topo, "NC_Sensor_UVC", topo.TV.Nodes(0)))
+            Assert.Equal(DragDropEffects.None, DragOver(topo, "NC_PLC_PLCSPS", topo.TV.Nodes(0)))
+            Assert.Equal(DragDropEffects.None, DragOver(topo, "NC_Sensor_UVC", topo.TV.Nodes(0).Nodes(0)))
+        Finally
+            host.Close()
+            Project = New clsProject
+        End Try
+    End Sub
+
+    ''' <summary>What the topology answers to a catalog variant dragged over a node.</summary>
+    Private Shared Function DragOver(topo As ucTopology, key As String, target As TreeNode) As DragDropEffects
+        Dim pt = topo.TV.PointToScreen(New Point(target.Bounds.X + 3, target.Bounds.Y + 3))
+        Dim e As New DragEventArgs(New DataObject(New TreeNode With {.Name = key}), 0, pt.X, pt.Y, DragDropEffects.Copy, DragDropEffects.None)
+        GetType(Control).GetMethod("OnDragOver", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(topo.TV, {e})
+        Return e.Effect
+    End Function
+
+    <Fact>
+    Public Sub FileThatIsNoProjectIsRefusedAndNotRemembered()
+        Dim file = Path.GetTempFileName()
+        IO.File.WriteAllText(file, "<Other/>")
+        ' The program's message is closed as soon as it shows.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                   If f.Modal Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Dim p = NewProject()
+            p.Info.ProjectPath = file
+            Assert.False(p.LoadProjectFile(file))
+            Assert.Empty(p.Devices)
+            Dim ini As New ClsIni
+            ini.AddLastOpen("/tmp/a.xml")
+            ini.AddLastOpen(p.Info.ProjectPath)
+            Assert.Equal({"/tmp/a.xml"}, ini.Variables.ProjectsLastOpen)
+        Finally
+            t.Stop()
+            IO.File.Delete(file)
+        End Try
+    End Sub
+End Class
