@@ -589,6 +589,14 @@ Partial Public Class frmMain
 
 #Region "File menu"
 
+    ''' <summary>
+    ''' Drops, renames and deletes in the topology mark the project edited without a MenuControl:
+    ''' Save and Save As follow when the menu opens.
+    ''' </summary>
+    Private Sub TSM_File_DropDownOpening(sender As Object, e As System.EventArgs) Handles TSM_File.DropDownOpening
+        MenuControl()
+    End Sub
+
 #Region "SaveAs"
     Private Sub TSM_File_SaveAs_Click(sender As Object, e As System.EventArgs) Handles TSM_File_SaveAs.Click
         Dim pf As New SaveFileDialog
