@@ -295,6 +295,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function ComAvail(sCom As String) As Boolean
         ComAvail = False
+        ' A device path (Unix, e.g. /dev/ttyUSB0 or a pseudo-terminal link) is there while it exists.
+        If sCom.StartsWith("/") Then Return IO.File.Exists(sCom)
         Dim i As Integer
         i = sCom.IndexOf("COM")
         ' If "COM" is at index 0 or missing (-1), the string is left as it is.

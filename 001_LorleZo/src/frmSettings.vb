@@ -15,6 +15,8 @@ Public Class frmSettings
         iCloseResult = 1
         CbBxPort.Items.Clear()
         CbBxPort.Items.AddRange(System.IO.Ports.SerialPort.GetPortNames())
+        ' Pseudo-terminal links (socat's link=/tmp/tty...), e.g. to the device stand-in; Mono lists /dev only.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then CbBxPort.Items.AddRange(IO.Directory.GetFiles("/tmp", "tty*"))
         CbBxPort.Text = INI("SerialPort", "")
         Select Case INI("ComInterface", "")
             Case "Serial"
