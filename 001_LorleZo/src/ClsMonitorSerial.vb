@@ -7,8 +7,9 @@ Imports TalriZo.Types
 ''' Monitor of the serial (optical) interface: one device on the port named by INI SerialPort.
 ''' StartMonitor opens the port through ClsComSerial and asks the device for its idle service
 ''' about once a second; an answer leads to the identification, which is reported found, and
-''' no answer (or a port that is gone) reports it lost. All devices of the project share the one
-''' serializer of the port.
+''' no answer for 5 s (or a port that is gone) reports it lost: the data interface passes on no
+''' idle answer without data, so the poll counts the seconds it waits. All devices of the project
+''' share the one serializer of the port.
 ''' </summary>
 Public Class ClsMonitorSerial
     Implements iConnectionMonitor, TalriZo.iCallbackDataInterface
@@ -19,6 +20,7 @@ Public Class ClsMonitorSerial
     Dim bFound As Boolean = False
     Dim bWaiting As Boolean = False
     Dim bRunning As Boolean = False
+    Dim iWaitTicks As Integer = 0
     Public ActualIdentification As New TalriZo.clsIdentifikation
     Private WithEvents PollTimer As New System.Windows.Forms.Timer With {.Interval = 1000}
 
@@ -74,7 +76,13 @@ Public Class ClsMonitorSerial
     End Sub
 
     Private Sub PollTimer_Tick(sender As Object, e As EventArgs) Handles PollTimer.Tick
-        If Not bRunning Or bWaiting Then Exit Sub
+        If Not bRunning Then Exit Sub
+        If bWaiting Then
+            iWaitTicks += 1
+            If iWaitTicks >= 5 Then GetIdleServiceResult(e_ErrorType.Timeout, False, 0, 0, 0)
+            Exit Sub
+        End If
+        iWaitTicks = 0
         myDataInterface.CommInterface.RestrictCommunicationToMonitor(If(bFound, Nothing, myDataInterface))
         bWaiting = (myDataInterface.StartIdleService(Me) = e_ErrorType.Ack)
     End Sub
