@@ -308,12 +308,17 @@ Public Class ClsMonitorEthernet
 
     Public Sub StartMonitor() Implements iConnectionMonitor.StartMonitor
 
-        ' ThreadState: 0 stopped, 1 running, 2 stop requested, 3 failed. Port 1999 is both the
-        ' local bind port and the scan target port; the scan goes to INI ScanAddress (255.255.255.255
-        ' broadcasts, the default 127.0.0.1 keeps it on this machine). Binding throws if another socket holds 1999.
+        ' ThreadState: 0 stopped, 1 running, 2 stop requested, 3 failed. Port 1999 is the local
+        ' bind port; the scan goes to INI ScanAddress, "address" or "address:port" (port 1999 where
+        ' none is given): "255.255.255.255" broadcasts to the network, the default
+        ' "127.255.255.255:1998" keeps it on this machine. Binding throws if another socket holds 1999.
         If ThreadState = 0 Then
             myUDPClient = New System.Net.Sockets.UdpClient(1999)
-            myEndPointSend = New System.Net.IPEndPoint(System.Net.IPAddress.Parse(INI("ScanAddress", "127.0.0.1")), 1999)
+            myUDPClient.EnableBroadcast = True
+            Dim sScan() As String = Split(INI("ScanAddress", "127.255.255.255:1998"), ":")
+            myEndPointSend = New System.Net.IPEndPoint(System.Net.IPAddress.Parse(sScan(0)), If(sScan.Length > 1, CInt(sScan(1)), 1999))
+            ' The device monitors' serializers are made on the worker thread: they answer on this one.
+            If Not IsNothing(SynchronizationContext.Current) Then clsSerializer.UIContext = SynchronizationContext.Current
             ThreadState = 1
 
             'Das Thread crated als Hintergrundthread die Verwaltungsinstanzen der Devices

@@ -30,7 +30,12 @@ Public Class clsSerializer
     Private Queue As New List(Of clsRequest)
     Private Current As clsRequest = Nothing
     Private Lock As New Object
-    Private Context As SynchronizationContext = SynchronizationContext.Current
+    Private Context As SynchronizationContext = If(SynchronizationContext.Current, UIContext)
+    ''' <summary>
+    ''' The UI thread's context, for the serializers that a monitor's worker thread creates
+    ''' (ClsMonitorEthernet sets it when it starts).
+    ''' </summary>
+    Public Shared UIContext As SynchronizationContext = Nothing
 
     Public Property CommInterface() As iCommunication
         Get
@@ -62,7 +67,8 @@ Public Class clsSerializer
         If IsNothing(client) OrElse IsNothing(Data) OrElse Data.Length = 0 Then Return e_ErrorType.InvalidParameter
         If IsNothing(myComm) Then Return e_ErrorType.NoDeviceID
         If Not IsNothing(MonitorClient) AndAlso Not client Is MonitorClient Then Return e_ErrorType.Busy
-        Dim r As New clsRequest With {.Client = client, .Data = Data, .Prio = Prio, .ID = ID}
+        ' A copy: the data interfaces build the next telegram in the array they just handed over.
+        Dim r As New clsRequest With {.Client = client, .Data = CType(Data.Clone(), Byte()), .Prio = Prio, .ID = ID}
         SyncLock Lock
             ' An idle request already waiting for the same client is not queued twice.
             If Prio = Prio_idle_service AndAlso Queue.Exists(Function(q) q.Prio = Prio AndAlso q.Client Is client) Then Return e_ErrorType.Ack
