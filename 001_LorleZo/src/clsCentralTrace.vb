@@ -17,6 +17,9 @@ Public Class ClsTracer
 
         If _inst.ContainsKey(Sender) Then
             _inst.Item(Sender).TraceFrame(Sender, bReceive, Daten)
+        ElseIf _inst.ContainsKey("") Then
+            ' "" takes the senders no instance is registered for (the links trace under their address).
+            _inst.Item("").TraceFrame(Sender, bReceive, Daten)
         End If
 
 	End Sub

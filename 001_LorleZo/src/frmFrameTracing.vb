@@ -8,8 +8,11 @@ Public Class frmFrameTracing
     Implements iTrace
     Implements iSetLanguage
 
-    ''' <summary>The sender names the link classes trace under.</summary>
-    Public Shared ReadOnly TraceSenders() As String = {"DeviceSearch:", "DeviceConfig:", "Telegram:"}
+    ''' <summary>
+    ''' The sender names the link classes trace under; "" stands for every other sender (the
+    ''' serializers trace under their device's IP address or serial port).
+    ''' </summary>
+    Public Shared ReadOnly TraceSenders() As String = {"DeviceSearch:", "DeviceConfig:", "Telegram:", ""}
     Private Const c_MaxLines As Integer = 2000
 
     Public Id As String = ""
