@@ -62,12 +62,12 @@ Public Class LorleZoTests
         serializer.RestrictCommunicationToMonitor(Nothing)
         Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
         Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {1, &H81}, 0, 1000))
-        ' Answers are posted to the creating thread's context; wait for them.
+        ' Answers are posted to the creating thread's context (in any order under the test runner); wait for them.
         For i As Integer = 1 To 100
             If client.Answers.Count = 2 Then Exit For
             Threading.Thread.Sleep(10)
         Next
-        Assert.Equal({"idle 4", "service 1000"}, client.Answers.ToArray)
+        Assert.Equal({"idle 4", "service 1000"}, client.Answers.OrderBy(Function(a) a).ToArray)
     End Sub
 
     <Fact>

@@ -263,6 +263,8 @@ Public Class ClsMonitorEthernet
                                     bConfigFrame = False
                                     ScanState = 0
                                     callcounter = 1
+                                    ' The answer is in: the timeout count below must not overwrite it.
+                                    Exit Select
                                 Else
                                     'unverständlicherFrame:
                                     Debug.Print("Frame hatte falsches Format")
