@@ -19,6 +19,7 @@ Public Class EthernetTests
         Public Found As New BlockingCollection(Of clsIdentifikation)
         Public Lost As New BlockingCollection(Of clsIdentifikation)
         Public Renamed As New BlockingCollection(Of clsIdentifikation)
+        Public Blink As New BlockingCollection(Of Boolean)
         Public Sub MonitorDeviceFound(identification As clsIdentifikation) Implements iConnectionMonitorEvent.MonitorDeviceFound
             Found.Add(identification)
         End Sub
@@ -26,6 +27,7 @@ Public Class EthernetTests
             Lost.Add(identification)
         End Sub
         Public Sub MonitorDeviceBlinkON(bBlink As Boolean, identification As clsIdentifikation) Implements iConnectionMonitorEvent.MonitorDeviceBlinkON
+            Blink.Add(bBlink)
         End Sub
         Public Sub MonitorRenamed(identification As clsIdentifikation) Implements iConnectionMonitorEvent.MonitorRenamed
             Renamed.Add(identification)
@@ -94,6 +96,24 @@ Public Class EthernetTests
             Dim info As iDeviceTool.s_Variant = Nothing
             Assert.NotNull(DeviceTools.SearchDevice(id, info))
             Assert.Equal("UVC", info.Name)
+        Finally
+            StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BlinkCommandShowsInTheMonitorsBlinkState()
+        Dim events As New Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = StartStandIn("UVC", "127.0.0.26")
+        Try
+            m = StartMonitor(events)
+            Dim id = WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.26")
+            Assert.NotNull(id)
+            Assert.Equal(e_ErrorType.er_none, m.SendBlinkCommand(False, True, id.CommParameters(3)))
+            Dim b As Boolean = False
+            Assert.True(events.Blink.TryTake(b, 5000) AndAlso b)
+            m.SendBlinkCommand(True, False, id.CommParameters(0))
+            Assert.True(events.Blink.TryTake(b, 5000) AndAlso Not b)
         Finally
             StopAll(m, standIn)
         End Try

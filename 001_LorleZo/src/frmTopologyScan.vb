@@ -12,6 +12,8 @@ Public Class frmTopologyScan
 
     Public Id As String = ""
     Public myFramework As iFrameworkCallback
+    ''' <summary>The DevicesFound indexes whose device reports blinking (kept over Refresh_Display).</summary>
+    Private Blinking As New List(Of Integer)
 
     Private Sub frmTopologyScan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ActualDeviceSearcher = Me
@@ -72,6 +74,7 @@ Public Class frmTopologyScan
                 .inProject = Not IsNothing(Project.SearchDeviceByIdent(id, True))
                 Dim item As New ListViewItem({ .info.Name, id.Anzeigename(), id.FWString, If(IsNothing(id.CommParameters), "", id.CommParameters(0)), GetMac(id), If(.inProject, "x", ""), nr.ToString})
                 If .inProject Then item.ForeColor = SystemColors.GrayText
+                If Blinking.Contains(nr) Then item.BackColor = Color.Yellow
                 LvDevices.Items.Add(item)
             End With
         Next
@@ -79,6 +82,8 @@ Public Class frmTopologyScan
 
     Public Sub Refresh_Blink(ByVal bBlink As Boolean, ByVal id As clsIdentifikation)
         Dim nr As Integer = FindFound(id)
+        Blinking.Remove(nr)
+        If bBlink Then Blinking.Add(nr)
         For Each item As ListViewItem In LvDevices.Items
             If CInt(item.SubItems(item.SubItems.Count - 1).Text) = nr Then
                 item.BackColor = If(bBlink, Color.Yellow, SystemColors.Window)
