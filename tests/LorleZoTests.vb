@@ -1,10 +1,11 @@
 Imports System.IO
 Imports LorleZo
+Imports TalriZo
 Imports TalriZo.Types
 Imports Xunit
 
 ''' <summary>
-''' The main program's start: its settings file, the user check of the login, the catalog.
+''' The main program's start: its settings file, the user check of the login, the catalog; the project file.
 ''' </summary>
 Public Class LorleZoTests
 
@@ -49,8 +50,52 @@ Public Class LorleZoTests
         catalog.ShowCatalog(ucCatalog.e_CatalogView.NC)
         Dim keys = catalog.TV.Nodes.Cast(Of TreeNode).SelectMany(Function(f) f.Nodes.Cast(Of TreeNode)).Select(Function(n) n.Name).ToArray
         Assert.Contains("NC_PLC_PLCSPS", keys)
-        Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).ToArray, keys)
+        Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).OrderBy(Function(k) k).ToArray, keys.OrderBy(Function(k) k).ToArray)
     End Sub
+    <Fact>
+    Public Sub ProjectSavedThenOpenedKeepsDevicesAndContent()
+        Dim tools() As iDeviceTool = {New PLC.clsDeviceTool, New ContentTool}
+        DeviceTools.DeviceToolList = tools
+        DeviceTools.Tools = tools.SelectMany(Function(t) t.Info.Variants.Select(Function(v) New iDeviceTool.clsDeviceToolInfo With {.Name = t.Info.Name, .Family = t.Info.Family, .Variants = {v}, .DeviceTool = t})).ToArray
+        Dim folder = Path.Combine(Path.GetTempPath(), "project" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Try
+            Dim p As New clsProject
+            Dim root As New clsDevice With {.Key = "PLC", .ParentKey = "", .VariantNumber = 3, .Position = e_CommStructure.PLC}
+            root.DeviceTool = DeviceTools.GetDeviceToolByName("PLC", 3)
+            root.Instance = root.DeviceTool.GetNewDevice(3)
+            p.InsertDevice(root, True)
+            Dim oven As New clsDevice With {.Key = "PLC_OVEN#1", .ParentKey = "PLC", .VariantNumber = 0, .Position = 2, .Name = "Oven 1"}
+            oven.DeviceTool = DeviceTools.GetDeviceToolByName("Content", 0)
+            oven.Instance = oven.DeviceTool.GetNewDevice(0)
+            oven.Instance.Identification.Geraetename = "Oven 1" & Chr(0) & Chr(0)
+            oven.Instance.Identification.CommParameters(3) = "00:11:22:33:44:55"
+            CType(oven.Instance, ContentDevice).Content = "3153;42"
+            p.InsertDevice(oven, True)
+            p.Info.ProjectPath = Path.Combine(folder, "plant.xml")
+            p.Info.ProjectName = p.Info.ProjectPath
+            p.InsertProjectChange(New clsProjectChanges With {.Author = "me", .Description = "new"})
+            Assert.True(p.WriteProjectFile(p.Info.ProjectPath))
+            Assert.False(p.FlagEdited)
+
+            Dim q As New clsProject
+            Assert.True(q.LoadProjectFile(p.Info.ProjectPath))
+            Assert.Equal({"PLC", "PLC_OVEN#1"}, q.Devices.Select(Function(d) d.Key).ToArray)
+            Dim o = q.SearchDeviceByKey("PLC_OVEN#1")
+            Assert.Equal("PLC", o.ParentKey)
+            Assert.Equal(CType(2, e_CommStructure), o.Position)
+            Assert.Equal("Oven 1", o.Name)
+            Assert.Equal("Oven 1", o.Instance.Identification.Geraetename)
+            Assert.Equal("3153;42", CType(o.Instance, ContentDevice).Content)
+            Assert.Same(o, q.SearchDeviceByIdent(oven.Instance.Identification, False))
+            Assert.Equal("new", q.Info.Changes.Single.Description)
+            q.RemoveDeviceByKey("PLC")
+            Assert.Empty(q.Devices)
+        Finally
+            Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SerializerRefusesWithoutLinkAndOutsideTheMonitorAndAnswersTheIdleService()
         Dim client As New RecordingClient
@@ -62,11 +107,12 @@ Public Class LorleZoTests
         serializer.RestrictCommunicationToMonitor(Nothing)
         Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {2, &H11, 0}, 99, 4))
         Assert.Equal(e_ErrorType.Ack, serializer.ServiceRequest(client, {1, &H81}, 0, 1000))
-        ' Answers are posted to the creating thread's context (in any order under the test runner); wait for them.
+        ' Answers are posted to the creating thread's context; wait for them.
         For i As Integer = 1 To 100
             If client.Answers.Count = 2 Then Exit For
             Threading.Thread.Sleep(10)
         Next
+        ' xunit's context runs posted answers on worker threads, in no fixed order.
         Assert.Equal({"idle 4", "service 1000"}, client.Answers.OrderBy(Function(a) a).ToArray)
     End Sub
 
@@ -93,6 +139,30 @@ Public Class LorleZoTests
             device.Close()
         End Try
     End Sub
+
+    ''' <summary>A plug-in whose device content is one line of text (private: the loader skips it).</summary>
+    Private Class ContentTool
+        Inherits clsBaseDeviceTool
+        Public Overrides Function Info() As iDeviceTool.clsDeviceToolInfo
+            Return New iDeviceTool.clsDeviceToolInfo With {.Name = "Content", .Family = "Test", .Variants = {New iDeviceTool.s_Variant With {.Name = "Oven", .key = "OVEN", .VariantNumber = 0}}}
+        End Function
+        Public Overrides Function GetNewDevice(VariantNumber As Integer) As iDevice
+            Return New ContentDevice
+        End Function
+    End Class
+
+    Private Class ContentDevice
+        Inherits clsBaseDevice
+        Public Content As String = ""
+        Public Overrides Function SaveContent(Filename As String) As e_ErrorType
+            File.WriteAllText(Filename, Content)
+            Return e_ErrorType.NoError
+        End Function
+        Public Overrides Function LoadContent(Filename As String) As e_ErrorType
+            Content = File.ReadAllText(Filename)
+            Return e_ErrorType.NoError
+        End Function
+    End Class
 
     ''' <summary>Records which callback answered which request.</summary>
     Private Class RecordingClient

@@ -589,6 +589,14 @@ Partial Public Class frmMain
 
 #Region "File menu"
 
+    ''' <summary>
+    ''' Drops, renames and deletes in the topology mark the project edited without a MenuControl:
+    ''' Save and Save As follow when the menu opens.
+    ''' </summary>
+    Private Sub TSM_File_DropDownOpening(sender As Object, e As System.EventArgs) Handles TSM_File.DropDownOpening
+        MenuControl()
+    End Sub
+
 #Region "SaveAs"
     Private Sub TSM_File_SaveAs_Click(sender As Object, e As System.EventArgs) Handles TSM_File_SaveAs.Click
         Dim pf As New SaveFileDialog
@@ -812,6 +820,8 @@ Partial Public Class frmMain
     Private Sub TSM_File_New_Click(sender As Object, e As System.EventArgs) Handles TSM_File_New.Click
 
         CloseCurrentProject()
+        ' As for Open: a cancelled save leaves the old project (path or edit flag) and no new one.
+        If Project.Info.ProjectPath <> "" Or Project.FlagEdited Then Exit Sub
 
         Dim varSupp As New clsDevice
         Dim Select_Device_Number As Integer = -1
