@@ -30,7 +30,12 @@ Public Class clsSerializer
     Private Queue As New List(Of clsRequest)
     Private Current As clsRequest = Nothing
     Private Lock As New Object
-    Private Context As SynchronizationContext = SynchronizationContext.Current
+    Private Context As SynchronizationContext = If(SynchronizationContext.Current, UIContext)
+    ''' <summary>
+    ''' The UI thread's context, for the serializers that a monitor's worker thread creates
+    ''' (ClsMonitorEthernet sets it when it starts).
+    ''' </summary>
+    Public Shared UIContext As SynchronizationContext = Nothing
 
     Public Property CommInterface() As iCommunication
         Get
