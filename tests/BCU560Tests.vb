@@ -1,5 +1,6 @@
 Imports System.IO
 Imports BCU560
+Imports LorleZo
 Imports BCU560.modBCU500.DFU10
 Imports TalriZo
 Imports Xunit
@@ -123,5 +124,84 @@ Public Class BCU560Tests
             Assert.Equal(frm.Text, dev.ParameterContent(0))
             Assert.Contains(frm.TbPgStat_Hist.Text, dev.StatisticsContent)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The device as the topology joins it online: found by the Ethernet monitor at the stand-in,
+    ''' recognised by the plug-in, its data interface on the monitor's serializer. One parameter
+    ''' (3110) is read first, as the window does before a write.
+    ''' </summary>
+    Private Shared Function OnlineDevice(ByVal m As ClsMonitorEthernet, ByVal events As EthernetTests.Events, ByVal address As String) As clsDeviceBCU560
+        Dim id = EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = address)
+        Assert.NotNull(id)
+        Threading.Thread.Sleep(1000)    ' the monitor frees the link for other clients after it reports the device
+        Dim info As iDeviceTool.s_Variant = Nothing
+        Dim dev = CType(New clsDeviceTool().GetNewDeviceByIdent(id, info), clsDeviceBCU560)
+        Dim di As New clsDataInterfaceChipCom
+        di.CommInterface = m.Serializer(id)
+        dev.ConnectedDataInterface = di
+        di.CommInterface.AddClient(di)
+        dev.InterfaceTyp = 1
+        dev.K1Data = New clsDeviceBCU560.clsK1Data     ' as the window's Load does
+        dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceBCU560.Listtag.Paras)
+        dev.K5Paras.InitViewItem(0, 3110, DatenTyp.UInt16, 1, 0, 0, 65535, dFg.dez, 0)
+        Assert.True(dev.StartReadParas())
+        Assert.True(Until(Function() dev.StateParaRW = clsDeviceBCU560.eStatePara.ReadingReady))
+        Return dev
+    End Function
+
+    Private Shared Function Until(ByVal done As Func(Of Boolean)) As Boolean
+        Dim t As Date = Now.AddSeconds(15)
+        While Not done() And Now < t
+            Threading.Thread.Sleep(20)
+        End While
+        Return done()
+    End Function
+
+    <Fact>
+    Public Sub ParametersWrittenWithThePinAreReadBack()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("BCU560", "127.0.0.212")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.212")
+            dev.K5Paras.ConvertToWritedata(3110, 7)
+            dev.DevicePin = 1234
+            dev.StartWriteParas()
+            ' Over Ethernet the chain waits for the window's station-address confirmation.
+            Assert.True(Until(Function() dev.StateParaRW = clsDeviceBCU560.eStatePara.EthernetRequest))
+            dev.StateParaRW = clsDeviceBCU560.eStatePara.Ethernet_OK
+            dev.SetProgrammingModeResult(Types.e_ErrorType.OK, &H81)
+            Assert.True(Until(Function() dev.StateParaRW = clsDeviceBCU560.eStatePara.WritingReady))
+
+            ' After the write the link goes quiet and the monitor identifies the device anew; the
+            ' window reads again once it is reported (IDENTIFICATION_OK).
+            Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.212"))
+            Threading.Thread.Sleep(1000)
+            Assert.True(dev.StartReadParas())
+            Assert.True(Until(Function() dev.StateParaRW = clsDeviceBCU560.eStatePara.ReadingReady))
+            Assert.Equal(CUShort(7), dev.K5Paras.ViewItemInfonumber(0).Busdata)
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WrongPinIsRefusedAndEndsTheWrite()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("BCU560", "127.0.0.213")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.213")
+            dev.K5Paras.ConvertToWritedata(3110, 7)
+            dev.DevicePin = 1111
+            dev.StartWriteParas()
+            Assert.True(Until(Function() dev.bWrongPin))
+            Threading.Thread.Sleep(500)
+            Assert.Equal(clsDeviceBCU560.eStatePara.None, dev.StateParaRW)
+            Assert.Equal(dev.K5Paras.ViewItemInfonumber(0).Busdata, dev.K5Paras.ViewItemInfonumber(0).Writedata)
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
     End Sub
 End Class

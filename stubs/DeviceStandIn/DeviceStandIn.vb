@@ -159,6 +159,7 @@ Module Program
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
+        If DeviceType = "BCU560" Then StreamsBCU560()
     End Sub
 
     Private Sub UpdateNetworkInfo()
@@ -230,8 +231,37 @@ Module Program
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
+        data(16) = HBModeBCU560 ' ModusHB (Data(17))
         Return data
     End Function
+
+    ' Manual mode (heartbeat) as the BCU560 window drives it: K8 enhanced service 10, command
+    ' &H8002, Para3 = 3 (serial) or 4 (LAN), Para5 = 2 start / 3 stop. While it runs, K1 reports
+    ' ModusHB = Para3 ("Fernsteuerung via Opto" / "via LAN").
+    Private HBModeBCU560 As Byte = 0
+
+    ''' <summary>
+    ''' BCU560 statistics as clsDeviceBCU560.ReadK9_1_ResponseResult reads them: streams 12 (total)
+    ''' and 13 (user) list counter info numbers, low word then high word, two little-endian words
+    ''' a 4-byte packet; stream 3 is the bitmap of statistic info numbers (bit n of byte 0 = base
+    ''' 3200/3500 + n + 1). A few entries, the values stay 0.
+    ''' </summary>
+    Private Sub StreamsBCU560()
+        Dim lists As New Dictionary(Of Integer, Integer()) From {
+            {12, {3458, 3459, 3462, 3463, 3456, 3457, 3460, 3461}},
+            {13, {3758, 3759, 3762, 3763, 3756, 3757, 3760, 3761}}}
+        For Each id As Integer In lists.Keys
+            Dim b(255) As Byte
+            For i As Integer = 0 To lists(id).Length - 1
+                b(2 * i) = CByte(lists(id)(i) And &HFF)
+                b(2 * i + 1) = CByte(lists(id)(i) >> 8)
+            Next
+            Streams(id) = b
+        Next
+        Dim bitmap(255) As Byte
+        bitmap(0) = &H7
+        Streams(3) = bitmap
+    End Sub
 
     ' FCU500: its layout is being defined by its device class; 48 zero bytes until then.
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
@@ -411,6 +441,10 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "BCU560" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
+                        If t(8) = 2 Then HBModeBCU560 = t(6)
+                        If t(8) = 3 Then HBModeBCU560 = 0
+                    End If
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
