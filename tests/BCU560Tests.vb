@@ -204,4 +204,30 @@ Public Class BCU560Tests
             EthernetTests.StopAll(m, standIn)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub CustomerNameWrittenWithThePinIsReadBack()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("BCU560", "127.0.0.214")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.214")
+            ' The name list as the window's Load sets it up: 3886-3895, two characters a word.
+            dev.Init_ListInfonumbers(dev.K5KundenName, 10, clsDeviceBCU560.Listtag.KdName)
+            For i As Integer = 0 To 9
+                dev.K5KundenName.InitViewItem(i, CUShort(&HF2E + i), DatenTyp.Int16, 1, 0, 0, UInt16.MaxValue, dFg.hex, 0)
+            Next
+            dev.DevicePin = 1234
+            dev.StartWriteKdName("Ofen 3")
+            Assert.True(Until(Function() dev.StateKdNameRW = clsDeviceBCU560.eStatePara.WritingReady))
+
+            Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.214"))
+            Threading.Thread.Sleep(1000)
+            Assert.True(dev.StartReadKdName())
+            Assert.True(Until(Function() dev.StateKdNameRW = clsDeviceBCU560.eStatePara.ReadingReady))
+            Assert.StartsWith("Ofen 3", dev.GetKdName)
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
 End Class
