@@ -636,7 +636,7 @@ Partial Class frmMain
         End Try
     End Sub
 
-    Private Sub TechHelp_Click(sender As Object, e As EventArgs)
+    Private Sub TechHelp_Click(sender As Object, e As EventArgs) Handles IC40.Click, UVC.Click, FDU5.Click, BCU46x.Click, BCU480.Click, BCM400B1.Click, BCM400B2.Click, BCU56x.Click, BCU570.Click, BCU580.Click, FCU50x.Click, BCM500.Click
         Dim ToolStripMenuItemSender As ToolStripMenuItem
         ToolStripMenuItemSender = sender
 
@@ -666,7 +666,7 @@ Partial Class frmMain
         End Try
     End Sub
 
-    Private Sub TSM_Help_Support_Click(sender As Object, e As EventArgs)
+    Private Sub TSM_Help_Support_Click(sender As Object, e As EventArgs) Handles TSM_Help_Support.Click
         ' An empty ProjectPath means no project is saved yet, so there is nothing to bundle.
         If Project.Info.ProjectPath.Equals("") Then
             MessageBox.Show(modCommon.msg("projectRequiredMsg"))

@@ -394,6 +394,7 @@ Partial Class frmMain
         Me.TSM_Options_Login.Name = "TSM_Options_Login"
         Me.TSM_Options_Login.Size = New System.Drawing.Size(251, 22)
         Me.TSM_Options_Login.Text = "Neu anmelden"
+        Me.TSM_Options_Login.Visible = False
         '
         'TSM_Options_ChangePassword
         '
