@@ -8,13 +8,15 @@ Imports TalriZo
 Public Class frmSettings
     Implements iSetLanguage
 
-    Public iCloseResult As Integer = 1
+    Public iCloseResult As Integer = 0
 
     Private Sub frmSettings_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Exit Sub
         iCloseResult = 1
         CbBxPort.Items.Clear()
         CbBxPort.Items.AddRange(System.IO.Ports.SerialPort.GetPortNames())
+        ' Pseudo-terminal links (socat's link=/tmp/tty...), e.g. to the device stand-in; Mono lists /dev only.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then CbBxPort.Items.AddRange(IO.Directory.GetFiles("/tmp", "tty*"))
         CbBxPort.Text = INI("SerialPort", "")
         Select Case INI("ComInterface", "")
             Case "Serial"
