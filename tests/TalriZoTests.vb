@@ -76,7 +76,7 @@ Public Class TalriZoTests
     <Fact>
     Public Sub FormTranslationSetsCaptionControlsAndMenus()
         Dim trans As New clsDLLMLSupport("missing.csv", "Key;en;de" & vbLf & "frmX;Window;Fenster" & vbLf & "frmX.btnOk;OK;Gut" & vbLf & "frmX.mnuFile;File;Datei" & vbLf & "frmX.mnuOpen;Open;Öffnen")
-        Using frm As New Form With {.Name = "frmX", .Text = "?"}
+        Using frm As New frmX With {.Name = "device key 1", .Text = "?"}
             Dim btn As New Button With {.Name = "btnOk", .Text = "?"}
             Dim other As New Label With {.Name = "lblOther", .Text = "kept"}
             Dim panel As New Panel With {.Name = "pnl"}
@@ -97,6 +97,10 @@ Public Class TalriZoTests
             Assert.Equal("Window", frm.Text)
         End Using
     End Sub
+End Class
+
+Public Class frmX
+    Inherits Form
 End Class
 
 ''' <summary>The framework side of a plug-in window's events, as the main program receives them.</summary>

@@ -4,8 +4,8 @@ Imports System.IO
 ''' The text table of one part: its My.Resources.MultilingualTexts, to which the CSV file beside
 ''' the program may add or change rows. Both have the same form: a header line "Key;en;de;..."
 ''' naming a language code per column, then one row a key; "\n" in a text is a line break.
-''' Form texts use the key "FormName" for the caption and "FormName.ControlName" for a control
-''' or menu item. The language is one for the whole program: the main program's choice reaches
+''' Form texts use the key "FormClass" for the caption and "FormClass.ControlName" for a control
+''' or menu item (the class name of the form or user control). The language is one for the whole program: the main program's choice reaches
 ''' every plug-in's table.
 ''' </summary>
 Partial Public Class clsDLLMLSupport
@@ -87,17 +87,19 @@ Partial Public Class clsDLLMLSupport
     ''' </summary>
     Public Sub SetLanguage(ByVal frm As Control, ByVal extra() As Object, Optional ByVal lang As eLanguage = eLanguage.default_)
         If lang = eLanguage.default_ Then lang = CurrentLanguage
-        Dim text As String = Lookup(frm.Name, lang)
+        ' Keyed by the class name: the framework gives each device window its device key as Name.
+        Dim prefix As String = frm.GetType.Name
+        Dim text As String = Lookup(prefix, lang)
         If text IsNot Nothing Then frm.Text = text
-        TranslateControls(frm.Name, frm.Controls, lang)
+        TranslateControls(prefix, frm.Controls, lang)
         If extra IsNot Nothing Then
             For Each item As Object In extra
                 If TypeOf item Is Control Then
                     Dim ctl As Control = CType(item, Control)
-                    TranslateControl(frm.Name, ctl, lang)
-                    TranslateControls(frm.Name, ctl.Controls, lang)
+                    TranslateControl(prefix, ctl, lang)
+                    TranslateControls(prefix, ctl.Controls, lang)
                 ElseIf TypeOf item Is ToolStripItem Then
-                    TranslateItem(frm.Name, CType(item, ToolStripItem), lang)
+                    TranslateItem(prefix, CType(item, ToolStripItem), lang)
                 End If
             Next
         End If
