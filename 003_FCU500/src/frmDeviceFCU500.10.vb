@@ -131,6 +131,9 @@ Partial Public Class frmDeviceFCU500
             myDevice.myDataInterface.DataExchangeRequest(myDevice, 1, aParams)
             iCountTimeout = 0
 
+            ' Manual Up/Down may only drive the burner while the device gives Reglerfreigabe.
+            bRegfreigabe = myDevice.K1Data.AusgangReglerfreigabe
+            bRegfreigabeButtons = bRegfreigabe
             VisuHBStatus()
 
             ' A counter at 255 is reset to 0 before IncHBCnt, so IncHBCnt never receives 255.
@@ -192,9 +195,9 @@ Partial Public Class frmDeviceFCU500
 
     Private Sub DisableParas()
         Dim StringParts() As String
-        ' The caption must contain "(". Without it, StringParts has one element and StringParts(1)
-        ' throws. Variant codes are matched as substrings anywhere after the first "(".
-        StringParts = Split(Text, "(", 2)
+        ' Variant codes are matched as substrings anywhere after the first "(" (an empty part
+        ' while the caption has none).
+        StringParts = Split(Text & "(", "(", 2)
 
         ' C1 and H1 only enable fields. Without them, the fields keep their designer state.
         If StringParts(1).IndexOf("C1") > -1 Then

@@ -19,7 +19,7 @@ Partial Public Class frmDeviceFCU500
     End Sub
 
     Private Sub BtnReadKdName_Click(ByVal sender As System.Object, _
-                                 ByVal e As System.EventArgs)
+                                 ByVal e As System.EventArgs) Handles BtnReadKdName.Click
         If DataRW(1) Then Exit Sub
         TxtBxKundenName.Text = ""
         ' The flag and timer are set only when the device accepts the start. A refused read leaves
@@ -31,7 +31,7 @@ Partial Public Class frmDeviceFCU500
     End Sub
 
     Private Sub BtnWriteKdName_Click(ByVal sender As System.Object, _
-                                  ByVal e As System.EventArgs)
+                                  ByVal e As System.EventArgs) Handles BtnWriteKdName.Click
         If DataRW(1) Then Exit Sub
         ' An unchanged name is not sent and no password is asked for.
         If TxtBxKundenName.Text = myDevice.GetKdName() Then

@@ -22,9 +22,8 @@ Partial Public Class frmDeviceFCU500
         bCheck = True
 
         ' Split with a limit of 2 keeps everything after the first "(" in HVariant(1). The variant
-        ' codes H0, F0, F1, F2 and C0 are searched only there. The title must contain "(",
-        ' otherwise reading HVariant(1) throws.
-        Dim HVariant As String() = Split(Me.Text, "(", 2)
+        ' codes H0, F0, F1, F2 and C0 are searched only there.
+        Dim HVariant As String() = Split(Me.Text & "(", "(", 2)
 
         ' These calls are not short-circuited. All five checks run for each of P69..P73, even
         ' after one has failed.

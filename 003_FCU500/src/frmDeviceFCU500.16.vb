@@ -25,11 +25,11 @@ Partial Public Class frmDeviceFCU500
                 TxtBxP23.Focus()
                 Exit Sub
             End If
-            If Not CheckTempLimit(4098, CDbl(TxtBxP24.Text)) Then
+            If Not CheckTempLimit(4098, CDbl(TxtBxP24.Text), False) Then
                 TxtBxP24.Focus()
                 Exit Sub
             End If
-            If Not CheckTempLimit(4097, CDbl(TxtBxP25.Text)) Then
+            If Not CheckTempLimit(4097, CDbl(TxtBxP25.Text), False) Then
                 TxtBxP25.Focus()
                 Exit Sub
             End If

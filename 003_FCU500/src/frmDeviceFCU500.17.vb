@@ -38,9 +38,8 @@ Partial Public Class frmDeviceFCU500
         Dim sVariant() As String
         Dim sErrMsg As String
 
-        ' The caption must contain "(", otherwise sVariant(1) does not exist. The variant text
-        ' after it decides which P32 values are allowed.
-        sVariant = Split(Me.Text, "(", 2)
+        ' The variant text after the "(" of the caption decides which P32 values are allowed.
+        sVariant = Split(Me.Text & "(", "(", 2)
         If CbbxP32.SelectedIndex = 2 And (sVariant(1).IndexOf("F0") > -1 Or CbbxP40.SelectedIndex = 0) Then
             If sVariant(1).IndexOf("F0") > -1 Then
                 MessageBox.Show("F0-Variant: P32 = " & CbbxP32.Text & "! P32 will be modified to 0.")
@@ -380,9 +379,8 @@ Partial Public Class frmDeviceFCU500
 
     Private Sub VisibleParas(ByVal bVisible As Boolean)
         Dim sVariant() As String
-        ' The caption must contain "(". The variant text after it decides which tabs and fields
-        ' are shown.
-        sVariant = Split(Me.Text, "(", 2)
+        ' The variant text after the "(" of the caption decides which tabs and fields are shown.
+        sVariant = Split(Me.Text & "(", "(", 2)
         If sVariant(1).IndexOf("C0") > -1 Then TCParameter.TabPages.Remove(TbPgTC)
         If sVariant(1).IndexOf("F0") > -1 Then
             CbbxP40.Visible = bVisible

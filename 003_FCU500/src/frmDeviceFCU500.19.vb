@@ -357,9 +357,8 @@ Partial Public Class frmDeviceFCU500
 
         If TC.TabPages.IndexOf(Debug) > -1 Then TC.TabPages.Remove(Debug)
         If TCParameter.TabPages.IndexOf(TbPgBusmodul) > -1 Then TCParameter.TabPages.Remove(TbPgBusmodul)
-        ' The title must contain "(". Otherwise typarray has a single element and typarray(1)
-        ' throws. Only the text after the first "(" is searched for the codes.
-        typarray = Split(Me.Text, "(", 2)
+        ' Only the text after the first "(" is searched for the codes.
+        typarray = Split(Me.Text & "(", "(", 2)
 
         ' If both C0 and C1 appear, C1 is checked last and the page ends up shown. The same holds
         ' for H0 and H1.

@@ -65,7 +65,7 @@ Partial Public Class frmDeviceFCU500
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.EingangSTW"), GetTopPos("K1Data.EingangSTW"), 16, 16) '"Sicherheitstemperaturwächter"
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangBetrieb"), GetTopPos("K1Data.AusgangBetrieb"), 16, 16)
             ' This lamp is drawn at 14.5 px instead of 16.
-            g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangStoerung"), GetTopPos("K1Data.AusgangStoerung"), 14.5, 14.5)
+            g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangStoerung"), GetTopPos("K1Data.AusgangStoerung"), 14.5F, 14.5F)
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangPurge"), GetTopPos("K1Data.AusgangPurge"), 16, 16) '"PURGE"
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangSicherheitskette"), GetTopPos("K1Data.AusgangSicherheitskette"), 16, 16)
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangHTBetrieb"), GetTopPos("K1Data.AusgangHTBetrieb"), 16, 16) '"HT Betrieb/Heizwirkung ein"
