@@ -369,7 +369,7 @@ Partial Public Class frmDeviceFCU500
             ' The project folder must already exist; the file is named after sDeviceKey with the
             ' .dev extension.
             If My.Computer.FileSystem.DirectoryExists(sPath) Then
-                fileout = sPath & "\" & myDevice.Identification.sDeviceKey & ".dev"
+                fileout = IO.Path.Combine(sPath, myDevice.Identification.sDeviceKey & ".dev")
                 ' Worked example: with Busdata = A and Writedata = W, this loop leaves ProjectData
                 ' = A and Busdata = W.
                 For i As Integer = 0 To myDevice.K5Paras.ViewItemInfonumber.Length - 1

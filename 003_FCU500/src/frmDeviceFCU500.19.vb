@@ -340,7 +340,7 @@ Partial Public Class frmDeviceFCU500
         ' Saving needs an existing project folder. The file is "<folder>\<sDeviceKey>.devt".
         ' Without the folder nothing is written and ProjectdataLoaded keeps its value.
         If My.Computer.FileSystem.DirectoryExists(project_full_name) Then
-            project_full_name = project_full_name & "\" & myDevice.Identification.sDeviceKey & ".devt"
+            project_full_name = IO.Path.Combine(project_full_name, myDevice.Identification.sDeviceKey & ".devt")
             myDevice.SaveContent(project_full_name)
             myDevice.K5Paras.ProjectdataLoaded = True				'to prevent redo set para values, unless project-file is closed and old data lost.
             Disable_enable_buttons()

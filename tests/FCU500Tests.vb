@@ -1,0 +1,197 @@
+Imports System.IO
+Imports TalriZo
+Imports Xunit
+Imports FCU500
+
+' Windows are driven on one thread at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The FCU500 plug-in as the main program joins it: the tool from the output folder, its device
+''' class and window offline, the device file, the temperatures, the K1 answer, the BCS3 file.
+''' </summary>
+Public Class FCU500Tests
+
+    ''' <summary>Seven HW parameters (FCU500, W, C1, F1, H1, no Ethernet), two parameters and the thermocouple limits.</summary>
+    Private Const DevText As String = "[Parameter]" & vbCrLf & "3157;2" & vbCrLf & "4098;10232" & vbCrLf & "3875;12730" & vbCrLf & "3876;12730" & vbCrLf & "3877;18730" & vbCrLf &
+        "[HWParas]" & vbCrLf & "3167;500" & vbCrLf & "3176;1" & vbCrLf & "3826;3" & vbCrLf & "3827;1" & vbCrLf &
+        "3828;1" & vbCrLf & "3829;1" & vbCrLf & "3166;0" & vbCrLf & "[END]" & vbCrLf
+
+    Private Shared Function FcuTool() As iDeviceTool
+        Return clsDeviceToolEnumerator.GetDeviceTools(TalriZoTests.OutputFolder).Single(Function(t) t.Info.Name = "FCU500")
+    End Function
+
+    Private Shared Function NewFolder() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "fcu" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>A user's click on a button, also on a tab page that is not in front.</summary>
+    Private Shared Sub Click(frm As Form, name As String)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.Controls.Find(name, True)(0), {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub WindowShowsProjectDataOfflineAndSavesTheDeviceFile()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        Using dialogs As New DialogCloser
+            device.Identification.sProjectFolder = folder
+            device.Identification.sDeviceKey = "dev1"
+            File.WriteAllText(Path.Combine(folder, "in.dev"), DevText)
+            Assert.Equal(Types.e_ErrorType.OK, device.LoadContent(Path.Combine(folder, "in.dev")))
+            Dim framework As New RecordingFramework
+            tool.ConnectedFramework = framework
+            Using frm = tool.GetNewForm("FCU500 1", device)
+                frm.Show()
+                Application.DoEvents()
+                Assert.Equal("FCU500 Fw-03 W C1 F1 H1 Kx", device.Identification.HWConfigStr)
+                Assert.Contains("(FCU500 Fw-03 W C1 F1 H1 Kx)", frm.Text)
+                Click(frm, "BtnLoad")
+                Assert.Equal(2, CType(frm.Controls.Find("CbBxP10", True)(0), ComboBox).SelectedIndex)
+                Assert.Equal("750", frm.Controls.Find("TxtBxP24", True)(0).Text)
+                Click(frm, "BtnSetDefaultParas")
+                Click(frm, "BtnValidateParas")
+                Assert.Equal("Parameter OK!", dialogs.Texts.Last)
+                Click(frm, "BtnSave")
+                Assert.Equal("File saved", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+            Assert.Equal({"FCU500 1"}, framework.Closed.ToArray())
+        End Using
+        Dim saved = File.ReadAllLines(Path.Combine(folder, "dev1.dev"))
+        Assert.Equal(49 + 7 + 3, saved.Length)
+        Assert.Contains("4098;10232", saved)
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub NewDeviceGetsItsHardwareConfiguration()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(3), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        device.Identification.sProjectFolder = folder
+        device.Identification.sDeviceKey = "dev2"
+        tool.ConnectedFramework = New RecordingFramework
+        Using New DialogCloser
+            Using frm = tool.GetNewForm("FCU505 1", device)
+                frm.Show()
+                Application.DoEvents()
+                For Each name In {"CbBxHWPara2", "CbBxHWPara3", "CbBxHWPara4", "CbBxHWPara5", "CbBxHWPara6"}
+                    CType(frm.Controls.Find(name, True)(0), ComboBox).SelectedIndex = 1
+                Next
+                Click(frm, "BtnHWConfig")
+                frm.Close()
+            End Using
+        End Using
+        Assert.Contains("Q C1 F1 H1 Kx", device.Identification.HWConfigStr)
+        Dim saved = File.ReadAllLines(Path.Combine(folder, "dev2.devt"))
+        Assert.Contains("3827;1", saved)
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub DeviceFileRoundTrip()
+        Dim folder = NewFolder()
+        Dim device As New clsDeviceFCU500
+        device.Identification.FWString = "KS03AA500A"
+        File.WriteAllText(Path.Combine(folder, "a.dev"), DevText)
+        Assert.Equal(Types.e_ErrorType.OK, device.LoadContent(Path.Combine(folder, "a.dev")))
+        Assert.Equal("FCU500 Fw-03 W C1 F1 H1 Kx", device.Identification.HWConfigStr)
+        Assert.Equal(Types.e_ErrorType.OK, device.SaveContent(Path.Combine(folder, "b.dev")))
+        Dim again As New clsDeviceFCU500
+        again.Identification.FWString = "KS03AA500A"
+        again.LoadContent(Path.Combine(folder, "b.dev"))
+        Assert.Equal(10232, again.K5Paras.ViewItemInfonumber(again.K5Paras.GetIndex(4098)).ProjectData)
+        Assert.Equal(3, again.K5HWParas.ViewItemInfonumber(again.K5HWParas.GetIndex(3826)).ProjectData)
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Theory>
+    <InlineData(Types.e_Temp_Unit.Celsius, 20.0, 50.0)>
+    <InlineData(Types.e_Temp_Unit.Fahrenheit, 68.1, 90.0)>
+    <InlineData(Types.e_Temp_Unit.Kelvin, 293.2, 50.0)>
+    Public Sub TemperaturesGoIntoTheUnitAndBack(unit As Types.e_Temp_Unit, absolute As Double, delta As Double)
+        Dim device As New clsDeviceFCU500
+        device.TempAnz.Unit = unit
+        ' 2932 = 293.2 K, 500 = 50.0 K difference
+        Assert.Equal(absolute, device.clc_temp(2932 \ 256, 2932 Mod 256, False))
+        Assert.Equal(delta, device.clc_temp(500 \ 256, 500 Mod 256, True))
+        Assert.Equal(293.2, device.Re_clc_temp(absolute, False))
+        Assert.Equal(50.0, device.Re_clc_temp(delta, True))
+    End Sub
+
+    <Fact>
+    Public Sub K1AnswerIsDecodedByItsLayout()
+        Dim device As New clsDeviceFCU500
+        device.K1Data = New clsDeviceFCU500.clsK1Data
+        device.TempAnz.Unit = Types.e_Temp_Unit.Celsius
+        Dim data As Byte() = {0, &H9, &H6, &H21, &H80, &H4, 0, 10, 0, 0, 4, 3, AscW("0"c), AscW("8"c), 0, 125, 2, 5, &H11, &H50, &H42, 0}
+        device.DataExchangeResult(Types.e_ErrorType.OK, data)
+        With device.K1Data
+            Assert.True(.DataValid)
+            Assert.True(.AusgangV1 And .AusgangBetrieb And Not .AusgangV2)
+            Assert.True(.AusgangReglerfreigabe And .AusgangKlappeAuf And Not .AusgangLDS)
+            Assert.True(.EingangStart And .EingangTC And Not .EingangReset)
+            Assert.True(.EingangBetriebsbereit And .EingangSTW And Not .EingangSTB)
+            Assert.Equal(10, .FCode)
+            Assert.Equal(4, .StepHB)
+            Assert.Equal(3, .ModusHB)
+            Assert.Equal("08", ChrW(.Anzeige(0)) & ChrW(.Anzeige(1)))
+            Assert.Equal(125, .Restlaufzeit)
+            Assert.Equal(5, .StatusBetrieb)
+            Assert.Equal(170.0, .Ofentemp)   ' &H1150 = 4432 = 443.2 K
+            Assert.Equal(&H42, .Bus_Eingang_neu)
+        End With
+        device.DataExchangeResult(Types.e_ErrorType.OK, data.Take(21).ToArray)
+        Assert.False(device.K1Data.DataValid)
+    End Sub
+
+    <Fact>
+    Public Sub Bcs3FileGoesIntoTheProjectData()
+        Dim folder = NewFolder()
+        Dim device As New clsDeviceFCU500
+        device.Init_ListInfonumbers(device.K5Paras, clsDeviceFCU500.AnzParas, clsDeviceFCU500.Listtag.Paras)
+        device.K5Paras.InitViewItem(0, 3157, 2, 1, 0, 0, 3, 0, 0)
+        device.K5Paras.InitViewItem(1, 3143, 2, 1, 0, 0, 65535, 0, 0)
+        File.WriteAllLines(Path.Combine(folder, "old.epk"), {"BCSoft3x", "3157;1", "3143;250", "9999;7", ""})
+        Assert.Equal(Types.e_ErrorType.OK, device.LoadBCS3Content(Path.Combine(folder, "old.epk")))
+        Assert.True(device.K5Paras.ProjectdataLoaded)
+        Assert.Equal(250, device.K5Paras.ViewItemInfonumber(1).ProjectData)
+        device.ConvertLoadedData(device.K5Paras)
+        Assert.Equal(1.0, device.K5Paras.GetValue(3157))
+        Directory.Delete(folder, True)
+    End Sub
+End Class
+
+''' <summary>
+''' Closes the modal message boxes a window opens while a test drives it, as a user would
+''' confirm them.
+''' </summary>
+Public Class DialogCloser
+    Implements IDisposable
+    Private WithEvents Tick As New Timer With {.Interval = 200}
+    ''' <summary>The texts of the closed boxes (Mono's message box keeps its text in msgbox_text).</summary>
+    Public ReadOnly Texts As New List(Of String)
+
+    Public Sub New()
+        Tick.Start()
+    End Sub
+
+    Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
+        For Each f In Application.OpenForms.Cast(Of Form).ToList
+            If f.Modal Then
+                Dim fi = f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Texts.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Tick.Dispose()
+    End Sub
+End Class
