@@ -53,7 +53,7 @@ Partial Public Class frmDeviceFCU500
                 If iFW >= 3 Then
                     GR.FillEllipse(GetColor("K1Data.BusKlappeAUF"), GetLeftPos("K1Data.EingangStart") + 28, GetTopPos("K1Data.EingangReset") + 22, 14.5F, 14.5F)
                     GR.FillEllipse(GetColor("K1Data.BusKlappeZU"), GetLeftPos("K1Data.EingangStart") + 28, GetTopPos("K1Data.EingangReset") + 43, 14.5F, 14.5F)
-                    GR.FillEllipse(GetColor("K1Data.K1Data.BusSPS"), GetLeftPos("K1Data.EingangStart") + 28, GetTopPos("K1Data.EingangRMFlammensignal"), 14.5F, 14.5F)
+                    GR.FillEllipse(GetColor("K1Data.BusSPS"), GetLeftPos("K1Data.EingangStart") + 28, GetTopPos("K1Data.EingangRMFlammensignal"), 14.5F, 14.5F)
                 End If
                 GR.FillEllipse(GetColor("K1Data.EingangRMFlammensignal"), GetLeftPos("K1Data.EingangRMFlammensignal"), GetTopPos("K1Data.EingangRMFlammensignal"), 14.5F, 14.5F)
 
