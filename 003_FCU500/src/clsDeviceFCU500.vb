@@ -29,7 +29,6 @@ Public Class clsDeviceFCU500
     Public RalravioStatEdit As clsListEditVisuItems
     Public RalravioCounterEdit As clsListEditVisuItems
     Public PowerModulCounterEdit As clsListEditVisuItems
-    Public ProcessEdit As clsListEditVisuItems
 
     Public K5Paras As clsListInfonumbers
     Public K5UserStat As clsListInfonumbers
@@ -144,16 +143,12 @@ Public Class clsDeviceFCU500
 
     Public StateStatCompleteUserStat As eStateStat = eStateStat.None
 
-    Public StateStatRW As eStatePara = eStatePara.None
-    Public MessageStateStatRW As String = ""
 
     Public StateStatCompleteRalravioStat As eStateStat = eStateStat.None
 
     Public StateHistRW As eStatePara = eStatePara.None
     Public MessageStateHistRW As String = ""
 
-    Public StatePowerModulStatRW As eStatePara = eStatePara.None
-    Public MessageStateModulStatRW As String = ""
 
     Public KdName As String
     Public PIN As UInt16
@@ -603,43 +598,6 @@ Public Class clsDeviceFCU500
 
 
     End Sub
-    ''' <summary>
-    ''' Two upper-case hex digits, high nibble first: 171 gives "AB".
-    ''' </summary>
-    Private Function ConvertToHexStr(ByVal aChar As Byte) As String
-        Dim result As String
-        Dim Digit(15) As Char
-        Digit(0) = "0"
-        Digit(1) = "1"
-        Digit(2) = "2"
-        Digit(3) = "3"
-        Digit(4) = "4"
-        Digit(5) = "5"
-        Digit(6) = "6"
-        Digit(7) = "7"
-        Digit(8) = "8"
-        Digit(9) = "9"
-        Digit(10) = "A"
-        Digit(11) = "B"
-        Digit(12) = "C"
-        Digit(13) = "D"
-        Digit(14) = "E"
-        Digit(15) = "F"
-
-        result = ""
-        Dim Nibble As Byte
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF0) >> 4
-        result = Digit(Nibble)
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF)
-        result &= Digit(Nibble)
-
-        Return result
-
-    End Function
 
     ''' <summary>
     ''' This only issues the request: True means it was handed to the interface, not that data
@@ -712,7 +670,7 @@ Public Class clsDeviceFCU500
 
         HWvar = CType(K5Identdata.GetValue(3167), UInt32)
 
-        ' Values above 100 keep only their last two digits, so 560 gives 60. The digits follow
+        ' Values above 100 keep only their last two digits, so 505 gives 05. The digits follow
         ' the high-byte character of 540.
         If HWvar > 100 Then HWvar = HWvar Mod 100
 
@@ -2450,20 +2408,6 @@ Public Class clsDeviceFCU500
 
         End Sub
 
-        Public Sub SetLabel(ByVal iInfoNr As UInt16, ByVal aText As String)
-            Dim ndx As Integer
-
-            For ndx = 0 To GetAnz() - 2
-                If EditVisuItems(ndx).Infonumber = iInfoNr Then
-                    EditVisuItems(ndx).Label.Text = aText
-                    Exit For
-
-                End If
-
-            Next
-
-
-        End Sub
 
 
         ''' <summary>
@@ -2486,63 +2430,8 @@ Public Class clsDeviceFCU500
 
         End Sub
 
-        ''' <summary>
-        ''' ndx must be below GetAnz() - 1, because the trailing slot is empty. Only the upper
-        ''' bound is checked.
-        ''' </summary>
-        Public Sub VisibleItem(ByVal ndx As Integer, ByVal bVisible As Boolean)
 
 
-            If ndx <= EditVisuItems.Length - 1 Then
-
-                EditVisuItems(ndx).Edit.Visible = bVisible
-                EditVisuItems(ndx).Label.Visible = bVisible
-
-
-            End If
-
-        End Sub
-
-        ''' <summary>
-        ''' Returns -1 when the info number is not present.
-        ''' </summary>
-        Public Function GetItemNdx(ByVal iInfoNr As UInt16) As Integer
-            Dim ndx As Integer
-            Dim retNdx As Integer = -1
-
-            For ndx = 0 To GetAnz() - 2
-                If EditVisuItems(ndx).Infonumber = iInfoNr Then
-                    retNdx = ndx
-                    Exit For
-
-                End If
-
-            Next
-
-            Return retNdx
-
-
-        End Function
-
-        Public Function GetIndexText(ByVal ndx As Integer) As String
-
-
-
-            If ndx <= EditVisuItems.Length - 1 Then
-                If Not IsNothing(EditVisuItems(ndx)) Then
-
-                    Return EditVisuItems(ndx).Label.Text
-                Else
-                    Return "unknown!"
-
-                End If
-
-            Else
-
-                Return "unknown!"
-
-            End If
-        End Function
         Public Sub SetIndexText(ByVal ndx As Integer, ByVal Text As String)
 
 
@@ -2854,67 +2743,6 @@ Public Class clsDeviceFCU500
 
 
         End Sub
-        ''' <summary>
-        ''' Changes only the item's settings. Unlike InitViewItem, Userdata is not recomputed
-        ''' with the new Gain and Offset.
-        ''' </summary>
-        Public Sub InitVisuParas(ByVal aInfoNr As UInt16,
-                                                        ByVal aDataType As Byte,
-                                                        ByVal aGain As Double,
-                                                        ByVal aOffset As Double,
-                                                        ByVal aMinlimit As Double,
-                                                        ByVal aMaxlimit As Double,
-                                                        ByVal aVisuPara1 As UInt16,
-                                                        ByVal aVisuPara2 As UInt16)
-            Dim ndx As UInteger
-
-            For ndx = 0 To CType(ViewItemInfonumber.Length - 1, UInteger)
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    ViewItemInfonumber(ndx).DataType = aDataType
-                    ViewItemInfonumber(ndx).Gain = aGain
-                    ViewItemInfonumber(ndx).Offset = aOffset
-                    ViewItemInfonumber(ndx).Minlimit = aMinlimit
-                    ViewItemInfonumber(ndx).Maxlimit = aMaxlimit
-                    ViewItemInfonumber(ndx).VisuPara1 = aVisuPara1
-                    ViewItemInfonumber(ndx).VisuPara2 = aVisuPara2
-
-
-                    Exit For
-                End If
-            Next
-
-        End Sub
-        ''' <summary>
-        ''' Integer part, then VisuPara2 decimals after a comma, both truncated: 12.75 with
-        ''' VisuPara2 1 gives "12,7". Returns "--" when the number is not in the list.
-        ''' </summary>
-        Public Function ShowAsStr(ByVal aInfoNr As UInt16) As String
-            Dim result As String = "--"
-            Dim NVal, temp As Double
-            Dim ndx As Integer
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-
-                    NVal = ViewItemInfonumber(ndx).Userdata
-
-                    temp = Math.Truncate(NVal)
-                    result = temp.ToString
-                    If ViewItemInfonumber(ndx).VisuPara2 > 0 Then
-
-                        NVal = (NVal - Math.Truncate(NVal)) * Math.Pow(10, ViewItemInfonumber(ndx).VisuPara2)
-                        temp = Math.Truncate(NVal)
-                        result &= "," & (temp).ToString
-
-
-                    End If
-                    Exit For
-                End If
-            Next
-
-            Return result
-
-        End Function
         Public Function getanz() As Integer
             Dim anz As Integer = ViewItemInfonumber.Length
 
@@ -2942,23 +2770,6 @@ Public Class clsDeviceFCU500
             End If
 
             Return ValuableData
-
-        End Function
-        Public Function getLimitString(ByVal aInfoNr As UInt16) As String
-            Dim ndx As Integer
-            Dim result As String = "--"
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    result = ViewItemInfonumber(ndx).Minlimit.ToString & "..." & _
-                                                                 ViewItemInfonumber(ndx).Maxlimit.ToString
-                    Exit For
-
-                End If
-
-            Next
-
-            Return result
 
         End Function
         Public Sub SetLimits(ByVal aInfoNr As UInt16,
