@@ -340,7 +340,7 @@ Partial Public Class frmDeviceFCU500
         ' Saving needs an existing project folder. The file is "<folder>\<sDeviceKey>.devt".
         ' Without the folder nothing is written and ProjectdataLoaded keeps its value.
         If My.Computer.FileSystem.DirectoryExists(project_full_name) Then
-            project_full_name = project_full_name & "\" & myDevice.Identification.sDeviceKey & ".devt"
+            project_full_name = IO.Path.Combine(project_full_name, myDevice.Identification.sDeviceKey & ".devt")
             myDevice.SaveContent(project_full_name)
             myDevice.K5Paras.ProjectdataLoaded = True				'to prevent redo set para values, unless project-file is closed and old data lost.
             Disable_enable_buttons()
@@ -357,9 +357,8 @@ Partial Public Class frmDeviceFCU500
 
         If TC.TabPages.IndexOf(Debug) > -1 Then TC.TabPages.Remove(Debug)
         If TCParameter.TabPages.IndexOf(TbPgBusmodul) > -1 Then TCParameter.TabPages.Remove(TbPgBusmodul)
-        ' The title must contain "(". Otherwise typarray has a single element and typarray(1)
-        ' throws. Only the text after the first "(" is searched for the codes.
-        typarray = Split(Me.Text, "(", 2)
+        ' Only the text after the first "(" is searched for the codes.
+        typarray = Split(Me.Text & "(", "(", 2)
 
         ' If both C0 and C1 appear, C1 is checked last and the page ends up shown. The same holds
         ' for H0 and H1.
