@@ -233,9 +233,18 @@ Module Program
         Return data
     End Function
 
-    ' FCU500: its layout is being defined by its device class; 48 zero bytes until then.
+    ''' <summary>
+    ''' FCU500: 21 bytes as clsDeviceFCU500.DataExchangeResult decodes them (its bytes 1..21): no
+    ''' outputs, inputs or codes, display "00", device status 1, furnace 298.2 K (25 °C),
+    ''' StatusCom 0.
+    ''' </summary>
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
-        Dim data(47) As Byte
+        Dim data(20) As Byte
+        data(11) = AscW("0"c)
+        data(12) = AscW("0"c)
+        data(15) = 1
+        data(17) = 2982 \ 256
+        data(18) = 2982 Mod 256
         Return data
     End Function
 
