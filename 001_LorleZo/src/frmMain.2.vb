@@ -597,7 +597,7 @@ Partial Public Class frmMain
 
         ' The tab page name is the same key as in frmCollection, so tab and window can be matched.
         ' The new tab is selected.
-        TabControl1.TabPages.Add(Name)
+        TabControl1.TabPages.Add(Name, Name)
         TabControl1.TabPages(TabControl1.TabPages.Count - 1).Name = Name
         TabControl1.TabPages(TabControl1.TabPages.Count - 1).Text = FullName
         TabControl1.SelectedIndex = TabControl1.TabPages.Count - 1
