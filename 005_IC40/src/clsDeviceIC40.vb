@@ -388,7 +388,7 @@ Public Class clsDeviceIC40
                             ' cut at the start, then six more after the next two.
                             Str = Str.Remove(0, 2)  'del BCU-x
                             Str = Str.Remove(2, 6)  'del .rev.x
-                            Str = "BCU" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
+                            Str = "IC" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
                         Case 3826   'ident controller BCU-FS
                             Select Case K5HWParas.ViewItemInfonumber(i).ProjectData
                                 Case 0

@@ -312,6 +312,7 @@ Partial Public Class frmDeviceIC40
         TabMain.TabPages.Remove(TabMain.TabPages.Item(TabMain.TabPages.Count - 1))
         ProgBarParas.Visible = False
         ProgBarParas.Value = 0
+        Disable_enable_buttons()
 
         If Not bDataLoaded Then
             For i = 0 To aDataRead.Length - 1
