@@ -88,4 +88,15 @@ Public Class IC40Tests
         Assert.False(dev.K1Data.DataValid)
     End Sub
 
+    <Fact>
+    Public Sub OfflineWindowOffersNoDeviceReadOrWrite()
+        Dim tool As New clsDeviceTool
+        tool.ConnectedFramework = New RecordingFramework
+        Using frm = CType(tool.GetNewForm("dev1", tool.GetNewDevice(0)), frmDeviceIC40)
+            frm.Show()
+            Assert.False(frm.BtnParasRead.Enabled Or frm.BtnParasWrite.Enabled Or frm.btnCommissioning.Enabled)
+            Assert.True(frm.BtnSetDefaultParas.Enabled)
+        End Using
+    End Sub
+
 End Class
