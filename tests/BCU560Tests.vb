@@ -124,4 +124,18 @@ Public Class BCU560Tests
             Assert.Contains(frm.TbPgStat_Hist.Text, dev.StatisticsContent)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub DeviceWithoutHardwareStaysUnconfiguredThroughItsDeviceFile()
+        Dim file = Path.Combine(Path.GetTempPath(), "bcu" & Guid.NewGuid.ToString("N") & ".dev")
+        Dim dev = CType(New clsDeviceTool().GetNewDevice(0), clsDeviceBCU560)
+        dev.SaveContent(file)
+        dev.LoadContent(file)
+        dev.SaveContent(file)
+        Dim loaded = CType(New clsDeviceTool().GetNewDevice(0), clsDeviceBCU560)
+        loaded.LoadContent(file)
+        IO.File.Delete(file)
+        Assert.False(loaded.K5Paras.ProjectdataLoaded Or loaded.K5HWParas.ProjectdataLoaded)
+    End Sub
+
 End Class

@@ -485,7 +485,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
@@ -495,7 +495,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
