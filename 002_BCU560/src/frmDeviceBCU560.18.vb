@@ -428,7 +428,7 @@ Partial Public Class frmDeviceBCU560
         ProgBarParas.Value = 0
 
         If so_as_write Then
-            set_default_Paras()
+            BtnSetDefaultParas_Click(Me, EventArgs.Empty)       ' the defaults with their dependency rules (P51 sets P52 on C0)
             Paras_from_dlg()
             For index = 0 To myDevice.K5Paras.ViewItemInfonumber.Length - 1
                 myDevice.K5Paras.ViewItemInfonumber(index).ProjectData = myDevice.K5Paras.ViewItemInfonumber(index).Writedata
