@@ -94,6 +94,8 @@ Public Class IC40Tests
         tool.ConnectedFramework = New RecordingFramework
         Using frm = CType(tool.GetNewForm("dev1", tool.GetNewDevice(0)), frmDeviceIC40)
             frm.Show()
+            frm.TabMain.SelectedTab = frm.TbPgParameters
+            frm.BtnSetDefaultParas.PerformClick()
             Assert.False(frm.BtnParasRead.Enabled Or frm.BtnParasWrite.Enabled Or frm.btnCommissioning.Enabled)
             Assert.True(frm.BtnSetDefaultParas.Enabled)
         End Using

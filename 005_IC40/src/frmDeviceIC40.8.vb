@@ -132,7 +132,7 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     ''' <summary>
-    ''' Enables writing only when every listed field has Tag 0. A Tag still Nothing compares equal
+    ''' Enables writing (with the device online) only when every listed field has Tag 0. A Tag still Nothing compares equal
     ''' to 0 here, so a field that was never validated counts as valid.
     ''' </summary>
     Private Sub checkTextBox(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -154,7 +154,7 @@ Partial Public Class frmDeviceIC40
             And txtBxClose.Tag = 0 _
             And txtBxIOFilter.Tag = 0 _
             And txtBxIOHysterese.Tag = 0 Then
-            BtnParasWrite.Enabled = True
+            BtnParasWrite.Enabled = Not IsNothing(myDevice) AndAlso myDevice.Identification.BeOnline
         Else
             BtnParasWrite.Enabled = False
         End If
