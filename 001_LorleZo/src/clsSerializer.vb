@@ -72,7 +72,9 @@ Public Class clsSerializer
         SyncLock Lock
             ' An idle request already waiting for the same client is not queued twice.
             If Prio = Prio_idle_service AndAlso Queue.Exists(Function(q) q.Prio = Prio AndAlso q.Client Is client) Then Return e_ErrorType.Ack
-            Dim i As Integer = Queue.FindIndex(Function(q) q.Prio > Prio)
+            ' Telegrams go in the order sent (a list read in several telegrams arrives in list
+            ' order, as TransferReady expects), idle requests after them.
+            Dim i As Integer = If(Prio = Prio_idle_service, -1, Queue.FindIndex(Function(q) q.Prio = Prio_idle_service))
             If i < 0 Then Queue.Add(r) Else Queue.Insert(i, r)
         End SyncLock
         SendNext()

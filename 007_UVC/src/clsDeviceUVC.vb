@@ -2005,14 +2005,17 @@ Partial Public Class clsDeviceUVC
     End Function
 
     ''' <summary>
-    ''' Decides whether a streamed counter applies to the connected unit. Unlisted numbers are
-    ''' always kept. Some depend on HWVariante, others on HW item 3828. While K5HWParas does not
+    ''' Decides whether a streamed counter applies to the connected unit. 0 marks a free slot
+    ''' of the stream (no counter) and is dropped. Other unlisted numbers are always kept. Some depend on HWVariante, others on HW item 3828. While K5HWParas does not
     ''' exist, those are kept; if 3828 is absent, GetValue yields 32768 and they are dropped.
     ''' </summary>
     Private Function DynamicCounter(ByVal Infonummer As UInt16) As Boolean
         Dim result As Boolean = True
 
         Select Case Infonummer
+            Case 0
+                result = False
+
             Case 3472, 3473, 3772, 3773
                 result = Identification.HWVariante.Contains("580")
 

@@ -508,14 +508,15 @@ Partial Public Class frmDeviceUVC
     End Sub
 
     ''' <summary>
-    ''' 32-bit values: the odd info number is the high word of the one before it.
+    ''' 32-bit values: the odd info number is the high word of the one before it; times
+    ''' (seconds) are shown in Unit = 3600 (hours).
     ''' </summary>
-    Private Sub ShowHighWords(ByVal aList As clsDeviceUVC.clsListInfonumbers, ByVal aEdit As clsDeviceUVC.clsListEditVisuItems)
+    Private Sub ShowHighWords(ByVal aList As clsDeviceUVC.clsListInfonumbers, ByVal aEdit As clsDeviceUVC.clsListEditVisuItems, Optional ByVal Unit As Double = 1)
         For Ind As Integer = 0 To aList.ViewItemInfonumber.Length - 1
             If aList.ViewItemInfonumber(Ind).DataValid Then
                 Dim myInd As UShort = aList.ViewItemInfonumber(Ind).InfoNumber
                 If aEdit.ItemAvail(CUShort(myInd - 1)) And Not aEdit.ItemAvail(myInd) Or (aEdit.ItemAvail(myInd) And aEdit.GetIndexText(aEdit.GetItemNdx(myInd)) = "") Then
-                    aEdit.SetEdit(CUShort(myInd - 1), aList.GetValue(CUShort(myInd - 1)) + 65536.0 * aList.ViewItemInfonumber(Ind).Userdata)
+                    aEdit.SetEdit(CUShort(myInd - 1), Math.Round((aList.GetValue(CUShort(myInd - 1)) + 65536.0 * aList.ViewItemInfonumber(Ind).Userdata) / Unit))
                 End If
             End If
         Next
@@ -539,12 +540,12 @@ Partial Public Class frmDeviceUVC
 
     Private Sub ShowUserTimeCnt()
         ShowListInEdits(myDevice.K5UserTimeCnt, myDevice.UserTimeCntEdit, AddressOf GetTimeCntText, GrpBxUserTimeCnt, 0)
-        ShowHighWords(myDevice.K5UserTimeCnt, myDevice.UserTimeCntEdit)
+        ShowHighWords(myDevice.K5UserTimeCnt, myDevice.UserTimeCntEdit, 3600)
     End Sub
 
     Private Sub ShowTimeCnt()
         ShowListInEdits(myDevice.K5TimeCnt, myDevice.TimeCntEdit, AddressOf GetTimeCntText, GrpBxTimeCnt, 0)
-        ShowHighWords(myDevice.K5TimeCnt, myDevice.TimeCntEdit)
+        ShowHighWords(myDevice.K5TimeCnt, myDevice.TimeCntEdit, 3600)
     End Sub
 
     Private Sub ShowUserCounter()

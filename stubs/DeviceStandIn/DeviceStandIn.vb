@@ -156,6 +156,7 @@ Module Program
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
+        If DeviceType = "UVC" Then InitUVC()
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
@@ -262,8 +263,69 @@ Module Program
         data(1) = 230
         data(2) = 1
         data(5) = 25
+        ' UV signal (0.1 %): a slow ramp 0..99.9 % so the live values and the logger move
+        Dim uv As Integer = (Environment.TickCount \ 100) Mod 1000
+        data(8) = CByte(uv >> 8) : data(9) = CByte(uv And &HFF)
         Return data
     End Function
+
+    ''' <summary>
+    ''' UVC: the values and streams its window reads. Threshold parameter 4366, counters as the
+    ''' window's text list names them (low word n, high word n + 1): overall 3456, 4374, 4378,
+    ''' 4382 (stream 17), user 3756, 4376, 4380, 4384 (stream 18), 100 bytes each, two
+    ''' little-endian numbers a 4-byte packet, 0 = no counter; max values 4390-4395, time counters
+    ''' 4370-4373, 4386-4389; stream 3 the fault bitmap (bit k of byte b = fault 8b + k + 1, 32
+    ''' bytes) with faults 2 and 8, their counts at 3200+n and 3500+n; stream 4 ten 20-byte history
+    ''' entries; stream 23 fifty 8-byte events (type, code, 2 reserve, second LE32); stream 24
+    ''' eighty histogram bins (LE32).
+    ''' </summary>
+    Private Sub InitUVC()
+        Info(4366) = 5000
+        Dim counters() As Integer = {3456, 4374, 4378, 4382, 3756, 4376, 4380, 4384}
+        For i As Integer = 0 To counters.Length - 1
+            Info(counters(i)) = CUShort(100 + 11 * i)
+            Info(counters(i) + 1) = CUShort(If(i Mod 4 = 0, 1, 0))
+        Next
+        Dim s17(99) As Byte, s18(99) As Byte
+        For i As Integer = 0 To 3
+            For h As Integer = 0 To 1
+                s17(4 * i + 2 * h) = CByte((counters(i) + h) And &HFF) : s17(4 * i + 2 * h + 1) = CByte((counters(i) + h) >> 8)
+                s18(4 * i + 2 * h) = CByte((counters(4 + i) + h) And &HFF) : s18(4 * i + 2 * h + 1) = CByte((counters(4 + i) + h) >> 8)
+            Next
+        Next
+        Streams(17) = s17 : Streams(18) = s18
+        For i As Integer = 0 To 5
+            Info(4390 + i) = CUShort(300 + 10 * i)
+        Next
+        For Each n As Integer In {4370, 4372, 4386, 4388}
+            Info(n) = 7200 : Info(n + 1) = 1
+        Next
+        Dim bitmap(31) As Byte
+        bitmap(0) = &H82
+        Streams(3) = bitmap
+        Info(3202) = 4 : Info(3208) = 1 : Info(3502) = 2 : Info(3508) = 1
+        Dim hist(199) As Byte
+        For i As Integer = 0 To 2
+            Dim std As Integer = 3600 * (10 + 5 * i)
+            hist(20 * i + 12) = CByte(std And &HFF) : hist(20 * i + 13) = CByte((std >> 8) And &HFF) : hist(20 * i + 14) = CByte(std >> 16)
+            hist(20 * i + 18) = CByte(If(i = 1, 8, 2))
+        Next
+        Streams(4) = hist
+        Dim events(399) As Byte
+        For i As Integer = 0 To 11
+            events(8 * i) = CByte(1 + i Mod 7)
+            events(8 * i + 1) = CByte(If(i Mod 7 < 4, 2, 0))
+            Dim sec As Integer = 3600 * (i + 1)
+            events(8 * i + 4) = CByte(sec And &HFF) : events(8 * i + 5) = CByte((sec >> 8) And &HFF) : events(8 * i + 6) = CByte(sec >> 16)
+        Next
+        Streams(23) = events
+        Dim bins(319) As Byte
+        For i As Integer = 0 To 79
+            Dim v As Integer = CInt(1000 * Math.Exp(-((i - 45) ^ 2) / 60.0))
+            bins(4 * i) = CByte(v And &HFF) : bins(4 * i + 1) = CByte(v >> 8)
+        Next
+        Streams(24) = bins
+    End Sub
 #End Region
 
 #Region "Telegrams"
