@@ -515,7 +515,7 @@ Partial Public Class frmDeviceUVC
         For Ind As Integer = 0 To aList.ViewItemInfonumber.Length - 1
             If aList.ViewItemInfonumber(Ind).DataValid Then
                 Dim myInd As UShort = aList.ViewItemInfonumber(Ind).InfoNumber
-                If aEdit.ItemAvail(CUShort(myInd - 1)) And Not aEdit.ItemAvail(myInd) Or (aEdit.ItemAvail(myInd) And aEdit.GetIndexText(aEdit.GetItemNdx(myInd)) = "") Then
+                If aEdit.ItemAvail(CUShort(myInd - 1)) And Not aEdit.ItemAvail(myInd) Or (aEdit.ItemAvail(myInd) AndAlso aEdit.GetIndexText(aEdit.GetItemNdx(myInd)) = "") Then
                     aEdit.SetEdit(CUShort(myInd - 1), Math.Round((aList.GetValue(CUShort(myInd - 1)) + 65536.0 * aList.ViewItemInfonumber(Ind).Userdata) / Unit))
                 End If
             End If
