@@ -277,7 +277,7 @@ Module Program
     ''' 4370-4373, 4386-4389; stream 3 the fault bitmap (bit k of byte b = fault 8b + k + 1, 32
     ''' bytes) with faults 2 and 8, their counts at 3200+n and 3500+n; stream 4 ten 20-byte history
     ''' entries; stream 23 fifty 8-byte events (type, code, 2 reserve, second LE32); stream 24
-    ''' eighty histogram bins (LE32).
+    ''' eighty histogram bins (LE32, up to 250: the window's chart shows 0-260).
     ''' </summary>
     Private Sub InitUVC()
         Info(4366) = 5000
@@ -321,7 +321,7 @@ Module Program
         Streams(23) = events
         Dim bins(319) As Byte
         For i As Integer = 0 To 79
-            Dim v As Integer = CInt(1000 * Math.Exp(-((i - 45) ^ 2) / 60.0))
+            Dim v As Integer = CInt(250 * Math.Exp(-((i - 45) ^ 2) / 60.0))
             bins(4 * i) = CByte(v And &HFF) : bins(4 * i + 1) = CByte(v >> 8)
         Next
         Streams(24) = bins
