@@ -1094,8 +1094,8 @@ Public Class clsDataInterfaceChipCom
                 lresult = myCommInterface.ServiceRequest(Me, TxStr, 0, IdentData5)
                 If lresult = e_ErrorType.OK Then
                     lresult = e_ErrorType.NotOK
-                    in_array(0) = 4011    '15011 SPSI: TCP/IP Flags
-                    in_array(1) = 4012    '15012 SPSI: TCP/IP ControlByte
+                    in_array(0) = 4010    ' serial number, low word (as the plug-ins' CheckIdentdata reads it)
+                    in_array(1) = 4011    ' serial number, high word
                     build_K5_telegramm(in_array, TxStr)
                     lresult = myCommInterface.ServiceRequest(Me, TxStr, 0, IdentData6)
                 End If

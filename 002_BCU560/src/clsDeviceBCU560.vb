@@ -1543,8 +1543,8 @@ Public Class clsDeviceBCU560
     ''' Access-check step of every write and reset chain. Below Need_Accesslevel, the first
     ''' answer triggers a login with DevicePin. A second insufficient answer sets bWrongPin,
     ''' resets the counter and copies Busdata back into Writedata for pending writes, which
-    ''' drops the edits. GetMode is issued again in both cases, so the next answer re-checks the
-    ''' level.
+    ''' drops the edits; the refused PIN ends the chain (the pending writes are no longer
+    ''' Writing, so no K1 answer restarts it). After the login GetMode re-checks the level.
     ''' </summary>
     Public Overrides Sub GetModeResult(ByVal Result As e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte)
         ProgMode_ON = Progmode
@@ -1558,6 +1558,7 @@ Public Class clsDeviceBCU560
                 bWrongPin = True
                 AnzSetPin = 0
                 If StateKdNameRW = eStatePara.Writing Then
+                    StateKdNameRW = eStatePara.None
                     For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
                         If K5KundenName.ViewItemInfonumber(i).Busdata <> K5KundenName.ViewItemInfonumber(i).Writedata Then
                             K5KundenName.ViewItemInfonumber(i).Writedata = K5KundenName.ViewItemInfonumber(i).Busdata
@@ -1566,6 +1567,7 @@ Public Class clsDeviceBCU560
                     Next
                 End If
                 If StatePINRW = eStatePara.Writing Then
+                    StatePINRW = eStatePara.None
                     For i As Integer = 0 To K5PIN.ViewItemInfonumber.Length - 1
                         If K5PIN.ViewItemInfonumber(i).Busdata <> K5PIN.ViewItemInfonumber(i).Writedata Then
                             K5PIN.ViewItemInfonumber(i).Writedata = K5PIN.ViewItemInfonumber(i).Busdata
@@ -1574,6 +1576,7 @@ Public Class clsDeviceBCU560
                     Next
                 End If
                 If StateParaRW = eStatePara.Writing Then
+                    StateParaRW = eStatePara.None
                     For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                         If K5Paras.ViewItemInfonumber(i).Busdata <> K5Paras.ViewItemInfonumber(i).Writedata Then
                             K5Paras.ViewItemInfonumber(i).Writedata = K5Paras.ViewItemInfonumber(i).Busdata
@@ -1581,6 +1584,7 @@ Public Class clsDeviceBCU560
                         End If
                     Next
                 End If
+                Exit Sub
             End If
             myDataInterface.GetMode(Me)
 

@@ -128,8 +128,8 @@ Module Program
     ''' <summary>
     ''' The identity info numbers clsDataInterfaceChipCom.GetIdentData reads, chosen so that the
     ''' device type's plug-in (GetNewDeviceByIdent) recognises them: firmware string 537-541 (two
-    ''' characters a word), HW variant = character of 540's high byte + 3167 (two digits), IdentNr
-    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4011/4012, name 3886-3895,
+    ''' characters a word), HW variant = character of 540's high byte + 3167 (last two digits), IdentNr
+    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4010/4011 (low/high word), name 3886-3895,
     ''' customer variant 3166, device type 4218 (1: a device with a bus module, so the topology offers
     ''' its network settings), FSoE 4217, station 3958, PIN 3154, IP/mask/gateway 4206-4211, MAC
     ''' 5110-5115; K9 stream 1 holds the network name.
@@ -137,7 +137,7 @@ Module Program
     Private Sub InitTable()
         Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
         Select Case DeviceType
-            Case "BCU560" : fw = "KS01AA560A" : hw = 60 : identNr = 84560001
+            Case "BCU560" : fw = "KS01AA560A" : hw = 560 : identNr = 84560001
             Case "FCU500" : fw = "KS03AA500A" : hw = 0 : identNr = 84500001
             Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
             Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
@@ -150,8 +150,8 @@ Module Program
         Info(4006) = CUShort(identNr >> 16)
         Info(4014) = Asc("A"c)
         Info(4009) = CUShort(24 * 256 + 10)
-        Info(4011) = CUShort(1000 + MyIP(3))
-        Info(4012) = 0
+        Info(4010) = CUShort(1000 + MyIP(3))
+        Info(4011) = 0
         Info(3166) = 0
         Info(4218) = 1
         Info(4217) = 0
