@@ -1336,22 +1336,8 @@ Partial Public Class clsDeviceUVC
 
 
             Else
-                ' For interface type 1, the first pass parks a pending PIN or parameter write
-                ' in EthernetRequest, and nothing is written in that pass. Once something sets
-                ' Ethernet_OK and this method runs again, the state turns back into Writing,
-                ' and the write below goes ahead in the same pass.
-                If InterfaceTyp = 1 Then    'USB
-                    If StatePINRW = eStatePara.Writing Or StateParaRW = eStatePara.Writing Then
-                        If StatePINRW = eStatePara.Writing Then StatePINRW = eStatePara.EthernetRequest
-                        If StateParaRW = eStatePara.Writing Then StateParaRW = eStatePara.EthernetRequest
-                    End If
-                    If StatePINRW = eStatePara.Ethernet_OK Or StateParaRW = eStatePara.Ethernet_OK Then
-                        If StatePINRW = eStatePara.Ethernet_OK Then StatePINRW = eStatePara.Writing
-                        If StateParaRW = eStatePara.Ethernet_OK Then StateParaRW = eStatePara.Writing
-
-                    End If
-                End If
-
+                ' The UVC window asks for no programming-mode confirmation over Ethernet (the
+                ' BCU560's EthernetRequest step): the write goes ahead on every interface.
                 ' Only one pending write is served per call, in the order customer name, PIN,
                 ' parameters. The name and PIN blocks leave with Exit Sub, and the parameter
                 ' block is last.
