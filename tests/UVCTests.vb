@@ -1,11 +1,13 @@
 Imports System.IO
+Imports LorleZo
 Imports TalriZo
 Imports UVC
 Imports Xunit
 
 ''' <summary>
 ''' The UVC plug-in's device class as its window drives it: the device file, the K1 telegram,
-''' the K1 logger's CSV and the flame histogram stream.
+''' the K1 logger's CSV and the flame histogram stream; online against the device stand-in, the
+''' statistics read and a parameter written and read back.
 ''' </summary>
 Public Class UVCTests
 
@@ -94,6 +96,92 @@ Public Class UVCTests
         Next
         Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateOutputRW)
         Assert.Equal(256UI + 70UI, dev.K9_Output_Stream(70))
+    End Sub
+
+    ''' <summary>
+    ''' A UVC device as the program joins it when its window opens online: found by the Ethernet
+    ''' scan (EthernetTests' helpers), its plug-in's device class on a data interface through the
+    ''' monitor's serializer. The answers come on the link threads.
+    ''' </summary>
+    Private Shared Function OnlineDevice(ByVal m As iConnectionMonitor, ByVal events As EthernetTests.Events, ByVal address As String) As clsDeviceUVC
+        Dim id = EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = address)
+        Assert.NotNull(id)
+        DeviceTools.LoadDeviceTools()
+        Dim info As iDeviceTool.s_Variant = Nothing
+        Dim dev = CType(DeviceTools.SearchDevice(id, info), clsDeviceUVC)
+        Dim di As New clsDataInterfaceChipCom
+        di.CommInterface = m(id)
+        dev.ConnectedDataInterface = di
+        di.CommInterface.AddClient(di)
+        Return dev
+    End Function
+
+    Private Shared Function WaitUntil(ByVal done As Func(Of Boolean)) As Boolean
+        Dim until As Date = Now.AddSeconds(15)
+        While Not done() And Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        Return done()
+    End Function
+
+    <Fact>
+    Public Sub StatisticsReadTakesOnlyTheStreamedCounters()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("UVC", "127.0.0.171")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.171")
+            dev.Init_ListInfonumbers(dev.K5Stat, 0, clsDeviceUVC.Listtag.Stat)
+            dev.Init_ListInfonumbers(dev.K5StatCounter, 0, clsDeviceUVC.Listtag.StatCounter)
+
+            Assert.True(dev.StartReadCompleteRalravioStat())
+            Assert.True(WaitUntil(Function() dev.StateStatCompleteRalravioStat = clsDeviceUVC.eStateStat.ReadingErrorsReady))
+
+            ' Stream 17 has 100 bytes: four counters (low and high word), then free slots (0).
+            Assert.Equal({3456US, 3457US, 4374US, 4375US, 4378US, 4379US, 4382US, 4383US},
+                         dev.K5StatCounter.ViewItemInfonumber.Select(Function(v) v.InfoNumber).ToArray())
+            Assert.True(dev.TransferReady(dev.K5StatCounter, True))
+            Assert.Equal(100.0, dev.K5StatCounter.GetValue(3456))
+            ' The fault bitmap (stream 3) names faults 2 and 8.
+            Assert.Equal({3202US, 3208US}, dev.K5Stat.ViewItemInfonumber.Select(Function(v) v.InfoNumber).ToArray())
+            Assert.Equal(4.0, dev.K5Stat.GetValue(3202))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ParameterWrittenOverEthernetIsReadBack()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("UVC", "127.0.0.172")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.172")
+            dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceUVC.Listtag.Paras)
+            dev.K5Paras.InitViewItem(0, 4366, 2, 1, 0, 2000, 8000, 4, 0)
+            Assert.True(dev.StartReadParas())
+            WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.ReadingReady)
+            Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateParaRW)
+            Assert.Equal(5000.0, dev.K5Paras.GetValue(4366))
+
+            ' As the window writes: the changed item invalid, the PIN, then the chain (identity,
+            ' K1 access check, PIN level, programming mode, write, CRC, programming mode off).
+            dev.K5Paras.ViewItemInfonumber(0).Writedata = 7000
+            dev.K5Paras.ViewItemInfonumber(0).DataValid = False
+            dev.DevicePin = 1234
+            dev.StartWriteParas()
+            WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.WritingReady)
+            Assert.Equal(clsDeviceUVC.eStatePara.WritingReady, dev.StateParaRW)
+            ' Leaving programming mode over Ethernet restarts the device: the monitor finds it anew.
+            Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.172"))
+
+            Assert.True(dev.StartReadParas())
+            WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.ReadingReady)
+            Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateParaRW)
+            Assert.Equal(7000.0, dev.K5Paras.GetValue(4366))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
     End Sub
 
 End Class
