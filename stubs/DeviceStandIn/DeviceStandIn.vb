@@ -326,6 +326,22 @@ Module Program
         Next
         Streams(24) = bins
     End Sub
+
+    ''' <summary>UVC resets (K8): 2898 the user statistics, 2925 the history.</summary>
+    Private Sub ResetUVC(ByVal cmd As Integer)
+        If cmd = 2898 Then
+            For Each n As Integer In {3756, 4376, 4380, 4384, 4372, 4388}
+                Info(n) = 0 : Info(n + 1) = 0
+            Next
+            For Each n As Integer In {4393, 4394, 4395, 3502, 3508}
+                Info(n) = 0
+            Next
+        End If
+        If cmd = 2925 Then
+            Dim hist(199) As Byte
+            Streams(4) = hist
+        End If
+    End Sub
 #End Region
 
 #Region "Telegrams"
@@ -473,6 +489,7 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "UVC" And t.Length > 4 Then ResetUVC(t(2) * 256 + t(3))
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
