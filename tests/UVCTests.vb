@@ -7,7 +7,7 @@ Imports Xunit
 ''' <summary>
 ''' The UVC plug-in's device class as its window drives it: the device file, the K1 telegram,
 ''' the K1 logger's CSV and the flame histogram stream; online against the device stand-in, the
-''' statistics read and a parameter written and read back.
+''' statistics read, a parameter written and read back, a reset refused for a wrong PIN.
 ''' </summary>
 Public Class UVCTests
 
@@ -179,6 +179,23 @@ Public Class UVCTests
             WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.ReadingReady)
             Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateParaRW)
             Assert.Equal(7000.0, dev.K5Paras.GetValue(4366))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WrongPinEndsTheStatisticsReset()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("UVC", "127.0.0.173")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.173")
+            dev.DevicePin = 9999
+            dev.StartResetUserStat()
+            Assert.True(WaitUntil(Function() dev.bWrongPin))
+            ' The chain stops: no further login attempt keeps the reset pending.
+            Assert.True(WaitUntil(Function() dev.StateUserStatRW = clsDeviceUVC.eStatePara.None))
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try
