@@ -128,8 +128,8 @@ Module Program
     ''' <summary>
     ''' The identity info numbers clsDataInterfaceChipCom.GetIdentData reads, chosen so that the
     ''' device type's plug-in (GetNewDeviceByIdent) recognises them: firmware string 537-541 (two
-    ''' characters a word), HW variant = character of 540's high byte + 3167 (two digits), IdentNr
-    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4011/4012, name 3886-3895,
+    ''' characters a word), HW variant = character of 540's high byte + 3167 (last two digits), IdentNr
+    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4010/4011 (low/high word), name 3886-3895,
     ''' customer variant 3166, device type 4218 (1: a device with a bus module, so the topology offers
     ''' its network settings), FSoE 4217, station 3958, PIN 3154, IP/mask/gateway 4206-4211, MAC
     ''' 5110-5115; K9 stream 1 holds the network name.
@@ -137,7 +137,7 @@ Module Program
     Private Sub InitTable()
         Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
         Select Case DeviceType
-            Case "BCU560" : fw = "KS01AA560A" : hw = 60 : identNr = 84560001
+            Case "BCU560" : fw = "KS01AA560A" : hw = 560 : identNr = 84560001
             Case "FCU500" : fw = "KS03AA500A" : hw = 0 : identNr = 84500001
             Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
             Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
@@ -150,12 +150,13 @@ Module Program
         Info(4006) = CUShort(identNr >> 16)
         Info(4014) = Asc("A"c)
         Info(4009) = CUShort(24 * 256 + 10)
-        Info(4011) = CUShort(1000 + MyIP(3))
-        Info(4012) = 0
+        Info(4010) = CUShort(1000 + MyIP(3))
+        Info(4011) = 0
         Info(3166) = 0
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
+        If DeviceType = "UVC" Then InitUVC()
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
@@ -271,8 +272,85 @@ Module Program
         data(1) = 230
         data(2) = 1
         data(5) = 25
+        ' UV signal (0.1 %): a slow ramp 0..99.9 % so the live values and the logger move
+        Dim uv As Integer = (Environment.TickCount \ 100) Mod 1000
+        data(8) = CByte(uv >> 8) : data(9) = CByte(uv And &HFF)
         Return data
     End Function
+
+    ''' <summary>
+    ''' UVC: the values and streams its window reads. Threshold parameter 4366, counters as the
+    ''' window's text list names them (low word n, high word n + 1): overall 3456, 4374, 4378,
+    ''' 4382 (stream 17), user 3756, 4376, 4380, 4384 (stream 18), 100 bytes each, two
+    ''' little-endian numbers a 4-byte packet, 0 = no counter; max values 4390-4395, time counters
+    ''' 4370-4373, 4386-4389; stream 3 the fault bitmap (bit k of byte b = fault 8b + k + 1, 32
+    ''' bytes) with faults 2 and 8, their counts at 3200+n and 3500+n; stream 4 ten 20-byte history
+    ''' entries; stream 23 fifty 8-byte events (type, code, 2 reserve, second LE32); stream 24
+    ''' eighty histogram bins (LE32, up to 250: the window's chart shows 0-260).
+    ''' </summary>
+    Private Sub InitUVC()
+        Info(4366) = 5000
+        Dim counters() As Integer = {3456, 4374, 4378, 4382, 3756, 4376, 4380, 4384}
+        For i As Integer = 0 To counters.Length - 1
+            Info(counters(i)) = CUShort(100 + 11 * i)
+            Info(counters(i) + 1) = CUShort(If(i Mod 4 = 0, 1, 0))
+        Next
+        Dim s17(99) As Byte, s18(99) As Byte
+        For i As Integer = 0 To 3
+            For h As Integer = 0 To 1
+                s17(4 * i + 2 * h) = CByte((counters(i) + h) And &HFF) : s17(4 * i + 2 * h + 1) = CByte((counters(i) + h) >> 8)
+                s18(4 * i + 2 * h) = CByte((counters(4 + i) + h) And &HFF) : s18(4 * i + 2 * h + 1) = CByte((counters(4 + i) + h) >> 8)
+            Next
+        Next
+        Streams(17) = s17 : Streams(18) = s18
+        For i As Integer = 0 To 5
+            Info(4390 + i) = CUShort(300 + 10 * i)
+        Next
+        For Each n As Integer In {4370, 4372, 4386, 4388}
+            Info(n) = 7200 : Info(n + 1) = 1
+        Next
+        Dim bitmap(31) As Byte
+        bitmap(0) = &H82
+        Streams(3) = bitmap
+        Info(3202) = 4 : Info(3208) = 1 : Info(3502) = 2 : Info(3508) = 1
+        Dim hist(199) As Byte
+        For i As Integer = 0 To 2
+            Dim std As Integer = 3600 * (10 + 5 * i)
+            hist(20 * i + 12) = CByte(std And &HFF) : hist(20 * i + 13) = CByte((std >> 8) And &HFF) : hist(20 * i + 14) = CByte(std >> 16)
+            hist(20 * i + 18) = CByte(If(i = 1, 8, 2))
+        Next
+        Streams(4) = hist
+        Dim events(399) As Byte
+        For i As Integer = 0 To 11
+            events(8 * i) = CByte(1 + i Mod 7)
+            events(8 * i + 1) = CByte(If(i Mod 7 < 4, 2, 0))
+            Dim sec As Integer = 3600 * (i + 1)
+            events(8 * i + 4) = CByte(sec And &HFF) : events(8 * i + 5) = CByte((sec >> 8) And &HFF) : events(8 * i + 6) = CByte(sec >> 16)
+        Next
+        Streams(23) = events
+        Dim bins(319) As Byte
+        For i As Integer = 0 To 79
+            Dim v As Integer = CInt(250 * Math.Exp(-((i - 45) ^ 2) / 60.0))
+            bins(4 * i) = CByte(v And &HFF) : bins(4 * i + 1) = CByte(v >> 8)
+        Next
+        Streams(24) = bins
+    End Sub
+
+    ''' <summary>UVC resets (K8): 2898 the user statistics, 2925 the history.</summary>
+    Private Sub ResetUVC(ByVal cmd As Integer)
+        If cmd = 2898 Then
+            For Each n As Integer In {3756, 4376, 4380, 4384, 4372, 4388}
+                Info(n) = 0 : Info(n + 1) = 0
+            Next
+            For Each n As Integer In {4393, 4394, 4395, 3502, 3508}
+                Info(n) = 0
+            Next
+        End If
+        If cmd = 2925 Then
+            Dim hist(199) As Byte
+            Streams(4) = hist
+        End If
+    End Sub
 #End Region
 
 #Region "Telegrams"
@@ -420,6 +498,7 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "UVC" And t.Length > 4 Then ResetUVC(t(2) * 256 + t(3))
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
