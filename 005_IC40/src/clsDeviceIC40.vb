@@ -388,7 +388,7 @@ Public Class clsDeviceIC40
                             ' cut at the start, then six more after the next two.
                             Str = Str.Remove(0, 2)  'del BCU-x
                             Str = Str.Remove(2, 6)  'del .rev.x
-                            Str = "BCU" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
+                            Str = "IC" & K5HWParas.ViewItemInfonumber(i).ProjectData.ToString & " Fw-" & Str & " "
                         Case 3826   'ident controller BCU-FS
                             Select Case K5HWParas.ViewItemInfonumber(i).ProjectData
                                 Case 0
@@ -485,7 +485,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
@@ -495,7 +495,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
