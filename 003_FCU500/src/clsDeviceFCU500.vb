@@ -1527,8 +1527,8 @@ Public Class clsDeviceFCU500
     ''' Access-check step of every write and reset chain. Below Need_Accesslevel, the first
     ''' answer triggers a login with DevicePin. A second insufficient answer sets bWrongPin,
     ''' resets the counter and copies Busdata back into Writedata for pending writes, which
-    ''' drops the edits. GetMode is issued again in both cases, so the next answer re-checks the
-    ''' level.
+    ''' drops the edits and ends the chain. After a login GetMode is issued again, so the next
+    ''' answer re-checks the level.
     ''' </summary>
     Public Overrides Sub GetModeResult(ByVal Result As e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte)
         ProgMode_ON = Progmode
@@ -1565,6 +1565,8 @@ Public Class clsDeviceFCU500
                         End If
                     Next
                 End If
+                ' The chain ends here: another GetMode would log in with the wrong PIN again.
+                Exit Sub
             End If
             myDataInterface.GetMode(Me)
 

@@ -309,6 +309,9 @@ Partial Public Class frmDeviceFCU500
         If TCParameter.TabPages.IndexOf(TbPgTemps) < 0 Then TCParameter.TabPages.Insert(1, TbPgTemps)
         If TCParameter.TabPages.IndexOf(TbPgAir) < 0 Then TCParameter.TabPages.Insert(2, TbPgAir)
         If TCParameter.TabPages.IndexOf(TbPgCommon) < 0 Then TCParameter.TabPages.Insert(3, TbPgCommon)
+        ' The pages in front stay selected (Mono keeps showing them, but under the first tab).
+        TC.SelectedTab = TbPgParameters
+        TCParameter.SelectedTab = TbPgExtras
 
         ShowHWParas()
 

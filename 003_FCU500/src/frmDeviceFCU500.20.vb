@@ -164,6 +164,8 @@ Partial Public Class frmDeviceFCU500
         End If
         ' A previous-generation file can only be taken over offline.
         GrpBxBCS3.Visible = Not myDevice.Identification.BeOnline
+        ' In its place online: the customer name, read from and written to the device.
+        GrpBxDevicename.Visible = myDevice.Identification.BeOnline
 
         iCountTimeout = 0
         DynamicTabs()
@@ -175,6 +177,9 @@ Partial Public Class frmDeviceFCU500
         PictureBox2.Location = PictureBox1.Location
         PictureBox2.Size = PictureBox1.Size
         PictureBox2.Image = PictureBox1.Image
+        ' Behind the display, codes and states that the Designer adds after it, before the panel.
+        PictureBox2.SendToBack()
+        PictureBox1.SendToBack()
 
         TempAnzMerker = myDevice.TempAnz.Unit
         Set_Temperature_Unit()

@@ -138,7 +138,7 @@ Module Program
         Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
         Select Case DeviceType
             Case "BCU560" : fw = "KS01AA560A" : hw = 60 : identNr = 84560001
-            Case "FCU500" : fw = "KS03AA500A" : hw = 0 : identNr = 84500001
+            Case "FCU500" : fw = "KS03AA500A" : hw = 500 : identNr = 84500001
             Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
             Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
         End Select
@@ -156,6 +156,20 @@ Module Program
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
+        ' FCU500: CheckIdentdata takes the serial number as 4011 (high word) and 4010, the link as
+        ' 4012 (high word) and 4011: one value in all three words reads the same both ways.
+        If DeviceType = "FCU500" Then Info(4010) = Info(4011) : Info(4012) = Info(4011)
+        ' FCU500: the thermocouple limits K, N, S (0.1 K) that its window takes as P24/P25 maxima.
+        If DeviceType = "FCU500" Then Info(3875) = 12730 : Info(3876) = 12730 : Info(3877) = 18730
+        ' FCU500 statistics: streams 12 (total) and 13 (user) list the counters as info numbers,
+        ' low byte first (hours at mains, low and high word, 3458/3459 and 3758/3759), stream 3
+        ' one error bit (3501 user, 3201 total: code 1); with a value each.
+        If DeviceType = "FCU500" Then
+            Streams(12) = {&H82, &HD, &H83, &HD} : ReDim Preserve Streams(12)(99)
+            Streams(13) = {&HAE, &HE, &HAF, &HE} : ReDim Preserve Streams(13)(99)
+            Streams(3) = New Byte(31) {} : Streams(3)(0) = 1
+            Info(3458) = 120 : Info(3758) = 50 : Info(3501) = 2 : Info(3201) = 3
+        End If
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
