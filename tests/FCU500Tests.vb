@@ -1,4 +1,5 @@
 Imports System.IO
+Imports LorleZo
 Imports TalriZo
 Imports Xunit
 Imports FCU500
@@ -8,7 +9,8 @@ Imports FCU500
 
 ''' <summary>
 ''' The FCU500 plug-in as the main program joins it: the tool from the output folder, its device
-''' class and window offline, the device file, the temperatures, the K1 answer, the BCS3 file.
+''' class and window offline, the device file, the temperatures, the K1 answer, the BCS3 file;
+''' online against the device stand-in, the identification and a parameter write with the PIN.
 ''' </summary>
 Public Class FCU500Tests
 
@@ -164,6 +166,93 @@ Public Class FCU500Tests
         device.ConvertLoadedData(device.K5Paras)
         Assert.Equal(1.0, device.K5Paras.GetValue(3157))
         Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' An FCU500 as the program joins it when its window opens online: found by the Ethernet scan
+    ''' (EthernetTests' helpers), taken by its plug-in, its device class on a data interface
+    ''' through the monitor's serializer, Ethernet as frmMain sets it, K1 data as the window's Load
+    ''' gives it. Answers come on the link threads.
+    ''' </summary>
+    Private Shared Function OnlineDevice(ByVal m As iConnectionMonitor, ByVal events As EthernetTests.Events, ByVal address As String, ByRef info As iDeviceTool.s_Variant) As clsDeviceFCU500
+        Dim id = EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = address)
+        Assert.NotNull(id)
+        DeviceTools.LoadDeviceTools()
+        Dim dev = CType(DeviceTools.SearchDevice(id, info), clsDeviceFCU500)
+        Dim di As New clsDataInterfaceChipCom
+        di.CommInterface = m(id)
+        dev.ConnectedDataInterface = di
+        di.CommInterface.AddClient(di)
+        dev.InterfaceTyp = 1
+        dev.K1Data = New clsDeviceFCU500.clsK1Data
+        Return dev
+    End Function
+
+    Private Shared Function WaitUntil(ByVal done As Func(Of Boolean)) As Boolean
+        Dim until As Date = Now.AddSeconds(15)
+        While Not done() And Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        Return done()
+    End Function
+
+    <Fact>
+    Public Sub StandInIsIdentifiedAsFcu500ThroughTheLink()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("FCU500", "127.0.0.138")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim info As iDeviceTool.s_Variant = Nothing
+            Dim dev = OnlineDevice(m, events, "127.0.0.138", info)
+            Assert.Equal("FCU500-PN", info.Name)
+            Assert.Equal("500", dev.Identification.HWVariante)
+            Assert.True(dev.Identification.isComplete())
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ParameterWrittenWithThePinIsReadBackAndAWrongPinRefused()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("FCU500", "127.0.0.139")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim info As iDeviceTool.s_Variant = Nothing
+            Dim dev = OnlineDevice(m, events, "127.0.0.139", info)
+            dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceFCU500.Listtag.Paras)
+            dev.K5Paras.InitViewItem(0, 3143, 2, 1, 0, 0, 65535, 0, 0)
+            Assert.True(dev.StartReadParas())
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceFCU500.eStatePara.ReadingReady))
+            Assert.Equal(0.0, dev.K5Paras.GetValue(3143))
+
+            ' As the window writes: the changed item invalid, the PIN, then the chain (identity,
+            ' access check, PIN level, programming mode, write, CRC, programming mode off).
+            dev.K5Paras.ViewItemInfonumber(0).Writedata = 30
+            dev.K5Paras.ViewItemInfonumber(0).DataValid = False
+            dev.DevicePin = 1111
+            dev.StartWriteParas()
+            Assert.True(WaitUntil(Function() dev.bWrongPin), "wrong PIN not refused")
+            dev.bWrongPin = False
+
+            dev.K5Paras.ViewItemInfonumber(0).Writedata = 30
+            dev.K5Paras.ViewItemInfonumber(0).DataValid = False
+            dev.DevicePin = 1234
+            dev.StartWriteParas()
+            ' Over Ethernet the window asks the user to confirm the device, then goes on.
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceFCU500.eStatePara.EthernetRequest), dev.StateParaRW.ToString)
+            dev.StateParaRW = clsDeviceFCU500.eStatePara.Ethernet_OK
+            dev.SetProgrammingModeResult(Types.e_ErrorType.OK, &H81)
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceFCU500.eStatePara.WritingReady), dev.StateParaRW.ToString)
+            ' Leaving programming mode over Ethernet restarts the device: the monitor finds it anew.
+            Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.139"))
+
+            Assert.True(dev.StartReadParas())
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceFCU500.eStatePara.ReadingReady))
+            Assert.Equal(30.0, dev.K5Paras.GetValue(3143))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
     End Sub
 End Class
 
