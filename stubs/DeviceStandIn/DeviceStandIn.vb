@@ -128,8 +128,8 @@ Module Program
     ''' <summary>
     ''' The identity info numbers clsDataInterfaceChipCom.GetIdentData reads, chosen so that the
     ''' device type's plug-in (GetNewDeviceByIdent) recognises them: firmware string 537-541 (two
-    ''' characters a word), HW variant = character of 540's high byte + 3167 (two digits), IdentNr
-    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4011/4012, name 3886-3895,
+    ''' characters a word), HW variant = character of 540's high byte + 3167 (last two digits), IdentNr
+    ''' 4005/4006, Baustand 4014, year/week 4009, serial number 4010/4011 (low/high word), name 3886-3895,
     ''' customer variant 3166, device type 4218 (1: a device with a bus module, so the topology offers
     ''' its network settings), FSoE 4217, station 3958, PIN 3154, IP/mask/gateway 4206-4211, MAC
     ''' 5110-5115; K9 stream 1 holds the network name.
@@ -137,7 +137,7 @@ Module Program
     Private Sub InitTable()
         Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
         Select Case DeviceType
-            Case "BCU560" : fw = "KS01AA560A" : hw = 60 : identNr = 84560001
+            Case "BCU560" : fw = "KS01AA560A" : hw = 560 : identNr = 84560001
             Case "FCU500" : fw = "KS03AA500A" : hw = 500 : identNr = 84500001
             Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
             Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
@@ -150,15 +150,12 @@ Module Program
         Info(4006) = CUShort(identNr >> 16)
         Info(4014) = Asc("A"c)
         Info(4009) = CUShort(24 * 256 + 10)
-        Info(4011) = CUShort(1000 + MyIP(3))
-        Info(4012) = 0
+        Info(4010) = CUShort(1000 + MyIP(3))
+        Info(4011) = 0
         Info(3166) = 0
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
-        ' FCU500: CheckIdentdata takes the serial number as 4011 (high word) and 4010, the link as
-        ' 4012 (high word) and 4011: one value in all three words reads the same both ways.
-        If DeviceType = "FCU500" Then Info(4010) = Info(4011) : Info(4012) = Info(4011)
         ' FCU500: the thermocouple limits K, N, S (0.1 K) that its window takes as P24/P25 maxima.
         If DeviceType = "FCU500" Then Info(3875) = 12730 : Info(3876) = 12730 : Info(3877) = 18730
         ' FCU500 statistics: streams 12 (total) and 13 (user) list the counters as info numbers,
@@ -173,6 +170,7 @@ Module Program
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
+        If DeviceType = "BCU560" Then StreamsBCU560()
     End Sub
 
     Private Sub UpdateNetworkInfo()
@@ -244,16 +242,49 @@ Module Program
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
+        data(16) = HBModeBCU560 ' ModusHB (Data(17))
         Return data
     End Function
+
+    ' Manual mode (heartbeat) as the BCU560 window drives it: K8 enhanced service 10, command
+    ' &H8002, Para3 = 3 (serial) or 4 (LAN), Para5 = 2 start / 3 stop. While it runs, K1 reports
+    ' ModusHB = Para3 ("Fernsteuerung via Opto" / "via LAN").
+    Private HBModeBCU560 As Byte = 0
+
+    ''' <summary>
+    ''' BCU560 statistics as clsDeviceBCU560.ReadK9_1_ResponseResult reads them: streams 12 (total)
+    ''' and 13 (user) list counter info numbers, low word then high word, two little-endian words
+    ''' a 4-byte packet; stream 3 is the bitmap of statistic info numbers (bit n of byte 0 = base
+    ''' 3200/3500 + n + 1). A few entries, the values stay 0.
+    ''' </summary>
+    Private Sub StreamsBCU560()
+        Dim lists As New Dictionary(Of Integer, Integer()) From {
+            {12, {3458, 3459, 3462, 3463, 3456, 3457, 3460, 3461}},
+            {13, {3758, 3759, 3762, 3763, 3756, 3757, 3760, 3761}}}
+        For Each id As Integer In lists.Keys
+            Dim b(255) As Byte
+            For i As Integer = 0 To lists(id).Length - 1
+                b(2 * i) = CByte(lists(id)(i) And &HFF)
+                b(2 * i + 1) = CByte(lists(id)(i) >> 8)
+            Next
+            Streams(id) = b
+        Next
+        Dim bitmap(255) As Byte
+        bitmap(0) = &H7
+        Streams(3) = bitmap
+    End Sub
+
+    ' FCU500 manual mode, as for the BCU560: ModusHB = Para3 while the heartbeat runs.
+    Private HBModeFCU500 As Byte = 0
 
     ''' <summary>
     ''' FCU500: 21 bytes as clsDeviceFCU500.DataExchangeResult decodes them (its bytes 1..21): no
     ''' outputs, inputs or codes, display "00", device status 1, furnace 298.2 K (25 °C),
-    ''' StatusCom 0.
+    ''' StatusCom 0; ModusHB while manual mode runs.
     ''' </summary>
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(20) As Byte
+        data(10) = HBModeFCU500 ' ModusHB (Data(11))
         data(11) = AscW("0"c)
         data(12) = AscW("0"c)
         data(15) = 1
@@ -434,6 +465,14 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "BCU560" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
+                        If t(8) = 2 Then HBModeBCU560 = t(6)
+                        If t(8) = 3 Then HBModeBCU560 = 0
+                    End If
+                    If DeviceType = "FCU500" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
+                        If t(8) = 2 Then HBModeFCU500 = t(6)
+                        If t(8) = 3 Then HBModeFCU500 = 0
+                    End If
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
