@@ -138,7 +138,7 @@ Module Program
         Dim fw As String = "", hw As Integer = 0, identNr As Integer = 0
         Select Case DeviceType
             Case "BCU560" : fw = "KS01AA560A" : hw = 560 : identNr = 84560001
-            Case "FCU500" : fw = "KS03AA500A" : hw = 0 : identNr = 84500001
+            Case "FCU500" : fw = "KS03AA500A" : hw = 500 : identNr = 84500001
             Case "IC40" : fw = "KS11AA040D" : hw = 40 : identNr = 84040001 : Pin = 4660 ' ucTopology renames a "040D" device with PIN 4660
             Case "UVC" : fw = "KS01AA071A" : hw = 71 : identNr = 84071001
         End Select
@@ -157,6 +157,17 @@ Module Program
         Info(4217) = 0
         Info(3154) = Pin
         If DeviceType = "UVC" Then InitUVC()
+        ' FCU500: the thermocouple limits K, N, S (0.1 K) that its window takes as P24/P25 maxima.
+        If DeviceType = "FCU500" Then Info(3875) = 12730 : Info(3876) = 12730 : Info(3877) = 18730
+        ' FCU500 statistics: streams 12 (total) and 13 (user) list the counters as info numbers,
+        ' low byte first (hours at mains, low and high word, 3458/3459 and 3758/3759), stream 3
+        ' one error bit (3501 user, 3201 total: code 1); with a value each.
+        If DeviceType = "FCU500" Then
+            Streams(12) = {&H82, &HD, &H83, &HD} : ReDim Preserve Streams(12)(99)
+            Streams(13) = {&HAE, &HE, &HAF, &HE} : ReDim Preserve Streams(13)(99)
+            Streams(3) = New Byte(31) {} : Streams(3)(0) = 1
+            Info(3458) = 120 : Info(3758) = 50 : Info(3501) = 2 : Info(3201) = 3
+        End If
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
@@ -264,13 +275,17 @@ Module Program
         Streams(3) = bitmap
     End Sub
 
+    ' FCU500 manual mode, as for the BCU560: ModusHB = Para3 while the heartbeat runs.
+    Private HBModeFCU500 As Byte = 0
+
     ''' <summary>
     ''' FCU500: 21 bytes as clsDeviceFCU500.DataExchangeResult decodes them (its bytes 1..21): no
     ''' outputs, inputs or codes, display "00", device status 1, furnace 298.2 K (25 °C),
-    ''' StatusCom 0.
+    ''' StatusCom 0; ModusHB while manual mode runs.
     ''' </summary>
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(20) As Byte
+        data(10) = HBModeFCU500 ' ModusHB (Data(11))
         data(11) = AscW("0"c)
         data(12) = AscW("0"c)
         data(15) = 1
@@ -533,6 +548,10 @@ Module Program
                         If t(8) = 3 Then HBModeBCU560 = 0
                     End If
                     If DeviceType = "UVC" And t.Length > 4 Then ResetUVC(t(2) * 256 + t(3))
+                    If DeviceType = "FCU500" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
+                        If t(8) = 2 Then HBModeFCU500 = t(6)
+                        If t(8) = 3 Then HBModeFCU500 = 0
+                    End If
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
