@@ -380,6 +380,8 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     Private Sub cBxManDI_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cBxManDI1.CheckedChanged, cBxManDI2.CheckedChanged
+        ' Outside the input simulation the boxes only mirror the device's inputs (K1).
+        If btnManSimIN.Tag = 0 Then Exit Sub
         SendManCmd(ManCmd.SimDI, CByte(If(cBxManDI1.Checked, 1, 0) Or If(cBxManDI2.Checked, 2, 0)))
     End Sub
 #End Region
@@ -1474,10 +1476,47 @@ Partial Public Class frmDeviceIC40
         Next
     End Sub
 
+    ''' <summary>
+    ''' Over Ethernet the device class parks a parameter or PIN write (EthernetRequest) until the
+    ''' user confirms that the device is in programming mode and enters its station address, as
+    ''' the BCU560 window asks; anything else switches programming mode off and aborts the write.
+    ''' </summary>
+    Private Sub ConfirmEthernetProgMode()
+        Dim bOk As Boolean = False
+        TimerK5.Enabled = False
+        If MessageBox.Show("Selected Device is in Progmode?", "", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+            Dim a As New frmPasswordDlg
+            a.bDevice_ID = True
+            a.tbPassword.PasswordChar = ""
+            a.tbPassword.UseSystemPasswordChar = False
+            a.ShowDialog()
+            bOk = a.Match > 0 AndAlso myDevice.Identification.CodierschalterAdr = CUShort(a.Password)
+        End If
+        If bOk Then
+            If myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Then myDevice.StateParaRW = clsDeviceIC40.eStatePara.Ethernet_OK
+            If myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then myDevice.StatePINRW = clsDeviceIC40.eStatePara.Ethernet_OK
+            myDevice.SetProgrammingModeResult(e_ErrorType.et_NoErrorOccured, &H81)
+        Else
+            myDevice.myDataInterface.SetProgrammingMode(myDevice, False)
+            If myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+                myDevice.StateParaRW = clsDeviceIC40.eStatePara.Abort
+                myDevice.MessageStateParaRW = "Abort!"
+            End If
+            If myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+                myDevice.StatePINRW = clsDeviceIC40.eStatePara.Abort
+                myDevice.MessageStatePINRW = "Abort!"
+            End If
+        End If
+        TimerK5.Enabled = True
+    End Sub
+
     Private Sub TimerK5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerK5.Tick
         Dim Checked As Boolean
         Dim anzCount As Integer
         Dim i As Integer
+        If Me.myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Or Me.myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+            ConfirmEthernetProgMode()
+        End If
         ' A wrong PIN ends every pending transfer. All flags are cleared and the device flag is
         ' reset, so the message appears only once.
         If Me.myDevice.bWrongPin = True Then

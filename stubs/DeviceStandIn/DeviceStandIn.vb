@@ -156,6 +156,7 @@ Module Program
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
+        If DeviceType = "IC40" Then Info(4449) = 3 ' IC40 HW parameter I/O type: analog input (the window shows its analog controls)
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
@@ -241,16 +242,53 @@ Module Program
 
     ''' <summary>
     ''' IC40: 17 bytes as clsDeviceIC40.DataExchangeResult decodes them (its bytes 1..17): device
-    ''' status 1, no codes, inputs or outputs set, analog input 4.0 mA, positions 0 %, 25 °C,
-    ''' StatusCom 0.
+    ''' status 1 (2 in manual mode), manual step, the maintenance warning, no fault, inputs as
+    ''' simulated (else none), no outputs, analog input 4.0 mA (or as simulated), actual = set
+    ''' position as sent, 25 °C, StatusCom 0.
     ''' </summary>
     Private Function K1ReplyIC40(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(16) As Byte
-        data(0) = 1
-        data(9) = 40
+        data(0) = If(IC40Step <> 0, CByte(2), CByte(1))
+        data(1) = If(IC40Calibrating, CByte(&H50), CByte(0))
+        data(3) = IC40Step
+        data(4) = IC40Warning
+        data(6) = If(IC40Step = 3, IC40SimInputs, CByte(0))
+        Dim ai As UInt16 = If(IC40Step = 3, IC40SimAnalog, CUShort(40))
+        data(8) = CByte(ai >> 8) : data(9) = CByte(ai And &HFF)
+        data(10) = CByte(IC40Pos >> 8) : data(11) = CByte(IC40Pos And &HFF)
+        data(12) = data(10) : data(13) = data(11)
         data(15) = 25
         Return data
     End Function
+
+    ' IC40 state kept for the K1 answer: the manual mode the window switches with the K8 enhanced
+    ' request (type 10, command &H8002, code in byte 9, two data bytes after it; codes 13-18 of
+    ' frmDeviceIC40.10.vb ManCmd): step 2 manual positioning, step 3 input simulation (device
+    ' status 2 while either is on), the position the program sends (actual = set), the simulated
+    ' inputs, the zero-point calibration (codes 2/3 start it, 1 stops it: operating status &H50
+    ' while it runs), and a maintenance warning (&HED) that stands until the warn-reset dates (stream 35)
+    ' are written.
+    Private IC40Step As Byte = 0
+    Private IC40Pos As UInt16 = 0
+    Private IC40SimAnalog As UInt16 = 40
+    Private IC40SimInputs As Byte = 0
+    Private IC40Warning As Byte = &HED
+    Private IC40Calibrating As Boolean = False
+
+    Private Sub K8IC40(ByVal t() As Byte)
+        If t.Length < 13 OrElse t(1) <> &H8A OrElse t(2) * 256 + t(3) <> &H8002 Then Return
+        Dim w As UInt16 = CUShort(t(10) * 256 + t(11))
+        Select Case t(9)
+            Case 13 : IC40Step = 2
+            Case 14 : IC40Step = 0
+            Case 15 : IC40Pos = w
+            Case 16 : IC40Step = 3 : If w <> 0 Then IC40SimAnalog = w
+            Case 17 : IC40SimInputs = CByte(t(10) And 3)
+            Case 2, 3 : IC40Calibrating = True
+            Case 1 : IC40Calibrating = False
+        End Select
+        Log("IC40 manual code " & t(9) & " (" & t(10) & ", " & t(11) & "): step " & IC40Step & ", position " & IC40Pos & ", analog " & IC40SimAnalog & ", inputs " & IC40SimInputs)
+    End Sub
 
     ''' <summary>
     ''' UVC: 15 bytes as clsDeviceUVC.DataExchangeResult decodes them (its bytes 1..15): mains
@@ -411,6 +449,7 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "IC40" Then K8IC40(t)
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
@@ -435,6 +474,7 @@ Module Program
                     If offset + t(6) > s.Length Then ReDim Preserve s(offset + t(6) - 1)
                     Array.Copy(t, 7, s, offset, t(6))
                     Streams(id) = s
+                    If DeviceType = "IC40" And id = 35 Then IC40Warning = 0
                     Return Frame({0, t(6)})
             End Select
         End SyncLock
