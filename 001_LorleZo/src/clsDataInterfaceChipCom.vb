@@ -481,8 +481,9 @@ Public Class clsDataInterfaceChipCom
         TxStr.SetValue(CByte(Offset Mod 256), 5)
         TxStr.SetValue(CByte(nn Mod 256), 6)
 
+        ' orgText holds the whole stream; each telegram carries its part from Offset on.
         For i = 0 To nn - 1
-            TxStr(i + 7) = orgText(i)
+            TxStr(i + 7) = If(Offset + i < orgText.Length, orgText(Offset + i), CByte(0))
         Next i
 
         'crc

@@ -142,19 +142,21 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     ''' <summary>
-    ''' Shows the three warn-reset slots of stream 35 (counter and date of the last reset; a slot
-    ''' with a wrong CRC shows "--").
+    ''' Shows the three warn-reset slots of stream 35 (date of the last reset and the counter then;
+    ''' a slot with a wrong CRC shows "--").
     ''' </summary>
     Private Sub ShowWarnResetDates()
         Dim boxes() As TextBox = {txtBxWarn21Cnt, txtBxWarn22Cnt, txtBxWarn23Cnt}
+        Dim dates() As TextBox = {txtBxWarn21, txtBxWarn22, txtBxWarn23}
         For slot As Integer = 0 To 2
             Dim d(StreamMaxValue) As Byte
             Array.Copy(myDevice.K9WarnResetDate, slot * 12, d, 0, StreamMaxValue + 1)
             If myDevice.clc_data_CRC8(d) <> myDevice.K9WarnResetDate(slot * 12 + StreamTimeCnt) Or d(5) = 0 Then
                 boxes(slot).Text = "--"
+                dates(slot).Text = ""
             Else
-                boxes(slot).Text = (CUInt(d(0)) + (CUInt(d(1)) << 8) + (CUInt(d(2)) << 16) + (CUInt(d(3)) << 24)).ToString & " / " &
-                    d(4).ToString("00") & "." & d(5).ToString("00") & "." & d(6).ToString("00") & " " & d(7).ToString("00") & ":" & d(8).ToString("00")
+                boxes(slot).Text = (CUInt(d(0)) + (CUInt(d(1)) << 8) + (CUInt(d(2)) << 16) + (CUInt(d(3)) << 24)).ToString
+                dates(slot).Text = d(4).ToString("00") & "." & d(5).ToString("00") & "." & d(6).ToString("00")
             End If
         Next
     End Sub

@@ -367,6 +367,8 @@ Partial Public Class frmDeviceIC40
         ' The full K9WarnResetDate array is sent, so the other two slots are written again with
         ' their current contents.
         myDevice.myDataInterface.WriteK10_1_bytes(myDevice, 35, 0, RWWarnReset, myDevice.K9WarnResetDate, myDevice.K9WarnResetDate.Length)
+        ' Shows the new date and rereads the counters (TimerStatMaintanence_Tick).
+        TimerStatMaintanence.Enabled = True
 
         ' Liegt ind er Parameterübertragung
 

@@ -156,7 +156,7 @@ Module Program
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
-        If DeviceType = "IC40" Then Info(4449) = 3 ' IC40 HW parameter I/O type: analog input (the window shows its analog controls)
+        If DeviceType = "IC40" Then InitIC40()
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
@@ -274,6 +274,29 @@ Module Program
     Private IC40SimInputs As Byte = 0
     Private IC40Warning As Byte = &HED
     Private IC40Calibrating As Boolean = False
+
+    ''' <summary>
+    ''' IC40 tables: HW parameter I/O type analog input (4449 = 3: the window shows its analog
+    ''' controls), and the device counter list (stream 12: info numbers, two a 4-byte packet, low
+    ''' byte first, the rest filled with the last one) holding the counters the window shows
+    ''' (low/high word pairs 3456/3457, 4519/4520, 4523-4530) and the maintenance counters
+    ''' 4420-4427 (frmDeviceIC40 K5Stat), low words 100, 200, ..., high words 0.
+    ''' </summary>
+    Private Sub InitIC40()
+        Info(4449) = 3
+        Dim nrs As New List(Of Integer) From {3456, 3457, 4519, 4520, 4523, 4524, 4525, 4526, 4527, 4528, 4529, 4530}
+        For i As Integer = 4420 To 4427
+            nrs.Add(i)
+        Next
+        Dim s(99) As Byte
+        For i As Integer = 0 To 49
+            Dim nr As Integer = nrs(Math.Min(i, nrs.Count - 1))
+            s(2 * i) = CByte(nr And &HFF)
+            s(2 * i + 1) = CByte(nr >> 8)
+            If i < nrs.Count Then Info(nr) = CUShort(If(i Mod 2 = 0, 50 * (i + 2), 0))
+        Next
+        Streams(12) = s
+    End Sub
 
     Private Sub K8IC40(ByVal t() As Byte)
         If t.Length < 13 OrElse t(1) <> &H8A OrElse t(2) * 256 + t(3) <> &H8002 Then Return
