@@ -14,7 +14,7 @@ Imports Xunit
 Public Class EthernetTests
 
     ''' <summary>What the monitor reports to the main program.</summary>
-    Private Class Events
+    Friend Class Events
         Implements iConnectionMonitorEvent
         Public Found As New BlockingCollection(Of clsIdentifikation)
         Public Lost As New BlockingCollection(Of clsIdentifikation)
@@ -35,7 +35,7 @@ Public Class EthernetTests
     End Class
 
     ''' <summary>The first report within 20 s that fits, else Nothing.</summary>
-    Private Shared Function WaitFor(ByVal reports As BlockingCollection(Of clsIdentifikation), ByVal fits As Func(Of clsIdentifikation, Boolean)) As clsIdentifikation
+    Friend Shared Function WaitFor(ByVal reports As BlockingCollection(Of clsIdentifikation), ByVal fits As Func(Of clsIdentifikation, Boolean)) As clsIdentifikation
         Dim id As clsIdentifikation = Nothing
         Dim until As Date = Now.AddSeconds(20)
         While Now < until
@@ -45,7 +45,7 @@ Public Class EthernetTests
     End Function
 
     ''' <summary>Starts bin/DeviceStandIn.exe and waits until it listens.</summary>
-    Private Shared Function StartStandIn(ByVal type As String, ByVal address As String) As Process
+    Friend Shared Function StartStandIn(ByVal type As String, ByVal address As String) As Process
         Dim exe As String = Path.Combine(TalriZoTests.OutputFolder, "DeviceStandIn.exe")
         Dim p As New Process With {.StartInfo = New ProcessStartInfo("mono", """" & exe & """ " & type & " " & address) With {.UseShellExecute = False, .RedirectStandardOutput = True}}
         Dim listening As New Threading.ManualResetEvent(False)
@@ -60,7 +60,7 @@ Public Class EthernetTests
     ''' Starts the monitor and the receiver as frmMain.SetComInterface does for Ethernet. Without a
     ''' UI thread the answers come on the link threads, in order.
     ''' </summary>
-    Private Shared Function StartMonitor(ByVal events As Events) As ClsMonitorEthernet
+    Friend Shared Function StartMonitor(ByVal events As Events) As ClsMonitorEthernet
         Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         Dim m As New ClsMonitorEthernet
         m.Framework = events
@@ -70,7 +70,7 @@ Public Class EthernetTests
         Return m
     End Function
 
-    Private Shared Sub StopAll(ByVal m As ClsMonitorEthernet, ByVal standIn As Process)
+    Friend Shared Sub StopAll(ByVal m As ClsMonitorEthernet, ByVal standIn As Process)
         If Not IsNothing(m) Then m.StopMonitor()
         If Not IsNothing(Receiver) Then Receiver.StopReceiver()
         Receiver = Nothing

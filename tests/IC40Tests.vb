@@ -1,12 +1,13 @@
 Imports System.IO
 Imports IC40
+Imports LorleZo
 Imports TalriZo
 Imports Xunit
 
 ''' <summary>
 ''' The IC40 plug-in as the main program joins it: the loader and the firmware recognition, the
 ''' parameter sets read from configparas.ini, the value check of the parameter boxes, the
-''' device file.
+''' device file; online against the device stand-in on a loopback address (EthernetTests' link).
 ''' </summary>
 Public Class IC40Tests
 
@@ -86,6 +87,85 @@ Public Class IC40Tests
         Assert.Equal(25.0, dev.K1Data.Temperature)
         dev.DataExchangeResult(Types.e_ErrorType.OK, New Byte() {0, 2})
         Assert.False(dev.K1Data.DataValid)
+    End Sub
+
+    ''' <summary>The found stand-in as the program takes it: the plug-in's device on its data interface.</summary>
+    Private Shared Function Connect(ByVal m As ClsMonitorEthernet, ByVal id As clsIdentifikation) As clsDeviceIC40
+        Assert.NotNull(id)
+        Dim found As iDeviceTool.s_Variant = Nothing
+        Dim dev As clsDeviceIC40 = New IC40.clsDeviceTool().GetNewDeviceByIdent(id, found)
+        Dim di As New clsDataInterfaceChipCom
+        di.CommInterface = CType(m, iConnectionMonitor).Item(id)
+        dev.ConnectedDataInterface = di
+        di.CommInterface.AddClient(di)
+        dev.InterfaceTyp = 1
+        Return dev
+    End Function
+
+    Private Shared Function WaitUntil(ByVal done As Func(Of Boolean), Optional ByVal poll As Action = Nothing) As Boolean
+        Dim until As Date = Now.AddSeconds(15)
+        While Now < until
+            If Not IsNothing(poll) Then poll()
+            Threading.Thread.Sleep(300)
+            If done() Then Return True
+        End While
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub ManualPositioningFromTheWindowReachesTheDevice()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("IC40", "127.0.0.141")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = Connect(m, EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.141"))
+            Using f As New frmDeviceIC40
+                f.myDevice = dev
+                f.Show()
+                Application.DoEvents()
+                f.btnManPos.PerformClick()
+                f.txtBxManPos.Text = "50 %"
+                f.btnManPosGoToPos.PerformClick()
+                ' The device reports manual positioning (step 2) and the position (0.01 %) in K1.
+                Assert.True(WaitUntil(Function() dev.K1Data.DataValid AndAlso dev.K1Data.Handbetriebsschritt = 2 AndAlso dev.K1Data.xIST = 5000,
+                                      AddressOf Application.DoEvents))
+                f.Close()
+                Application.DoEvents()
+            End Using
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ParametersWrittenAreReadBack()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("IC40", "127.0.0.142")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = Connect(m, EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.142"))
+            dev.setInfoNrDataInit(1, dev.K5Paras)
+            Assert.True(dev.StartReadParas())
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.ReadingReady))
+            For Each item In dev.K5Paras.ViewItemInfonumber
+                item.Writedata = item.Busdata
+            Next
+            dev.K5Paras.ConvertToWritedata(4453, 9000)
+            dev.DevicePin = 4660
+            dev.StartWriteParas()
+            ' Over Ethernet the write waits for the programming-mode confirmation the window asks for.
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest))
+            dev.StateParaRW = clsDeviceIC40.eStatePara.Ethernet_OK
+            dev.SetProgrammingModeResult(Types.e_ErrorType.OK, &H81)
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.WritingReady))
+            ' The monitor reports the device lost during the write and holds the link until it finds it again.
+            Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.142"))
+            Assert.True(dev.StartReadParas())
+            Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.ReadingReady))
+            Assert.Equal(9000.0, dev.K5Paras.GetValue(4453))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
     End Sub
 
 End Class

@@ -82,6 +82,17 @@ Partial Public Class frmDeviceIC40
         Pfad = Path.Combine(My.Application.Info.DirectoryPath, "configparas.ini")
     End Sub
 
+    ''' <summary>Releases the designer's components with the window (its timers stop ticking).</summary>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
 #Region "Helpers"
     ''' <summary>
     ''' The number in a box without its unit and blanks, "" for an empty box. Text that is no
