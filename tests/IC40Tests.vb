@@ -158,11 +158,35 @@ Public Class IC40Tests
             dev.StateParaRW = clsDeviceIC40.eStatePara.Ethernet_OK
             dev.SetProgrammingModeResult(Types.e_ErrorType.OK, &H81)
             Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.WritingReady))
-            ' The monitor reports the device lost during the write and holds the link until it finds it again.
+            ' Programming mode off ends the write; the link then reports the device lost (clsComEthernet)
+            ' and serves the monitor only until the device is found again.
             Assert.NotNull(EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.142"))
             Assert.True(dev.StartReadParas())
             Assert.True(WaitUntil(Function() dev.StateParaRW = clsDeviceIC40.eStatePara.ReadingReady))
             Assert.Equal(9000.0, dev.K5Paras.GetValue(4453))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WarnResetDatesWrittenAreReadBackSlotBySlot()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("IC40", "127.0.0.143")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = Connect(m, EthernetTests.WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.143"))
+            Dim written(35) As Byte
+            For i As Integer = 0 To 35
+                written(i) = CByte(i + 1)
+            Next
+            ' As the maintenance reset writes stream 35: 36 bytes in 12-byte telegrams.
+            dev.myDataInterface.WriteK10_1_bytes(dev, 35, 0, 12, written, 36)
+            Threading.Thread.Sleep(1000)
+            Array.Clear(dev.K9WarnResetDate, 0, 36)
+            Assert.True(dev.StartReadWarnResetDate())
+            Assert.True(WaitUntil(Function() dev.WarnResetDate_ready))
+            Assert.Equal(written, dev.K9WarnResetDate)
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try
