@@ -1336,22 +1336,8 @@ Partial Public Class clsDeviceUVC
 
 
             Else
-                ' For interface type 1, the first pass parks a pending PIN or parameter write
-                ' in EthernetRequest, and nothing is written in that pass. Once something sets
-                ' Ethernet_OK and this method runs again, the state turns back into Writing,
-                ' and the write below goes ahead in the same pass.
-                If InterfaceTyp = 1 Then    'USB
-                    If StatePINRW = eStatePara.Writing Or StateParaRW = eStatePara.Writing Then
-                        If StatePINRW = eStatePara.Writing Then StatePINRW = eStatePara.EthernetRequest
-                        If StateParaRW = eStatePara.Writing Then StateParaRW = eStatePara.EthernetRequest
-                    End If
-                    If StatePINRW = eStatePara.Ethernet_OK Or StateParaRW = eStatePara.Ethernet_OK Then
-                        If StatePINRW = eStatePara.Ethernet_OK Then StatePINRW = eStatePara.Writing
-                        If StateParaRW = eStatePara.Ethernet_OK Then StateParaRW = eStatePara.Writing
-
-                    End If
-                End If
-
+                ' The UVC window asks for no programming-mode confirmation over Ethernet (the
+                ' BCU560's EthernetRequest step): the write goes ahead on every interface.
                 ' Only one pending write is served per call, in the order customer name, PIN,
                 ' parameters. The name and PIN blocks leave with Exit Sub, and the parameter
                 ' block is last.
@@ -1472,8 +1458,8 @@ Partial Public Class clsDeviceUVC
     ''' Access-check step of every write and reset chain. Below Need_Accesslevel, the first
     ''' answer triggers a login with DevicePin. A second insufficient answer sets bWrongPin,
     ''' resets the counter and copies Busdata back into Writedata for pending writes, which
-    ''' drops the edits. GetMode is issued again in both cases, so the next answer re-checks the
-    ''' level.
+    ''' drops the edits; the refused PIN ends the chain (no pending write or reset stays
+    ''' Writing). After the login GetMode re-checks the level.
     ''' </summary>
     Public Overrides Sub GetModeResult(ByVal Result As e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte)
         ProgMode_ON = Progmode
@@ -1487,6 +1473,7 @@ Partial Public Class clsDeviceUVC
                 bWrongPin = True
                 AnzSetPin = 0
                 If StateKdNameRW = eStatePara.Writing Then
+                    StateKdNameRW = eStatePara.None
                     For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
                         If K5KundenName.ViewItemInfonumber(i).Busdata <> K5KundenName.ViewItemInfonumber(i).Writedata Then
                             K5KundenName.ViewItemInfonumber(i).Writedata = K5KundenName.ViewItemInfonumber(i).Busdata
@@ -1495,6 +1482,7 @@ Partial Public Class clsDeviceUVC
                     Next
                 End If
                 If StatePINRW = eStatePara.Writing Then
+                    StatePINRW = eStatePara.None
                     For i As Integer = 0 To K5PIN.ViewItemInfonumber.Length - 1
                         If K5PIN.ViewItemInfonumber(i).Busdata <> K5PIN.ViewItemInfonumber(i).Writedata Then
                             K5PIN.ViewItemInfonumber(i).Writedata = K5PIN.ViewItemInfonumber(i).Busdata
@@ -1503,6 +1491,7 @@ Partial Public Class clsDeviceUVC
                     Next
                 End If
                 If StateParaRW = eStatePara.Writing Then
+                    StateParaRW = eStatePara.None
                     For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                         If K5Paras.ViewItemInfonumber(i).Busdata <> K5Paras.ViewItemInfonumber(i).Writedata Then
                             K5Paras.ViewItemInfonumber(i).Writedata = K5Paras.ViewItemInfonumber(i).Busdata
@@ -1510,6 +1499,10 @@ Partial Public Class clsDeviceUVC
                         End If
                     Next
                 End If
+                If StateUserStatRW = eStatePara.Writing Then StateUserStatRW = eStatePara.None
+                If StateStatRW = eStatePara.Writing Then StateStatRW = eStatePara.None
+                If StateHistRW = eStatePara.Writing Then StateHistRW = eStatePara.None
+                Exit Sub
             End If
             myDataInterface.GetMode(Me)
 
@@ -2005,14 +1998,17 @@ Partial Public Class clsDeviceUVC
     End Function
 
     ''' <summary>
-    ''' Decides whether a streamed counter applies to the connected unit. Unlisted numbers are
-    ''' always kept. Some depend on HWVariante, others on HW item 3828. While K5HWParas does not
+    ''' Decides whether a streamed counter applies to the connected unit. 0 marks a free slot
+    ''' of the stream (no counter) and is dropped. Other unlisted numbers are always kept. Some depend on HWVariante, others on HW item 3828. While K5HWParas does not
     ''' exist, those are kept; if 3828 is absent, GetValue yields 32768 and they are dropped.
     ''' </summary>
     Private Function DynamicCounter(ByVal Infonummer As UInt16) As Boolean
         Dim result As Boolean = True
 
         Select Case Infonummer
+            Case 0
+                result = False
+
             Case 3472, 3473, 3772, 3773
                 result = Identification.HWVariante.Contains("580")
 

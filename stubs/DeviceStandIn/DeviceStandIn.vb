@@ -157,9 +157,11 @@ Module Program
         Info(4217) = 0
         Info(3154) = Pin
         If DeviceType = "IC40" Then InitIC40()
+        If DeviceType = "UVC" Then InitUVC()
         SetName(DeviceType & " stand-in")
         SetNetworkName(DeviceType.ToLower() & "-" & MyIP(3))
         UpdateNetworkInfo()
+        If DeviceType = "BCU560" Then StreamsBCU560()
     End Sub
 
     Private Sub UpdateNetworkInfo()
@@ -231,12 +233,50 @@ Module Program
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
+        data(16) = HBModeBCU560 ' ModusHB (Data(17))
         Return data
     End Function
 
-    ' FCU500: its layout is being defined by its device class; 48 zero bytes until then.
+    ' Manual mode (heartbeat) as the BCU560 window drives it: K8 enhanced service 10, command
+    ' &H8002, Para3 = 3 (serial) or 4 (LAN), Para5 = 2 start / 3 stop. While it runs, K1 reports
+    ' ModusHB = Para3 ("Fernsteuerung via Opto" / "via LAN").
+    Private HBModeBCU560 As Byte = 0
+
+    ''' <summary>
+    ''' BCU560 statistics as clsDeviceBCU560.ReadK9_1_ResponseResult reads them: streams 12 (total)
+    ''' and 13 (user) list counter info numbers, low word then high word, two little-endian words
+    ''' a 4-byte packet; stream 3 is the bitmap of statistic info numbers (bit n of byte 0 = base
+    ''' 3200/3500 + n + 1). A few entries, the values stay 0.
+    ''' </summary>
+    Private Sub StreamsBCU560()
+        Dim lists As New Dictionary(Of Integer, Integer()) From {
+            {12, {3458, 3459, 3462, 3463, 3456, 3457, 3460, 3461}},
+            {13, {3758, 3759, 3762, 3763, 3756, 3757, 3760, 3761}}}
+        For Each id As Integer In lists.Keys
+            Dim b(255) As Byte
+            For i As Integer = 0 To lists(id).Length - 1
+                b(2 * i) = CByte(lists(id)(i) And &HFF)
+                b(2 * i + 1) = CByte(lists(id)(i) >> 8)
+            Next
+            Streams(id) = b
+        Next
+        Dim bitmap(255) As Byte
+        bitmap(0) = &H7
+        Streams(3) = bitmap
+    End Sub
+
+    ''' <summary>
+    ''' FCU500: 21 bytes as clsDeviceFCU500.DataExchangeResult decodes them (its bytes 1..21): no
+    ''' outputs, inputs or codes, display "00", device status 1, furnace 298.2 K (25 °C),
+    ''' StatusCom 0.
+    ''' </summary>
     Private Function K1ReplyFCU500(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
-        Dim data(47) As Byte
+        Dim data(20) As Byte
+        data(11) = AscW("0"c)
+        data(12) = AscW("0"c)
+        data(15) = 1
+        data(17) = 2982 \ 256
+        data(18) = 2982 Mod 256
         Return data
     End Function
 
@@ -323,8 +363,85 @@ Module Program
         data(1) = 230
         data(2) = 1
         data(5) = 25
+        ' UV signal (0.1 %): a slow ramp 0..99.9 % so the live values and the logger move
+        Dim uv As Integer = (Environment.TickCount \ 100) Mod 1000
+        data(8) = CByte(uv >> 8) : data(9) = CByte(uv And &HFF)
         Return data
     End Function
+
+    ''' <summary>
+    ''' UVC: the values and streams its window reads. Threshold parameter 4366, counters as the
+    ''' window's text list names them (low word n, high word n + 1): overall 3456, 4374, 4378,
+    ''' 4382 (stream 17), user 3756, 4376, 4380, 4384 (stream 18), 100 bytes each, two
+    ''' little-endian numbers a 4-byte packet, 0 = no counter; max values 4390-4395, time counters
+    ''' 4370-4373, 4386-4389; stream 3 the fault bitmap (bit k of byte b = fault 8b + k + 1, 32
+    ''' bytes) with faults 2 and 8, their counts at 3200+n and 3500+n; stream 4 ten 20-byte history
+    ''' entries; stream 23 fifty 8-byte events (type, code, 2 reserve, second LE32); stream 24
+    ''' eighty histogram bins (LE32, up to 250: the window's chart shows 0-260).
+    ''' </summary>
+    Private Sub InitUVC()
+        Info(4366) = 5000
+        Dim counters() As Integer = {3456, 4374, 4378, 4382, 3756, 4376, 4380, 4384}
+        For i As Integer = 0 To counters.Length - 1
+            Info(counters(i)) = CUShort(100 + 11 * i)
+            Info(counters(i) + 1) = CUShort(If(i Mod 4 = 0, 1, 0))
+        Next
+        Dim s17(99) As Byte, s18(99) As Byte
+        For i As Integer = 0 To 3
+            For h As Integer = 0 To 1
+                s17(4 * i + 2 * h) = CByte((counters(i) + h) And &HFF) : s17(4 * i + 2 * h + 1) = CByte((counters(i) + h) >> 8)
+                s18(4 * i + 2 * h) = CByte((counters(4 + i) + h) And &HFF) : s18(4 * i + 2 * h + 1) = CByte((counters(4 + i) + h) >> 8)
+            Next
+        Next
+        Streams(17) = s17 : Streams(18) = s18
+        For i As Integer = 0 To 5
+            Info(4390 + i) = CUShort(300 + 10 * i)
+        Next
+        For Each n As Integer In {4370, 4372, 4386, 4388}
+            Info(n) = 7200 : Info(n + 1) = 1
+        Next
+        Dim bitmap(31) As Byte
+        bitmap(0) = &H82
+        Streams(3) = bitmap
+        Info(3202) = 4 : Info(3208) = 1 : Info(3502) = 2 : Info(3508) = 1
+        Dim hist(199) As Byte
+        For i As Integer = 0 To 2
+            Dim std As Integer = 3600 * (10 + 5 * i)
+            hist(20 * i + 12) = CByte(std And &HFF) : hist(20 * i + 13) = CByte((std >> 8) And &HFF) : hist(20 * i + 14) = CByte(std >> 16)
+            hist(20 * i + 18) = CByte(If(i = 1, 8, 2))
+        Next
+        Streams(4) = hist
+        Dim events(399) As Byte
+        For i As Integer = 0 To 11
+            events(8 * i) = CByte(1 + i Mod 7)
+            events(8 * i + 1) = CByte(If(i Mod 7 < 4, 2, 0))
+            Dim sec As Integer = 3600 * (i + 1)
+            events(8 * i + 4) = CByte(sec And &HFF) : events(8 * i + 5) = CByte((sec >> 8) And &HFF) : events(8 * i + 6) = CByte(sec >> 16)
+        Next
+        Streams(23) = events
+        Dim bins(319) As Byte
+        For i As Integer = 0 To 79
+            Dim v As Integer = CInt(250 * Math.Exp(-((i - 45) ^ 2) / 60.0))
+            bins(4 * i) = CByte(v And &HFF) : bins(4 * i + 1) = CByte(v >> 8)
+        Next
+        Streams(24) = bins
+    End Sub
+
+    ''' <summary>UVC resets (K8): 2898 the user statistics, 2925 the history.</summary>
+    Private Sub ResetUVC(ByVal cmd As Integer)
+        If cmd = 2898 Then
+            For Each n As Integer In {3756, 4376, 4380, 4384, 4372, 4388}
+                Info(n) = 0 : Info(n + 1) = 0
+            Next
+            For Each n As Integer In {4393, 4394, 4395, 3502, 3508}
+                Info(n) = 0
+            Next
+        End If
+        If cmd = 2925 Then
+            Dim hist(199) As Byte
+            Streams(4) = hist
+        End If
+    End Sub
 #End Region
 
 #Region "Telegrams"
@@ -473,6 +590,11 @@ Module Program
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
                     If DeviceType = "IC40" Then K8IC40(t)
+                    If DeviceType = "BCU560" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
+                        If t(8) = 2 Then HBModeBCU560 = t(6)
+                        If t(8) = 3 Then HBModeBCU560 = 0
+                    End If
+                    If DeviceType = "UVC" And t.Length > 4 Then ResetUVC(t(2) * 256 + t(3))
                     Return Frame({0, 0, 0})
                 Case &H90 ' K9_0: size, chunk size, access
                     Dim s() As Byte = GetStream(t(2) * 256 + t(3))
