@@ -82,6 +82,17 @@ Partial Public Class frmDeviceIC40
         Pfad = Path.Combine(My.Application.Info.DirectoryPath, "configparas.ini")
     End Sub
 
+    ''' <summary>Releases the designer's components with the window (its timers stop ticking).</summary>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
 #Region "Helpers"
     ''' <summary>
     ''' The number in a box without its unit and blanks, "" for an empty box. Text that is no
@@ -142,19 +153,21 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     ''' <summary>
-    ''' Shows the three warn-reset slots of stream 35 (counter and date of the last reset; a slot
-    ''' with a wrong CRC shows "--").
+    ''' Shows the three warn-reset slots of stream 35 (date of the last reset and the counter then;
+    ''' a slot with a wrong CRC shows "--").
     ''' </summary>
     Private Sub ShowWarnResetDates()
         Dim boxes() As TextBox = {txtBxWarn21Cnt, txtBxWarn22Cnt, txtBxWarn23Cnt}
+        Dim dates() As TextBox = {txtBxWarn21, txtBxWarn22, txtBxWarn23}
         For slot As Integer = 0 To 2
             Dim d(StreamMaxValue) As Byte
             Array.Copy(myDevice.K9WarnResetDate, slot * 12, d, 0, StreamMaxValue + 1)
             If myDevice.clc_data_CRC8(d) <> myDevice.K9WarnResetDate(slot * 12 + StreamTimeCnt) Or d(5) = 0 Then
                 boxes(slot).Text = "--"
+                dates(slot).Text = ""
             Else
-                boxes(slot).Text = (CUInt(d(0)) + (CUInt(d(1)) << 8) + (CUInt(d(2)) << 16) + (CUInt(d(3)) << 24)).ToString & " / " &
-                    d(4).ToString("00") & "." & d(5).ToString("00") & "." & d(6).ToString("00") & " " & d(7).ToString("00") & ":" & d(8).ToString("00")
+                boxes(slot).Text = (CUInt(d(0)) + (CUInt(d(1)) << 8) + (CUInt(d(2)) << 16) + (CUInt(d(3)) << 24)).ToString
+                dates(slot).Text = d(4).ToString("00") & "." & d(5).ToString("00") & "." & d(6).ToString("00")
             End If
         Next
     End Sub
@@ -380,6 +393,8 @@ Partial Public Class frmDeviceIC40
     End Sub
 
     Private Sub cBxManDI_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cBxManDI1.CheckedChanged, cBxManDI2.CheckedChanged
+        ' Outside the input simulation the boxes only mirror the device's inputs (K1).
+        If btnManSimIN.Tag = 0 Then Exit Sub
         SendManCmd(ManCmd.SimDI, CByte(If(cBxManDI1.Checked, 1, 0) Or If(cBxManDI2.Checked, 2, 0)))
     End Sub
 #End Region
@@ -1474,10 +1489,47 @@ Partial Public Class frmDeviceIC40
         Next
     End Sub
 
+    ''' <summary>
+    ''' Over Ethernet the device class parks a parameter or PIN write (EthernetRequest) until the
+    ''' user confirms that the device is in programming mode and enters its station address, as
+    ''' the BCU560 window asks; anything else switches programming mode off and aborts the write.
+    ''' </summary>
+    Private Sub ConfirmEthernetProgMode()
+        Dim bOk As Boolean = False
+        TimerK5.Enabled = False
+        If MessageBox.Show("Selected Device is in Progmode?", "", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+            Dim a As New frmPasswordDlg
+            a.bDevice_ID = True
+            a.tbPassword.PasswordChar = ""
+            a.tbPassword.UseSystemPasswordChar = False
+            a.ShowDialog()
+            bOk = a.Match > 0 AndAlso myDevice.Identification.CodierschalterAdr = CUShort(a.Password)
+        End If
+        If bOk Then
+            If myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Then myDevice.StateParaRW = clsDeviceIC40.eStatePara.Ethernet_OK
+            If myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then myDevice.StatePINRW = clsDeviceIC40.eStatePara.Ethernet_OK
+            myDevice.SetProgrammingModeResult(e_ErrorType.et_NoErrorOccured, &H81)
+        Else
+            myDevice.myDataInterface.SetProgrammingMode(myDevice, False)
+            If myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+                myDevice.StateParaRW = clsDeviceIC40.eStatePara.Abort
+                myDevice.MessageStateParaRW = "Abort!"
+            End If
+            If myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+                myDevice.StatePINRW = clsDeviceIC40.eStatePara.Abort
+                myDevice.MessageStatePINRW = "Abort!"
+            End If
+        End If
+        TimerK5.Enabled = True
+    End Sub
+
     Private Sub TimerK5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerK5.Tick
         Dim Checked As Boolean
         Dim anzCount As Integer
         Dim i As Integer
+        If Me.myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Or Me.myDevice.StatePINRW = clsDeviceIC40.eStatePara.EthernetRequest Then
+            ConfirmEthernetProgMode()
+        End If
         ' A wrong PIN ends every pending transfer. All flags are cleared and the device flag is
         ' reset, so the message appears only once.
         If Me.myDevice.bWrongPin = True Then

@@ -156,6 +156,7 @@ Module Program
         Info(4218) = 1
         Info(4217) = 0
         Info(3154) = Pin
+        If DeviceType = "IC40" Then InitIC40()
         If DeviceType = "UVC" Then InitUVC()
         ' FCU500: the thermocouple limits K, N, S (0.1 K) that its window takes as P24/P25 maxima.
         If DeviceType = "FCU500" Then Info(3875) = 12730 : Info(3876) = 12730 : Info(3877) = 18730
@@ -296,16 +297,76 @@ Module Program
 
     ''' <summary>
     ''' IC40: 17 bytes as clsDeviceIC40.DataExchangeResult decodes them (its bytes 1..17): device
-    ''' status 1, no codes, inputs or outputs set, analog input 4.0 mA, positions 0 %, 25 °C,
-    ''' StatusCom 0.
+    ''' status 1 (2 in manual mode), manual step, the maintenance warning, no fault, inputs as
+    ''' simulated (else none), no outputs, analog input 4.0 mA (or as simulated), actual = set
+    ''' position as sent, 25 °C, StatusCom 0.
     ''' </summary>
     Private Function K1ReplyIC40(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(16) As Byte
-        data(0) = 1
-        data(9) = 40
+        data(0) = If(IC40Step <> 0, CByte(2), CByte(1))
+        data(1) = If(IC40Calibrating, CByte(&H50), CByte(0))
+        data(3) = IC40Step
+        data(4) = IC40Warning
+        data(6) = If(IC40Step = 3, IC40SimInputs, CByte(0))
+        Dim ai As UInt16 = If(IC40Step = 3, IC40SimAnalog, CUShort(40))
+        data(8) = CByte(ai >> 8) : data(9) = CByte(ai And &HFF)
+        data(10) = CByte(IC40Pos >> 8) : data(11) = CByte(IC40Pos And &HFF)
+        data(12) = data(10) : data(13) = data(11)
         data(15) = 25
         Return data
     End Function
+
+    ' IC40 state kept for the K1 answer: the manual mode the window switches with the K8 enhanced
+    ' request (type 10, command &H8002, code in byte 9, two data bytes after it; codes 13-18 of
+    ' frmDeviceIC40.10.vb ManCmd): step 2 manual positioning, step 3 input simulation (device
+    ' status 2 while either is on), the position the program sends (actual = set), the simulated
+    ' inputs, the zero-point calibration (codes 2/3 start it, 1 stops it: operating status &H50
+    ' while it runs), and a maintenance warning (&HED) that stands until the warn-reset dates (stream 35)
+    ' are written.
+    Private IC40Step As Byte = 0
+    Private IC40Pos As UInt16 = 0
+    Private IC40SimAnalog As UInt16 = 40
+    Private IC40SimInputs As Byte = 0
+    Private IC40Warning As Byte = &HED
+    Private IC40Calibrating As Boolean = False
+
+    ''' <summary>
+    ''' IC40 tables: HW parameter I/O type analog input (4449 = 3: the window shows its analog
+    ''' controls), and the device counter list (stream 12: info numbers, two a 4-byte packet, low
+    ''' byte first, the rest filled with the last one) holding the counters the window shows
+    ''' (low/high word pairs 3456/3457, 4519/4520, 4523-4530) and the maintenance counters
+    ''' 4420-4427 (frmDeviceIC40 K5Stat), low words 100, 200, ..., high words 0.
+    ''' </summary>
+    Private Sub InitIC40()
+        Info(4449) = 3
+        Dim nrs As New List(Of Integer) From {3456, 3457, 4519, 4520, 4523, 4524, 4525, 4526, 4527, 4528, 4529, 4530}
+        For i As Integer = 4420 To 4427
+            nrs.Add(i)
+        Next
+        Dim s(99) As Byte
+        For i As Integer = 0 To 49
+            Dim nr As Integer = nrs(Math.Min(i, nrs.Count - 1))
+            s(2 * i) = CByte(nr And &HFF)
+            s(2 * i + 1) = CByte(nr >> 8)
+            If i < nrs.Count Then Info(nr) = CUShort(If(i Mod 2 = 0, 50 * (i + 2), 0))
+        Next
+        Streams(12) = s
+    End Sub
+
+    Private Sub K8IC40(ByVal t() As Byte)
+        If t.Length < 13 OrElse t(1) <> &H8A OrElse t(2) * 256 + t(3) <> &H8002 Then Return
+        Dim w As UInt16 = CUShort(t(10) * 256 + t(11))
+        Select Case t(9)
+            Case 13 : IC40Step = 2
+            Case 14 : IC40Step = 0
+            Case 15 : IC40Pos = w
+            Case 16 : IC40Step = 3 : If w <> 0 Then IC40SimAnalog = w
+            Case 17 : IC40SimInputs = CByte(t(10) And 3)
+            Case 2, 3 : IC40Calibrating = True
+            Case 1 : IC40Calibrating = False
+        End Select
+        Log("IC40 manual code " & t(9) & " (" & t(10) & ", " & t(11) & "): step " & IC40Step & ", position " & IC40Pos & ", analog " & IC40SimAnalog & ", inputs " & IC40SimInputs)
+    End Sub
 
     ''' <summary>
     ''' UVC: 15 bytes as clsDeviceUVC.DataExchangeResult decodes them (its bytes 1..15): mains
@@ -543,6 +604,7 @@ Module Program
                     Next
                     Return ACK
                 Case &H80 To &H8F ' K8 services: done (Data1 = 0), result word 0
+                    If DeviceType = "IC40" Then K8IC40(t)
                     If DeviceType = "BCU560" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
                         If t(8) = 2 Then HBModeBCU560 = t(6)
                         If t(8) = 3 Then HBModeBCU560 = 0
@@ -576,6 +638,7 @@ Module Program
                     If offset + t(6) > s.Length Then ReDim Preserve s(offset + t(6) - 1)
                     Array.Copy(t, 7, s, offset, t(6))
                     Streams(id) = s
+                    If DeviceType = "IC40" And id = 35 Then IC40Warning = 0
                     Return Frame({0, t(6)})
             End Select
         End SyncLock
