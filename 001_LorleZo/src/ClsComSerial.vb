@@ -12,7 +12,9 @@ Imports TalriZo.Types
 ''' A pseudo-terminal (e.g. a socat pty link joined to the device stand-in) has no modem lines, so
 ''' Mono's SerialPort.Open refuses it ("Inappropriate ioctl for device"); such a port is opened as
 ''' a plain file instead, with a reader thread handing its bytes in so that the answer can be
-''' timed, and is opened again with the next telegram once its other end has closed.
+''' timed, and is opened again with the next telegram once its other end has closed. The reader
+''' thread and the writes use two streams on the one handle: a FileStream's one buffer serves
+''' reading and writing, so a write beside the blocked reader would send received bytes back out.
 ''' </summary>
 Public Class ClsComSerial
     Implements iCommunication
@@ -95,6 +97,7 @@ Public Class ClsComSerial
 
     Private Sub OpenPty()
         Dim pty As New IO.FileStream(myPortName, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1)
+        Dim tx As New IO.FileStream(pty.SafeFileHandle, IO.FileAccess.Write, 1)
         Dim bytes As New Concurrent.BlockingCollection(Of Integer)
         Dim reader As New Thread(Sub()
                                      Try
@@ -106,11 +109,11 @@ Public Class ClsComSerial
                                      Catch ex As Exception
                                      End Try
                                      bytes.Add(-1)
-                                     If myPty Is pty Then myPty = Nothing
+                                     If myPty Is tx Then myPty = Nothing
                                  End Sub)
         reader.IsBackground = True
         myPtyRx = bytes
-        myPty = pty
+        myPty = tx
         reader.Start()
     End Sub
 

@@ -754,12 +754,14 @@ Module Program
     ''' Reads [L, L bytes] telegrams from the line and writes the reply; bytes that do not start a
     ''' telegram (0 or 128 and more) and telegrams cut short by 200 ms of silence are dropped. The
     ''' line is opened as a plain file (Mono's SerialPort refuses a pseudo-terminal); a reader
-    ''' thread feeds the bytes in so that the silence can be timed.
+    ''' thread feeds the bytes in so that the silence can be timed. Replies go out through a second
+    ''' stream on the handle (one FileStream's buffer would send read bytes back out).
     ''' </summary>
     Private Sub SerialLoop(ByVal path As String)
         While True
             Try
                 Using port As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite, 1)
+                    Dim tx As New IO.FileStream(port.SafeFileHandle, IO.FileAccess.Write, 1)
                     Dim bytes As New Concurrent.BlockingCollection(Of Integer)
                     Dim reader As New Thread(Sub()
                                                  Try
@@ -794,8 +796,8 @@ Module Program
                         Dim r() As Byte = HandleTelegram(t)
                         Log("serial rx " & BitConverter.ToString(t) & "  tx " & BitConverter.ToString(r))
                         If ReplyDelay > 0 Then Thread.Sleep(ReplyDelay)
-                        port.Write(r, 0, r.Length)
-                        port.Flush()
+                        tx.Write(r, 0, r.Length)
+                        tx.Flush()
                     End While
                 End Using
                 Log("serial " & path & " closed (retry in 1 s)")
