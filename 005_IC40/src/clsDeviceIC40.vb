@@ -1568,8 +1568,8 @@ Public Class clsDeviceIC40
     ''' Access-check step of every write and reset chain. Below Need_Accesslevel, the first
     ''' answer triggers a login with DevicePin. A second insufficient answer sets bWrongPin,
     ''' resets the counter and copies Busdata back into Writedata for pending writes, which
-    ''' drops the edits. GetMode is issued again in both cases, so the next answer re-checks the
-    ''' level.
+    ''' drops the edits; the refused PIN ends the chain (no pending write or reset stays
+    ''' Writing). After the login GetMode re-checks the level.
     ''' </summary>
     Public Overrides Sub GetModeResult(ByVal Result As e_ErrorType, ByVal Progmode As Boolean, ByVal AccessLevel As Byte, ByVal Testmode As Byte, ByVal Timeout As Byte)
         ProgMode_ON = Progmode
@@ -1583,6 +1583,7 @@ Public Class clsDeviceIC40
                 bWrongPin = True
                 AnzSetPin = 0
                 If StateKdNameRW = eStatePara.Writing Then
+                    StateKdNameRW = eStatePara.None
                     For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
                         If K5KundenName.ViewItemInfonumber(i).Busdata <> K5KundenName.ViewItemInfonumber(i).Writedata Then
                             K5KundenName.ViewItemInfonumber(i).Writedata = K5KundenName.ViewItemInfonumber(i).Busdata
@@ -1591,6 +1592,7 @@ Public Class clsDeviceIC40
                     Next
                 End If
                 If StatePINRW = eStatePara.Writing Then
+                    StatePINRW = eStatePara.None
                     For i As Integer = 0 To K5PIN.ViewItemInfonumber.Length - 1
                         If K5PIN.ViewItemInfonumber(i).Busdata <> K5PIN.ViewItemInfonumber(i).Writedata Then
                             K5PIN.ViewItemInfonumber(i).Writedata = K5PIN.ViewItemInfonumber(i).Busdata
@@ -1599,6 +1601,7 @@ Public Class clsDeviceIC40
                     Next
                 End If
                 If StateParaRW = eStatePara.Writing Then
+                    StateParaRW = eStatePara.None
                     For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                         If K5Paras.ViewItemInfonumber(i).Busdata <> K5Paras.ViewItemInfonumber(i).Writedata Then
                             K5Paras.ViewItemInfonumber(i).Writedata = K5Paras.ViewItemInfonumber(i).Busdata
@@ -1606,6 +1609,10 @@ Public Class clsDeviceIC40
                         End If
                     Next
                 End If
+                If StateUserStatRW = eStatePara.Writing Then StateUserStatRW = eStatePara.None
+                If StateStatRW = eStatePara.Writing Then StateStatRW = eStatePara.None
+                If StateHistRW = eStatePara.Writing Then StateHistRW = eStatePara.None
+                Exit Sub
             End If
             myDataInterface.GetMode(Me)
 

@@ -239,6 +239,15 @@ Partial Public Class frmDeviceIC40
         Dim iMode As Integer = cbBxOpBehave.SelectedIndex
         If iMode > RWWarnReset Then iMode += 8
         pcBxOpBehave.Image = My.Resources.ResourceManager.GetObject("OpMode" & iMode.ToString)
+        ' The modes above 20 have curve 1, 25 and 26 curve 2 as well (see TbPgLimits_Resize); the
+        ' boxes of a curve the mode lacks are disabled.
+        id_BA = CUShort(iMode)
+        curve2isEnabled = (id_BA = 25) Or (id_BA = 26)
+        setFormElementActive()
+        If id_BA <= 20 Then disableTxtBx(txtBxCurve1_4mA, txtBxCurve1_8mA, txtBxCurve1_12mA, txtBxCurve1_16mA, txtBxCurve1_20mA)
+        If Not curve2isEnabled Then disableTxtBx(txtBxCurve2_4mA, txtBxCurve2_8mA, txtBxCurve2_12mA, txtBxCurve2_16mA, txtBxCurve2_20mA)
+        TbPgLimits_Resize(sender, e)
+        ckBxShowCurve_CheckedChanged(sender, e)
     End Sub
 
     ''' <summary>Shows the analog curves (4..20 mA to position) instead of the picture.</summary>

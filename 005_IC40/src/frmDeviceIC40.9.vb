@@ -221,7 +221,6 @@ Partial Public Class frmDeviceIC40
         Else
             cbBxIORO1Comp.Visible = False
             lblIORO1Comp.Visible = False
-            cbBxIORO1Comp.SelectedItem = 1
         End If
 
         ' Only relay 1 triggers checkValue; the relay 2 handler does not.
@@ -251,7 +250,6 @@ Partial Public Class frmDeviceIC40
         Else
             cbBxIORO2Comp.Visible = False
             lblIORO2Comp.Visible = False
-            cbBxIORO2Comp.SelectedItem = 1
         End If
 
     End Sub
