@@ -239,12 +239,11 @@ Partial Public Class frmDeviceIC40
         Dim iMode As Integer = cbBxOpBehave.SelectedIndex
         If iMode > RWWarnReset Then iMode += 8
         pcBxOpBehave.Image = My.Resources.ResourceManager.GetObject("OpMode" & iMode.ToString)
-        ' The modes above 20 have curve 1, 25 and 26 curve 2 as well (see TbPgLimits_Resize); the
-        ' boxes of a curve the mode lacks are disabled.
+        ' id_BA places the groups (TbPgLimits_Resize); curve 1 serves every mode, curve 2 only
+        ' 25 and 26: elsewhere its boxes are disabled.
         id_BA = CUShort(iMode)
         curve2isEnabled = (id_BA = 25) Or (id_BA = 26)
         setFormElementActive()
-        If id_BA <= 20 Then disableTxtBx(txtBxCurve1_4mA, txtBxCurve1_8mA, txtBxCurve1_12mA, txtBxCurve1_16mA, txtBxCurve1_20mA)
         If Not curve2isEnabled Then disableTxtBx(txtBxCurve2_4mA, txtBxCurve2_8mA, txtBxCurve2_12mA, txtBxCurve2_16mA, txtBxCurve2_20mA)
         TbPgLimits_Resize(sender, e)
         ckBxShowCurve_CheckedChanged(sender, e)
