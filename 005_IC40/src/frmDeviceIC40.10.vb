@@ -1751,7 +1751,14 @@ Partial Public Class frmDeviceIC40
                         Dim Nr As UShort = Me.myDevice.K5StatCounter.ViewItemInfonumber(i).InfoNumber
                         If Not Me.myDevice.RalravioCounterEdit.ItemAvail(Nr) Then
                             Dim TCtext As String = GetCounterText(Nr)
-                            Me.myDevice.RalravioCounterEdit.AddItem(Me.myDevice.K5StatCounter.ViewItemInfonumber(i).InfoNumber, GetCounterText(Me.myDevice.K5StatCounter.ViewItemInfonumber(i).InfoNumber))
+                            ' The maintenance counters (K5Stat, read by btnMaintReset_Click) have no
+                            ' entry in CbBxCounterTexts: the low word's row shows the counter under its
+                            ' K5Stat name (ShowStatCounter adds the high word), the high word's none.
+                            If [Enum].IsDefined(GetType(K5Stat), CInt(Nr)) Then
+                                TCtext = [Enum].GetName(GetType(K5Stat), CInt(Nr))
+                                TCtext = If(TCtext.EndsWith("_LW"), TCtext.Remove(TCtext.Length - 3), "")
+                            End If
+                            Me.myDevice.RalravioCounterEdit.AddItem(Nr, TCtext)
                         End If
                     Next
                     ' Re-lays out the edits in the group box after items were added. If no item

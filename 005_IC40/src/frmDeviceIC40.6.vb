@@ -595,8 +595,9 @@ Partial Public Class frmDeviceIC40
                 myInd = myDevice.K5StatCounter.ViewItemInfonumber(Ind).InfoNumber
                 Select Case myInd
                     ' These are high words combined into the counter at number - 1, as low + 65536
-                    ' * high. 4525, 4527 and 4529 are accepted and not shown.
-                    Case 3457, 4520, 4524, 4526, 4528, 4530
+                    ' * high (the maintenance counters as btnMaintReset_Click combines them). 4525,
+                    ' 4527 and 4529 are accepted and not shown.
+                    Case 3457, 4520, 4524, 4526, 4528, 4530, K5Stat.T_tot2_40_hrs_HW, K5Stat.time_from_reverse_since_service_HW, K5Stat.time_reverse_length_Travel_HW, K5Stat.max_time_for_towards_length_HW
                         myDevice.RalravioCounterEdit.SetEdit(CUShort(myInd - 1), myDevice.K5StatCounter.GetValue(CUShort(myInd - 1)) + 65536.0 * myDevice.K5StatCounter.ViewItemInfonumber(Ind).Userdata)
                     Case 4525
                     Case 4527

@@ -334,12 +334,13 @@ Module Program
     ''' IC40 tables: HW parameter I/O type analog input (4449 = 3: the window shows its analog
     ''' controls), and the device counter list (stream 12: info numbers, two a 4-byte packet, low
     ''' byte first, the rest filled with the last one) holding the counters the window shows
-    ''' (low/high word pairs 3456/3457, 4519/4520, 4523-4530) and the maintenance counters
-    ''' 4420-4427 (frmDeviceIC40 K5Stat), low words 100, 200, ..., high words 0.
+    ''' (low/high word pairs 3456/3457 and 4523-4530, named in its CbBxCounterTexts) and the
+    ''' maintenance counters 4420-4427 (frmDeviceIC40 K5Stat, read by its maintenance reset), low
+    ''' words 100, 200, ..., high words 0.
     ''' </summary>
     Private Sub InitIC40()
         Info(4449) = 3
-        Dim nrs As New List(Of Integer) From {3456, 3457, 4519, 4520, 4523, 4524, 4525, 4526, 4527, 4528, 4529, 4530}
+        Dim nrs As New List(Of Integer) From {3456, 3457, 4523, 4524, 4525, 4526, 4527, 4528, 4529, 4530}
         For i As Integer = 4420 To 4427
             nrs.Add(i)
         Next
