@@ -150,6 +150,12 @@ Public Class IC40Tests
             For Each item In dev.K5Paras.ViewItemInfonumber
                 item.Writedata = item.Busdata
             Next
+            ' A wrong PIN is refused once and ends the write (its edit dropped); the next write
+            ' with the right PIN goes through.
+            dev.K5Paras.ConvertToWritedata(4453, 9000)
+            dev.DevicePin = 1
+            dev.StartWriteParas()
+            Assert.True(WaitUntil(Function() dev.bWrongPin AndAlso dev.StateParaRW = clsDeviceIC40.eStatePara.None))
             dev.K5Paras.ConvertToWritedata(4453, 9000)
             dev.DevicePin = 4660
             dev.StartWriteParas()
@@ -190,6 +196,37 @@ Public Class IC40Tests
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub RelaySwitchingPointsKeepTheComparator()
+        Dim tool As New clsDeviceTool
+        tool.ConnectedFramework = New RecordingFramework
+        Using frm = CType(tool.GetNewForm("dev1", tool.GetNewDevice(0)), frmDeviceIC40)
+            frm.Show()
+            frm.TabMain.SelectedTab = frm.TbPgParameters
+            frm.BtnSetDefaultParas.PerformClick()
+            ' A switching point without a comparator leaves the comparator as it is (written as 4463/4467).
+            For i As Integer = 0 To frm.cbBxIORO1SwitchingPoint.Items.Count - 1
+                frm.cbBxIORO1SwitchingPoint.SelectedIndex = i
+                frm.cbBxIORO2SwitchingPoint.SelectedIndex = i
+                Assert.Equal(0, frm.cbBxIORO1Comp.SelectedIndex)
+                Assert.Equal(0, frm.cbBxIORO2Comp.SelectedIndex)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OperatingModeEnablesItsCurves()
+        Dim tool As New clsDeviceTool
+        tool.ConnectedFramework = New RecordingFramework
+        Using frm = CType(tool.GetNewForm("dev1", tool.GetNewDevice(0)), frmDeviceIC40)
+            frm.Show()
+            frm.cbBxOpBehave.SelectedItem = "Betriebsart 25"
+            Assert.True(frm.curve2isEnabled And frm.txtBxCurve2_4mA.Enabled And frm.txtBxCurve1_4mA.Enabled)
+            frm.cbBxOpBehave.SelectedItem = "Betriebsart 3"
+            Assert.False(frm.curve2isEnabled Or frm.txtBxCurve2_4mA.Enabled)
+        End Using
     End Sub
 
     <Fact>
