@@ -217,15 +217,17 @@ Public Class IC40Tests
     End Sub
 
     <Fact>
-    Public Sub OperatingModeEnablesItsCurves()
+    Public Sub OperatingModeShowsItsCurves()
         Dim tool As New clsDeviceTool
         tool.ConnectedFramework = New RecordingFramework
         Using frm = CType(tool.GetNewForm("dev1", tool.GetNewDevice(0)), frmDeviceIC40)
             frm.Show()
+            frm.TabMain.SelectedTab = frm.TbPgParameters
             frm.cbBxOpBehave.SelectedItem = "Betriebsart 25"
-            Assert.True(frm.curve2isEnabled And frm.txtBxCurve2_4mA.Enabled And frm.txtBxCurve1_4mA.Enabled)
+            Assert.True(frm.curve2isEnabled And frm.grpBxCurve2.Visible And frm.grpBxCurve1.Visible)
             frm.cbBxOpBehave.SelectedItem = "Betriebsart 3"
-            Assert.False(frm.curve2isEnabled Or frm.txtBxCurve2_4mA.Enabled)
+            Assert.False(frm.curve2isEnabled Or frm.grpBxCurve2.Visible)
+            Assert.True(frm.grpBxCurve1.Visible)
         End Using
     End Sub
 

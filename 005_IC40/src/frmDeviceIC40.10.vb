@@ -239,12 +239,12 @@ Partial Public Class frmDeviceIC40
         Dim iMode As Integer = cbBxOpBehave.SelectedIndex
         If iMode > RWWarnReset Then iMode += 8
         pcBxOpBehave.Image = My.Resources.ResourceManager.GetObject("OpMode" & iMode.ToString)
-        ' id_BA places the groups (TbPgLimits_Resize); curve 1 serves every mode, curve 2 only
-        ' 25 and 26: elsewhere its boxes are disabled.
+        ' id_BA places the groups (TbPgLimits_Resize): curve 1 in every mode, curve 2 only in 25
+        ' and 26, so elsewhere it stays hidden as the Designer has it.
         id_BA = CUShort(iMode)
         curve2isEnabled = (id_BA = 25) Or (id_BA = 26)
         setFormElementActive()
-        If Not curve2isEnabled Then disableTxtBx(txtBxCurve2_4mA, txtBxCurve2_8mA, txtBxCurve2_12mA, txtBxCurve2_16mA, txtBxCurve2_20mA)
+        grpBxCurve2.Visible = curve2isEnabled
         TbPgLimits_Resize(sender, e)
         ckBxShowCurve_CheckedChanged(sender, e)
     End Sub
