@@ -172,4 +172,24 @@ Public Class EthernetTests
             StopAll(m, standIn)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DeviceIsFoundWhenTheFirstIdleRequestTimedOut()
+        Dim events As New Events, m As ClsMonitorEthernet = Nothing
+        ' It answers the scan at once but the link's CONNECT after 2.5 s, later than the link waits.
+        Dim standIn As Process = StartStandIn("BCU560", "127.0.0.27 --delay 2500")
+        Dim connected As New Threading.ManualResetEvent(False)
+        AddHandler standIn.OutputDataReceived, Sub(s, e) If Not IsNothing(e.Data) AndAlso e.Data.Contains("connect from") Then connected.Set()
+        Try
+            m = StartMonitor(events)
+            Assert.True(connected.WaitOne(20000))
+            Threading.Thread.Sleep(3000)
+            standIn.Kill()
+            standIn.WaitForExit()
+            standIn = StartStandIn("BCU560", "127.0.0.27")
+            Assert.NotNull(WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.27"))
+        Finally
+            StopAll(m, standIn)
+        End Try
+    End Sub
 End Class

@@ -7,8 +7,8 @@ Imports TalriZo.Types
 ''' Monitor of the serial (optical) interface: one device on the port named by INI SerialPort.
 ''' StartMonitor opens the port through ClsComSerial and asks the device for its idle service
 ''' about once a second; an answer leads to the identification, which is reported found, and
-''' no answer for 5 s (or a port that is gone) reports it lost: the data interface passes on no
-''' idle answer without data, so the poll counts the seconds it waits. All devices of the project
+''' an idle request without answer (or a port that is gone) reports it lost; the poll gives up on
+''' one still waiting after 5 s. All devices of the project
 ''' share the one serializer of the port.
 ''' </summary>
 Public Class ClsMonitorSerial

@@ -1135,7 +1135,7 @@ Public Class clsDataInterfaceChipCom
         Dim info_array(MaxReadInfonumbers - 1) As clsInfoNumberContent
         Dim direct_array(MaxReadDirectData - 1) As clsDirectDataContent
 
-        If IsNothing(RXDaten) Then Exit Sub
+        If IsNothing(RXDaten) Then myClient.GetIdleServiceResult(Result, False, 0, 0, 0) : Exit Sub
         If RXDaten.Length <= 0 Then Exit Sub
 
         IsEqual = True
