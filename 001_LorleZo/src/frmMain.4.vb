@@ -561,10 +561,13 @@ Partial Public Class frmMain
         If INI("ComInterface", "") = "Serial" Then
             If bFound Then
                 ' On a serial link, a found device first clears the online flag of every device,
-                ' so at most one device shows online at a time.
+                ' so at most one device shows online at a time; a window whose device was online
+                ' is told, as for a lost device.
                 For Each d As clsDevice In Project.Devices
+                    Dim bWasOnline As Boolean = d.isOnline
                     d.isOnline = False
                     d.Instance.Identification.BeOnline = False
+                    If bWasOnline Then d.Instance.SendMessage2Device(0, 1, 0, 0, Nothing)
                 Next
             End If
         End If

@@ -15,7 +15,8 @@ Partial Public Class frmDeviceBCU560
     ''' <summary>
     ''' Each tick refreshes the display if a valid data set is waiting and requests the next one. It
     ''' also drives the heat-balance commands. After more than 2000 ms without data it resets the
-    ''' values and asks again.
+    ''' values and asks again. Once the device is offline the values are cleared and the timer stops:
+    ''' the line may carry another device.
     ''' </summary>
     Private Sub TimerProzesswerte_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerProzesswerte.Tick
 
@@ -32,6 +33,7 @@ Partial Public Class frmDeviceBCU560
         Dim RestLaufZeitTC_s As Int32
         Dim RestLaufZeitTC_ms As Int32
 
+        If Not myDevice.Identification.BeOnline Then ResetProcessvalues() : TimerProzesswerte.Enabled = False : Exit Sub
         iCountTimeout += 1
         If myDevice.K1Data.DataValid = True Then
             'RTBxAnzeige editieren

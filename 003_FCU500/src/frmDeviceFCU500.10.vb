@@ -14,11 +14,13 @@ Partial Public Class frmDeviceFCU500
     ''' <summary>
     ''' Each tick redraws the display and lamps from the last valid reply, then sends the next
     ''' request. After more than 2000 ms without valid data, it clears the process values and
-    ''' requests again.
+    ''' requests again. Once the device is offline the values are cleared and the timer stops: the
+    ''' line may carry another device.
     ''' </summary>
     Private Sub TimerProzesswerte_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerProzesswerte.Tick
 
         Dim aParams(1) As Byte
+        If Not myDevice.Identification.BeOnline Then ResetProcessvalues() : TimerProzesswerte.Enabled = False : Exit Sub
 
         iCountTimeout += 1
 
