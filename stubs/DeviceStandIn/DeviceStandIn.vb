@@ -239,12 +239,18 @@ Module Program
 #Region "K1 data exchange replies: one function per device type, plain defaults (adjust here)"
     ''' <summary>
     ''' The bytes after the length byte and before the CRC. BCU560: Data(1)..Data(33) as
-    ''' clsDeviceBCU560.DataExchangeResult decodes them, all 0 (StatusCom Data(24) = 0 lets writes
-    ''' through).
+    ''' clsDeviceBCU560.DataExchangeResult decodes them, 0 but for ModusHB, the device status
+    ''' (6 programming mode, 2 manual mode, else 1) and the display: two digits of the fault code
+    ''' while the fault bit (Data(1) bit 7) is set, else of the device status (StatusCom Data(24) =
+    ''' 0 lets writes through).
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
         data(16) = HBModeBCU560 ' ModusHB (Data(17))
+        data(22) = If(ProgMode, 6, If(HBModeBCU560 <> 0, 2, 1)) ' StatusGeraet (Data(23))
+        Dim shown As String = (If((data(0) And &H80) <> 0, data(11) * 256 + data(12), data(22)) Mod 100).ToString("00")
+        data(17) = AscW(shown(0)) ' Anzeige (Data(18), Data(19))
+        data(18) = AscW(shown(1))
         Return data
     End Function
 
