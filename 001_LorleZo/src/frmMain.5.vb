@@ -252,7 +252,11 @@ Partial Class frmMain
                 .UseShellExecute = True
                 .FileName = "http://www.vendor.example"
             End With
-            .Start()
+            Try
+                .Start()
+            Catch ex As Exception
+                MessageBox.Show(.StartInfo.FileName & ": " & ex.Message)
+            End Try
         End With
     End Sub
 
@@ -264,7 +268,11 @@ Partial Class frmMain
                 .UseShellExecute = True
                 .FileName = "MAILTO:support@vendor.example?subject=Info BCSoft4"
             End With
-            .Start()
+            Try
+                .Start()
+            Catch ex As Exception
+                MessageBox.Show(.StartInfo.FileName & ": " & ex.Message)
+            End Try
         End With
     End Sub
 
