@@ -97,8 +97,8 @@ Public Class OptionsTests
     End Sub
 
     ''' <summary>
-    ''' Runs a menu job that shows a message box and then asks explorer.exe (missing here) to
-    ''' show its result: the box is closed as it opens.
+    ''' Runs a menu job that shows a message box and then asks explorer.exe (the stand-in in the
+    ''' program's working folder, bin/) to show its result: the box is closed as it opens.
     ''' </summary>
     Private Shared Sub ClickAway(ByVal job As Action)
         Dim boxes As New System.Windows.Forms.Timer With {.Interval = 100}
@@ -108,10 +108,12 @@ Public Class OptionsTests
                                    Next
                                End Sub
         boxes.Start()
+        Dim folder As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = TalriZoTests.OutputFolder
         Try
             job()
-        Catch ex As System.ComponentModel.Win32Exception
         Finally
+            Environment.CurrentDirectory = folder
             boxes.Dispose()
         End Try
     End Sub
