@@ -44,6 +44,17 @@ Public Class LorleZoTests
     End Sub
 
     <Fact>
+    Public Sub StoredDeveloperRoleDoesNotPassTheLogin()
+        Dim ini As New ClsIni With {.FileName = Path.GetTempFileName()}
+        File.WriteAllText(ini.FileName, "<BCSoft4><Key Name=""UserName"">Dev</Key><Key Name=""UserRole"">5</Key><User Name=""Dev"" Role=""5"" Password="""" /></BCSoft4>")
+        ini.Init(False)
+        File.Delete(ini.FileName)
+        Assert.Equal("Dev", ini.UserManagement.GetUserName(e_UserRole.Developer))
+        ' frmMain skips the login for the Developer user only where this role equals the registered one.
+        Assert.Equal(e_UserRole.NotAccepted, ini.UserManagement.CurrentUser.Role)
+    End Sub
+
+    <Fact>
     Public Sub CatalogListsTheLoadedPluginsVariants()
         DeviceTools.LoadDeviceTools()
         Dim catalog As New ucCatalog

@@ -79,7 +79,8 @@ Public Class ClsIni
             Next
             .ProjectsLastOpen = l.ToArray
         End With
-        UserManagement.CurrentUser = UserManagement.GetUser(Item("UserName"), CType(CInt(Item("UserRole", "0")), e_UserRole))
+        ' The role comes from the login and the key only, never from the file.
+        UserManagement.CurrentUser = UserManagement.GetUser(Item("UserName"), e_UserRole.NotAccepted)
     End Sub
 
     ''' <summary>
