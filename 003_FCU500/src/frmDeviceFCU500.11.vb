@@ -135,13 +135,14 @@ Partial Public Class frmDeviceFCU500
                             SetIndex(CbbxP75, uVal)
                         Case 4250 'P80
                             SetIndex(CbbxP80, uVal)
-                        ' These limits are stored for later use and are not shown in any field.
+                        ' These limits are stored for later use and are not shown in any field. A value
+                        ' marked invalid (&H8000, as an offline device file holds them) keeps the window's own.
                         Case 3875
-                            cMaxTemp_Thermo_TypK = myList.ViewItemInfonumber(lip).Userdata
+                            If myList.ViewItemInfonumber(lip).Busdata <> &H8000 Then cMaxTemp_Thermo_TypK = myList.ViewItemInfonumber(lip).Userdata
                         Case 3876
-                            cMaxTemp_Thermo_TypN = myList.ViewItemInfonumber(lip).Userdata
+                            If myList.ViewItemInfonumber(lip).Busdata <> &H8000 Then cMaxTemp_Thermo_TypN = myList.ViewItemInfonumber(lip).Userdata
                         Case 3877
-                            cMaxTemp_Thermo_TypS = myList.ViewItemInfonumber(lip).Userdata
+                            If myList.ViewItemInfonumber(lip).Busdata <> &H8000 Then cMaxTemp_Thermo_TypS = myList.ViewItemInfonumber(lip).Userdata
 
                         Case Else
                             ' Stop TimerK5 before the modal box. A Forms timer keeps ticking while

@@ -23,9 +23,12 @@ Partial Public Class frmDeviceFCU500
     ''' that are freed below. The device handler is detached before the form is disposed.
     ''' </summary>
     Private Sub frmBCU500_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Application.Exit closes the main window first, whose MDI children (this form) close
+        ' with it, and then calls this handler again for every form it had listed: the second
+        ' pass finds the form disposed and the edits below Nothing, so it ends here.
+        If IsDisposed Then Exit Sub
         TimerProzesswerte.Enabled = False
-        ' Each edit releases its items before its reference is set to Nothing. A second pass
-        ' through this handler would therefore find Nothing here.
+        ' Each edit releases its items before its reference is set to Nothing.
         myDevice.UserCounterEdit.FreeItems()
         myDevice.UserStatEdit.FreeItems()
         myDevice.UserStatEdit = Nothing

@@ -105,12 +105,13 @@ Partial Public Class frmDeviceFCU500
                 If bDelta Then ret = iTemp Else ret = iTemp + 273.2
             Case 2          'Fahrenheit
                 ' Fahrenheit to Kelvin in hundredths and then tenths, (F*100 + 45967) / 18 / 10;
-                ' for example 32 °F gives 273.15.
+                ' for example 32 °F gives 273.15. A difference has no zero-point shift: K = F / 1.8,
+                ' so 90 °F gives 50 K.
                 ret = (iTemp * 100.0 + 45967.0) / 18.0
                 ret = ret / 10.0
 
                 If bDelta Then
-                    ret = ret - 273.2
+                    ret = iTemp / 1.8
                 End If
 
             Case Else
