@@ -126,6 +126,57 @@ Public Class FCU500Tests
         Assert.Equal(50.0, device.Re_clc_temp(delta, True))
     End Sub
 
+    ''' <summary>The window offline as Me.Load shows a device file, then its BtnLoad.</summary>
+    Private Shared Function OfflineWindow(ByVal devText As String, ByRef device As clsDeviceFCU500) As Form
+        Dim tool = FcuTool()
+        device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        File.WriteAllText(Path.Combine(folder, "in.dev"), devText)
+        device.LoadContent(Path.Combine(folder, "in.dev"))
+        Directory.Delete(folder, True)
+        tool.ConnectedFramework = New RecordingFramework
+        Dim frm = tool.GetNewForm("FCU500 1", device)
+        frm.Show()
+        Application.DoEvents()
+        Click(frm, "BtnLoad")
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub InvalidThermocoupleLimitsOfAnOfflineFileKeepTheWindowsOwn()
+        Dim device As clsDeviceFCU500 = Nothing
+        Using dialogs As New DialogCloser
+            ' An offline device file holds the invalid marker (&H8000) for 3875-3877.
+            Using frm = OfflineWindow(DevText.Replace(";12730", ";32768").Replace(";18730", ";32768"), device)
+                Click(frm, "BtnSetDefaultParas")
+                frm.Controls.Find("TxtBxP24", True)(0).Text = "1200"    ' °C, above type K's 999.8 °C
+                Click(frm, "BtnValidateParas")
+                Assert.Equal("Parameter not OK!", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DifferenceEnteredInFahrenheitComesBackInKelvinAndCelsius()
+        Dim device As clsDeviceFCU500 = Nothing
+        Using New DialogCloser
+            Using frm = OfflineWindow(DevText, device)
+                Dim p23 = frm.Controls.Find("TxtBxP23", True)(0)
+                ' As frmMain tells every device of a new unit.
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Fahrenheit, 0)
+                p23.Text = "27"
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Kelvin, 0)
+                Assert.Equal("15", p23.Text)
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Fahrenheit, 0)
+                Assert.Equal("27", p23.Text)
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Celsius, 0)
+                Assert.Equal("15", p23.Text)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     <Fact>
     Public Sub K1AnswerIsDecodedByItsLayout()
         Dim device As New clsDeviceFCU500
