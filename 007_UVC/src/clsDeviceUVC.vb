@@ -11,11 +11,6 @@ Partial Public Class clsDeviceUVC
     ''' cut off.
     ''' </summary>
     Public Const AnzParas As Integer = 1
-    Public Const AnzUserStat As Integer = 1
-    Public Const AnzStat As Integer = 1
-    Public Const AnzHistory As Integer = 2
-    Public Const AnzPowermodulStat As Integer = 20
-    Public Const AnzKundenName As Integer = 10
     Public Const AnzHWParas As Integer = 7
 
     Public K1Data As clsK1Data
@@ -28,8 +23,6 @@ Partial Public Class clsDeviceUVC
     Public UserCounterEdit As clsListEditVisuItems
     Public RalravioStatEdit As clsListEditVisuItems
     Public RalravioCounterEdit As clsListEditVisuItems
-    Public PowerModulCounterEdit As clsListEditVisuItems
-    Public ProcessEdit As clsListEditVisuItems
 
     Public K5Paras As clsListInfonumbers
     Public K5UserStat As clsListInfonumbers
@@ -152,11 +145,7 @@ Partial Public Class clsDeviceUVC
     Public StateHistRW As eStatePara = eStatePara.None
     Public MessageStateHistRW As String = ""
 
-    Public StatePowerModulStatRW As eStatePara = eStatePara.None
-    Public MessageStateModulStatRW As String = ""
-
     Public KdName As String
-    Public PIN As UInt16
 
 
     Public Enum Listtag
@@ -546,43 +535,6 @@ Partial Public Class clsDeviceUVC
 
         InitUVCLists()
     End Sub
-    ''' <summary>
-    ''' Two upper-case hex digits, high nibble first: 171 gives "AB".
-    ''' </summary>
-    Private Function ConvertToHexStr(ByVal aChar As Byte) As String
-        Dim result As String
-        Dim Digit(15) As Char
-        Digit(0) = "0"
-        Digit(1) = "1"
-        Digit(2) = "2"
-        Digit(3) = "3"
-        Digit(4) = "4"
-        Digit(5) = "5"
-        Digit(6) = "6"
-        Digit(7) = "7"
-        Digit(8) = "8"
-        Digit(9) = "9"
-        Digit(10) = "A"
-        Digit(11) = "B"
-        Digit(12) = "C"
-        Digit(13) = "D"
-        Digit(14) = "E"
-        Digit(15) = "F"
-
-        result = ""
-        Dim Nibble As Byte
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF0) >> 4
-        result = Digit(Nibble)
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF)
-        result &= Digit(Nibble)
-
-        Return result
-
-    End Function
 
     ''' <summary>
     ''' This only issues the request: True means it was handed to the interface, not that data
@@ -669,71 +621,6 @@ Partial Public Class clsDeviceUVC
 
     End Function
 
-    Public Function StartReadKdName() As Boolean
-        Dim ret As Boolean
-
-        ret = StartReadInfoNrList(K5KundenName, ID_K5_KundenName, "")
-
-        If ret Then
-            StateKdNameRW = eStatePara.Reading
-
-        Else
-            StateKdNameRW = eStatePara.Abort
-            MessageStateKdNameRW = "Error in StartReadKdName"
-
-        End If
-
-        Return ret
-
-    End Function
-
-
-    ''' <summary>
-    ''' Packs the name two characters per item, first character in the high byte: "AB" gives 65
-    ''' * 256 + 66 = 16706. Shorter names are padded with spaces, and characters beyond two per
-    ''' item are not sent. The write itself starts only later, after the identity check, the
-    ''' access check and the switch to programming mode.
-    ''' </summary>
-    Public Function StartWriteKdName(ByRef aName As String) As Boolean
-        Dim ret As Boolean
-        Dim s As String = aName
-        Dim data As UInt16
-
-        If aName.Length < (2 * K5KundenName.ViewItemInfonumber.Length) Then
-            For i As Integer = aName.Length To (2 * K5KundenName.ViewItemInfonumber.Length) - 1
-                s &= " "
-
-            Next
-
-        End If
-
-        For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
-            data = AscW(s(2 * i))
-            data *= 256
-            data += AscW(s(2 * i + 1))
-            K5KundenName.ViewItemInfonumber(i).Writedata = data
-
-        Next
-        'notwendig um unlock passwort zu erhalten
-        'setzen von K1 oder K5_Ident
-        'beim Empfangsresult eine Frage Typ K2 senden, Ack von Device verblibt
-        'und senden von K1 oder K5_Ident inclusive Passw. MSB zerst anschl. LSB
-        Need_ProgMode_ON = True
-        ' Writes need access level 10 and programming mode on. GetModeResult and
-        ' SetProgrammingModeResult act on these two fields.
-        Need_Accesslevel = 10
-        ret = StartReadInfoNrList(K5Identdata, ID_K5_Identdata, "")
-
-        If ret Then
-            StateKdNameRW = eStatePara.Writing
-
-        Else
-            StateKdNameRW = eStatePara.Abort
-            MessageStateKdNameRW = "Error reading Ident-data"
-
-        End If
-
-    End Function
 
     ''' <summary>
     ''' Decodes the name from Userdata, high byte first. Bytes &amp;H15..&amp;H7F become
@@ -1094,13 +981,6 @@ Partial Public Class clsDeviceUVC
     End Function
 
 
-    Public Function StartReadPowermodulStat() As Boolean
-        Dim ret As Boolean
-
-        ret = StartReadInfoNrList(K5PowerModulStat, ID_K5_PowerModulStat, "Error in StartReadK5PowerModulStat")
-
-        Return ret
-    End Function
     ''' <summary>
     ''' An empty list is never ready. For writes, every item must be valid. For reads, a valid
     ''' last item also counts as ready, even if earlier items are not.
@@ -2274,25 +2154,6 @@ Partial Public Class clsDeviceUVC
 
 
         End Function
-        Public Function GetVisibleAnz() As UInt16
-
-            Dim anzVisible As UInt16 = 0
-
-            Dim ndx As UInt16
-
-            For ndx = 0 To EditVisuItems.Length - 1
-                If Not IsNothing(EditVisuItems(ndx)) Then
-                    ' Counts items with text and a non-zero info number; the trailing slot
-                    ' does not count.
-                    If Not EditVisuItems(ndx).Text = "" And Not EditVisuItems(ndx).Infonumber = 0 Then _
-                        anzVisible += 1
-                End If
-
-            Next
-
-            Return anzVisible
-
-        End Function
 
         Public Sub AddItem(ByVal iInfoNr As UInt16, ByVal aText As String)
             Dim ndx As UInt16 = GetAnz() - 1
@@ -2321,21 +2182,6 @@ Partial Public Class clsDeviceUVC
 
         End Sub
 
-        Public Sub SetLabel(ByVal iInfoNr As UInt16, ByVal aText As String)
-            Dim ndx As Integer
-
-            For ndx = 0 To GetAnz() - 2
-                If EditVisuItems(ndx).Infonumber = iInfoNr Then
-                    EditVisuItems(ndx).Label.Text = aText
-                    Exit For
-
-                End If
-
-            Next
-
-
-        End Sub
-
 
         ''' <summary>
         ''' Drops the controls and text but keeps the array length. Afterwards the Edit and
@@ -2354,23 +2200,6 @@ Partial Public Class clsDeviceUVC
                 End If
 
             Next
-
-        End Sub
-
-        ''' <summary>
-        ''' ndx must be below GetAnz() - 1, because the trailing slot is empty. Only the upper
-        ''' bound is checked.
-        ''' </summary>
-        Public Sub VisibleItem(ByVal ndx As Integer, ByVal bVisible As Boolean)
-
-
-            If ndx <= EditVisuItems.Length - 1 Then
-
-                EditVisuItems(ndx).Edit.Visible = bVisible
-                EditVisuItems(ndx).Label.Visible = bVisible
-
-
-            End If
 
         End Sub
 
@@ -2448,22 +2277,6 @@ Partial Public Class clsDeviceUVC
             For ndx = 0 To ViewItemInfonumber.Length - 1
                 If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
                     result = ViewItemInfonumber(ndx).Userdata
-                    Exit For
-
-                End If
-            Next
-
-            Return result
-
-
-        End Function
-        Public Function GetIndex(ByVal aInfoNr As UInt16) As Integer
-            Dim ndx As Integer
-            Dim result As Integer = -1
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    result = ndx
                     Exit For
 
                 End If
@@ -2725,67 +2538,6 @@ Partial Public Class clsDeviceUVC
 
 
         End Sub
-        ''' <summary>
-        ''' Changes only the item's settings. Unlike InitViewItem, Userdata is not recomputed
-        ''' with the new Gain and Offset.
-        ''' </summary>
-        Public Sub InitVisuParas(ByVal aInfoNr As UInt16,
-                                                        ByVal aDataType As Byte,
-                                                        ByVal aGain As Double,
-                                                        ByVal aOffset As Double,
-                                                        ByVal aMinlimit As Double,
-                                                        ByVal aMaxlimit As Double,
-                                                        ByVal aVisuPara1 As UInt16,
-                                                        ByVal aVisuPara2 As UInt16)
-            Dim ndx As UInteger
-
-            For ndx = 0 To CType(ViewItemInfonumber.Length - 1, UInteger)
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    ViewItemInfonumber(ndx).DataType = aDataType
-                    ViewItemInfonumber(ndx).Gain = aGain
-                    ViewItemInfonumber(ndx).Offset = aOffset
-                    ViewItemInfonumber(ndx).Minlimit = aMinlimit
-                    ViewItemInfonumber(ndx).Maxlimit = aMaxlimit
-                    ViewItemInfonumber(ndx).VisuPara1 = aVisuPara1
-                    ViewItemInfonumber(ndx).VisuPara2 = aVisuPara2
-
-
-                    Exit For
-                End If
-            Next
-
-        End Sub
-        ''' <summary>
-        ''' Integer part, then VisuPara2 decimals after a comma, both truncated: 12.75 with
-        ''' VisuPara2 1 gives "12,7". Returns "--" when the number is not in the list.
-        ''' </summary>
-        Public Function ShowAsStr(ByVal aInfoNr As UInt16) As String
-            Dim result As String = "--"
-            Dim NVal, temp As Double
-            Dim ndx As Integer
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-
-                    NVal = ViewItemInfonumber(ndx).Userdata
-
-                    temp = Math.Truncate(NVal)
-                    result = temp.ToString
-                    If ViewItemInfonumber(ndx).VisuPara2 > 0 Then
-
-                        NVal = (NVal - Math.Truncate(NVal)) * Math.Pow(10, ViewItemInfonumber(ndx).VisuPara2)
-                        temp = Math.Truncate(NVal)
-                        result &= "," & (temp).ToString
-
-
-                    End If
-                    Exit For
-                End If
-            Next
-
-            Return result
-
-        End Function
         Public Function getanz() As Integer
             Dim anz As Integer = ViewItemInfonumber.Length
 
@@ -2815,37 +2567,6 @@ Partial Public Class clsDeviceUVC
             Return ValuableData
 
         End Function
-        Public Function getLimitString(ByVal aInfoNr As UInt16) As String
-            Dim ndx As Integer
-            Dim result As String = "--"
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    result = ViewItemInfonumber(ndx).Minlimit.ToString & "..." & _
-                                                                 ViewItemInfonumber(ndx).Maxlimit.ToString
-                    Exit For
-
-                End If
-
-            Next
-
-            Return result
-
-        End Function
-        Public Sub SetLimits(ByVal aInfoNr As UInt16,
-                                              ByVal dMinLimit As Double,
-                                              ByVal dMaxLimit As Double)
-            Dim ndx As Integer
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                If ViewItemInfonumber(ndx).InfoNumber = aInfoNr Then
-                    ViewItemInfonumber(ndx).Minlimit = dMinLimit
-                    ViewItemInfonumber(ndx).Maxlimit = dMaxLimit
-                    Exit For
-                End If
-            Next
-
-        End Sub
 
     End Class
 
