@@ -11,11 +11,6 @@ Public Class clsDeviceIC40
     ''' cut off.
     ''' </summary>
     Public Const AnzParas As Integer = 42
-    Public Const AnzUserStat As Integer = 1
-    Public Const AnzStat As Integer = 1
-    Public Const AnzHistory As Integer = 2
-    Public Const AnzPowermodulStat As Integer = 20
-    Public Const AnzKundenName As Integer = 10
     Public Const AnzHWParas As Integer = 10
 
     Public K1Data As clsK1Data
@@ -150,11 +145,7 @@ Public Class clsDeviceIC40
     Public StateHistRW As eStatePara = eStatePara.None
     Public MessageStateHistRW As String = ""
 
-    Public StatePowerModulStatRW As eStatePara = eStatePara.None
-    Public MessageStateModulStatRW As String = ""
-
     Public KdName As String
-    Public PIN As UInt16
 
 
 
@@ -671,43 +662,6 @@ Public Class clsDeviceIC40
 
 
     End Sub
-    ''' <summary>
-    ''' Two upper-case hex digits, high nibble first: 171 gives "AB".
-    ''' </summary>
-    Private Function ConvertToHexStr(ByVal aChar As Byte) As String
-        Dim result As String
-        Dim Digit(15) As Char
-        Digit(0) = "0"
-        Digit(1) = "1"
-        Digit(2) = "2"
-        Digit(3) = "3"
-        Digit(4) = "4"
-        Digit(5) = "5"
-        Digit(6) = "6"
-        Digit(7) = "7"
-        Digit(8) = "8"
-        Digit(9) = "9"
-        Digit(10) = "A"
-        Digit(11) = "B"
-        Digit(12) = "C"
-        Digit(13) = "D"
-        Digit(14) = "E"
-        Digit(15) = "F"
-
-        result = ""
-        Dim Nibble As Byte
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF0) >> 4
-        result = Digit(Nibble)
-
-        Nibble = aChar
-        Nibble = (Nibble And &HF)
-        result &= Digit(Nibble)
-
-        Return result
-
-    End Function
 
     ''' <summary>
     ''' This only issues the request: True means it was handed to the interface, not that data
@@ -2548,34 +2502,6 @@ Public Class clsDeviceIC40
 
 
         End Sub
-
-        ''' <summary>
-        ''' Limits are inclusive, and an unknown info number passes.
-        ''' </summary>
-        Public Function ValidateUserData(ByVal aInfoNr As UInt16, ByVal value As Double) As Boolean
-            Dim ndx As Integer
-            Dim result As Boolean = True
-
-            For ndx = 0 To ViewItemInfonumber.Length - 1
-                With ViewItemInfonumber(ndx)
-                    If .InfoNumber = aInfoNr Then
-
-                        If value < .Minlimit Or value > .Maxlimit Then
-
-                            MessageBox.Show("Value out of limits! [" & .Minlimit.ToString & "..." & .Maxlimit.ToString & "]")
-                            result = False
-
-                        End If
-                        Exit For
-
-                    End If
-                End With
-            Next
-
-            Return result
-
-
-        End Function
 
         ''' <summary>
         ''' Type 0 keeps only the low byte, so &amp;H1234 gives 52. Type 2 and unknown types

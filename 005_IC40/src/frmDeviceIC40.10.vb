@@ -480,54 +480,6 @@ Partial Public Class frmDeviceIC40
         End If
     End Sub
 
-    Private Function ValidateTxtBx(ByVal iNr As UInt16, ByRef aTextBox As TextBox, ByVal ndx As Integer) As Boolean
-        Dim isValid As Boolean = False
-        aTextBox.ForeColor = Color.Black
-        ' "??" is the marker written on failure, so a box still showing it fails again until it is
-        ' edited.
-        isValid = (Not (aTextBox.Text = "")) And (Not (aTextBox.Text = "??"))
-        If isValid Then
-            ' Text that is not a number makes CDbl throw.
-            isValid = myDevice.K5Paras.ValidateUserData(iNr, CDbl(aTextBox.Text))
-        End If
-        If isValid Then
-            Return True
-        Else
-            TCParameter.SelectedIndex = ndx
-            If (aTextBox.Text = "") Then
-                aTextBox.Text = "??"
-            End If
-            aTextBox.ForeColor = Color.Red
-            If (aTextBox.CanFocus) Then
-                aTextBox.Focus()
-            End If
-            Return False
-        End If
-    End Function
-
-    Private Function ValidateCbBx(ByVal iNr As UInt16, ByRef aCbbx As ComboBox, ByVal ndx As Integer) As Boolean
-        Dim isValid As Boolean = False
-        isValid = (aCbbx.SelectedIndex >= 0)
-        If isValid Then
-            isValid = myDevice.K5Paras.ValidateUserData(iNr, CInt(aCbbx.SelectedIndex))
-        End If
-        If isValid Then
-            Return True
-        Else
-            ColorInvalidCbbx(aCbbx, ndx)
-            Return False
-        End If
-    End Function
-
-    Private Sub ColorInvalidCbbx(ByRef aCbbx As ComboBox, ByVal ndx As Integer)
-        TCParameter.SelectTab(ndx)
-        ' Focus is set only when the control can take it, since a control on a hidden tab or a
-        ' disabled control cannot.
-        If aCbbx.CanFocus Then
-            aCbbx.Focus()
-        End If
-    End Sub
-
     ''' <summary>
     ''' Runs checkValue over every parameter box; valid when each one keeps Tag 0.
     ''' </summary>
