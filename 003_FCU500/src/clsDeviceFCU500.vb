@@ -11,11 +11,6 @@ Public Class clsDeviceFCU500
     ''' cut off.
     ''' </summary>
     Public Const AnzParas As Integer = 49
-    Public Const AnzUserStat As Integer = 1
-    Public Const AnzStat As Integer = 1
-    Public Const AnzHistory As Integer = 2
-    Public Const AnzPowermodulStat As Integer = 20
-    Public Const AnzKundenName As Integer = 10
     Public Const AnzHWParas As Integer = 7
 
     Public K1Data As clsK1Data
@@ -151,7 +146,6 @@ Public Class clsDeviceFCU500
 
 
     Public KdName As String
-    Public PIN As UInt16
 
 
     Public Enum Listtag
@@ -1910,10 +1904,6 @@ Public Class clsDeviceFCU500
 
         End Select
 
-
-    End Sub
-
-    Public Overrides Sub ServiceRequestResult(ByVal Result As e_ErrorType, ByVal Data1 As Byte, ByVal Data2 As Byte)
 
     End Sub
 
