@@ -1915,10 +1915,6 @@ Public Class clsDeviceIC40
 
     End Sub
 
-    Public Overrides Sub ServiceRequestResult(ByVal Result As e_ErrorType, ByVal Data1 As Byte, ByVal Data2 As Byte)
-
-    End Sub
-
     ''' <summary>
     ''' Drives the CRC and reset sequences. For each command, Data1 = 1 means not finished, and
     ''' the same request is repeated with the last argument 1; Data1 = 0 means done. The If
