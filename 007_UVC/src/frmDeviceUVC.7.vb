@@ -179,9 +179,9 @@ Partial Public Class frmDeviceUVC
                 cbBxBetriebsStatus.Text = GetCbbxText(cbBxBetriebsStatus, .StatusBetrieb)
                 TxtBxFCode.Text = ECodeToerror(.FCode)
                 pgbFlameIntense.Value = Math.Min(CInt(.UV_Signal \ 10), pgbFlameIntense.Maximum)
-                PicBxFlame1.Image = If((.Outputs And 1) > 0, My.Resources.LED_BCSoft_gelb, My.Resources.LED_BCSoft_inaktiv)
-                PicBxBetrieb1.Image = If((.Outputs And 2) > 0, My.Resources.LED_BCSoft_gruen, My.Resources.LED_BCSoft_inaktiv)
-                PicBxStoerung1.Image = If((.Outputs And 4) > 0, My.Resources.LED_BCSoft_rot, My.Resources.LED_BCSoft_inaktiv)
+                PicBxFlame2.Visible = (.Outputs And 1) > 0
+                PicBxBetrieb2.Visible = (.Outputs And 2) > 0
+                PicBxStoerung2.Visible = (.Outputs And 4) > 0
             End With
             RequestK1()
         ElseIf iCountTimeout > 10 Then
@@ -213,9 +213,9 @@ Partial Public Class frmDeviceUVC
         CbbxGeraeteStatus.Text = ""
         TxtBxFCode.Text = ""
         pgbFlameIntense.Value = 0
-        PicBxFlame1.Image = My.Resources.LED_BCSoft_inaktiv
-        PicBxBetrieb1.Image = My.Resources.LED_BCSoft_inaktiv
-        PicBxStoerung1.Image = My.Resources.LED_BCSoft_inaktiv
+        PicBxFlame2.Visible = False
+        PicBxBetrieb2.Visible = False
+        PicBxStoerung2.Visible = False
     End Sub
 
     ''' <summary>

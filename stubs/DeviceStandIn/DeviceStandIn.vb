@@ -370,8 +370,11 @@ Module Program
 
     ''' <summary>
     ''' UVC: 15 bytes as clsDeviceUVC.DataExchangeResult decodes them (its bytes 1..15): mains
-    ''' voltage 230 V, device status 1, operating status 0, 25 °C, no inputs or outputs, no UV
-    ''' signal or current, no fault code, StatusCom 0.
+    ''' voltage 230 V, device status 1, operating status 0, 25 °C, no inputs, a moving UV signal,
+    ''' no current, as fault code the code of the history's first entry (until the history is
+    ''' reset), StatusCom 0; the outputs from that state: flame while the UV signal is above the
+    ''' switch-off threshold 4366 (0.01 %), operation while it runs (not in programming mode),
+    ''' fault while a fault code is set.
     ''' </summary>
     Private Function K1ReplyUVC(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(14) As Byte
@@ -381,6 +384,8 @@ Module Program
         ' UV signal (0.1 %): a slow ramp 0..99.9 % so the live values and the logger move
         Dim uv As Integer = (Environment.TickCount \ 100) Mod 1000
         data(8) = CByte(uv >> 8) : data(9) = CByte(uv And &HFF)
+        data(13) = GetStream(4)(18)
+        data(7) = CByte(If(uv * 10 > GetInfo(4366), 1, 0) Or If(ProgMode, 0, 2) Or If(data(13) <> 0, 4, 0))
         Return data
     End Function
 
