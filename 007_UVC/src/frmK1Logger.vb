@@ -100,11 +100,11 @@ Public Class frmK1Logger
         End If
 
         If enable_uvSignal = True Then
-            ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddXY(pointIndexer, myK1.UV_Signal)
+            ChartK1Logger.Series("Stromsignal (out)").Points.AddXY(pointIndexer, myK1.UV_Signal)
         End If
 
         If enable_uvPowerSignal = True Then
-            ChartK1Logger.Series("Stromsignal (out)").Points.AddXY(pointIndexer, myK1.UV_Strom)
+            ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddXY(pointIndexer, myK1.UV_Strom)
         End If
 
         ChartK1Logger.Series("dummy").Color = Color.Transparent
@@ -310,6 +310,8 @@ Public Class frmK1Logger
 
             Catch ex As Exception
                 MessageBox.Show(msg("FileOpen"))
+                clearSeries()
+                pointIndexer = 0
                 btnSave.Tag = 0
                 btnSave.Text = msg(CStr(btnSave.Tag) & "save")
                 btnStart.Visible = True
@@ -476,9 +478,9 @@ Public Class frmK1Logger
                             Case "Ausgang (Flamme)"
                                 ChartK1Logger.Series("Ausgang (Flamme)").Points.AddY(a6(w))
                             Case "UV-Signal (Sensor)"
-                                ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddY(a7(w))
+                                ChartK1Logger.Series("Stromsignal (out)").Points.AddY(a7(w))
                             Case "Stromsignal (out)"
-                                ChartK1Logger.Series("Stromsignal (out)").Points.AddY(a8(w))
+                                ChartK1Logger.Series("UV-Signal (Sensor)").Points.AddY(a8(w))
                         End Select
                     Next
                     ChartK1Logger.Series("dummy").Color = Color.Transparent
