@@ -6,8 +6,9 @@ Imports Xunit
 
 ''' <summary>
 ''' The UVC plug-in's device class as its window drives it: the device file, the K1 telegram,
-''' the K1 logger's CSV and the flame histogram stream; online against the device stand-in, the
-''' statistics read, a parameter written and read back, a reset refused for a wrong PIN.
+''' the K1 logger's CSV and colours and the flame histogram stream; online against the device
+''' stand-in, the statistics read, a parameter written and read back, the window's status lamps,
+''' a reset refused for a wrong PIN.
 ''' </summary>
 Public Class UVCTests
 
@@ -85,6 +86,35 @@ Public Class UVCTests
         dev.writeToFile = 3
         Assert.False(IO.File.Exists(temp))
         IO.File.Delete(dev.K1Data.Filename)
+    End Sub
+
+    <Fact>
+    Public Sub LoggerDrawsTheUVValuesInTheirLegendColours()
+        Dim dev As New clsDeviceUVC
+        dev.DataExchangeResult(Types.e_ErrorType.OK, K1Telegram())
+        Using logger As New UVC.frmK1Logger(dev.K1Data, dev, Nothing)
+            logger.Show()
+            Dim list = CType(logger.Controls.Find("CheckedListBox1", True)(0), Windows.Forms.CheckedListBox)
+            Dim legend = CType(CType(logger.Controls.Find("pcbLegend", True)(0), Windows.Forms.PictureBox).Image, Drawing.Bitmap)
+            Dim chart = CType(logger.Controls.Find("ChartK1Logger", True)(0), Windows.Forms.DataVisualization.Charting.Chart)
+            ' As a click does: the item checked, then selected.
+            For Each i In {5, 6}
+                list.SetItemChecked(i, True)
+                list.SelectedIndex = i
+            Next
+            CType(logger.Controls.Find("btnStart", True)(0), Windows.Forms.Button).PerformClick()
+            Dim until As Date = Now.AddSeconds(5)
+            While chart.Series("dummy").Points.Count = 0 And Now < until
+                Windows.Forms.Application.DoEvents()
+            End While
+            ' Legend line i (y = 5 + 15 i) beside list item i: 5 UV signal, 6 current.
+            For Each item In {New With {.Row = 5, .Value = 456.0}, New With {.Row = 6, .Value = 789.0}}
+                Dim colour = legend.GetPixel(20, 5 + 15 * item.Row).ToArgb
+                Dim drawn = chart.Series.Where(Function(x) x.Color.ToArgb = colour And x.Points.Count > 0).Single()
+                Assert.Equal(item.Value, drawn.Points(0).YValues(0))
+            Next
+        End Using
+        dev.writeToFile = 3
     End Sub
 
     <Fact>
@@ -179,6 +209,43 @@ Public Class UVCTests
             WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.ReadingReady)
             Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateParaRW)
             Assert.Equal(7000.0, dev.K5Paras.GetValue(4366))
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The window's process values online: the lit lamp pictures lie over the unlit ones and
+    ''' show only while their output is on. The stand-in reports its history's last fault as
+    ''' fault code (fault output on) until the history is reset.
+    ''' </summary>
+    <Fact>
+    Public Sub StatusLampsFollowTheOutputs()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("UVC", "127.0.0.174")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.174")
+            Using frm = CType(New clsDeviceTool().GetNewForm("dev1", dev), frmDeviceUVC)
+                frm.Show()
+                Dim find = Function(name As String) frm.Controls.Find(name, True)(0)
+                Dim shown = Function(fault As Boolean) As Boolean
+                                Dim until As Date = Now.AddSeconds(15)
+                                While (find("CbbxGeraeteStatus").Text = "" Or (find("TxtBxFCode").Text <> "") <> fault) And Now < until
+                                    Windows.Forms.Application.DoEvents()
+                                End While
+                                Return find("CbbxGeraeteStatus").Text <> "" And (find("TxtBxFCode").Text <> "") = fault
+                            End Function
+                Assert.True(shown(True))
+                Assert.True(find("PicBxStoerung2").Visible)
+                Assert.True(find("PicBxBetrieb2").Visible)
+
+                dev.DevicePin = 1234
+                dev.StartResetHistory()
+                Assert.True(shown(False))
+                Assert.False(find("PicBxStoerung2").Visible)
+                Assert.True(find("PicBxBetrieb2").Visible)
+            End Using
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try
