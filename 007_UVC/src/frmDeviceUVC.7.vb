@@ -61,6 +61,7 @@ Partial Public Class frmDeviceUVC
 
         myDevice.InitUVCLists()
         myDevice.K1Data.DataValid = False
+        ResetProcessvalues()
 
         ' The one customer parameter: the shut-off threshold 4366 in hundredths of a percent.
         If IsNothing(myDevice.K5Paras) Then myDevice.Init_ListInfonumbers(myDevice.K5Paras, 1, clsDeviceUVC.Listtag.Paras)
