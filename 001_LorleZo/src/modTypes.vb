@@ -34,8 +34,6 @@ End Enum
 ''' </summary>
 Public Enum e_OperatorLevel
     E_OPERATOR = Types.e_UserRole.OPERATOR
-    E_ENGINEER = Types.e_UserRole.ENGINEER
-    E_EXPERT = Types.e_UserRole.Expert
     E_ADMIN = Types.e_UserRole.ADMIN
 End Enum
 

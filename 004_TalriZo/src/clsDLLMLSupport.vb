@@ -54,14 +54,12 @@ Partial Public Class clsDLLMLSupport
         german = de
         Francais = fr
         Französisch = fr
-        Franz = fr
         Espanol = es
         Spanisch = es
         Italiano = it
         Italienisch = it
         Portugiesisch = ptBR
         Türkisch = tr
-        T = tr
         Griechisch = gr
     End Enum
 #Region "private classes"

@@ -26,10 +26,7 @@ End Structure
 Public Class Hasp
     Implements IDisposable
 
-    Private ReadOnly vFeature As HaspFeature
-
     Public Sub New(ByVal feature As HaspFeature)
-        vFeature = feature
     End Sub
 
     ''' <summary>No key is attached: the login always fails.</summary>

@@ -24,10 +24,4 @@ Public Class DOMDocument
     Public Sub save(ByVal destination As Object)
         myDoc.Save(CStr(destination))
     End Sub
-
-    Public ReadOnly Property xml() As String
-        Get
-            Return myDoc.OuterXml
-        End Get
-    End Property
 End Class
