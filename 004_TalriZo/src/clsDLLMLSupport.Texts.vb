@@ -14,9 +14,6 @@ Partial Public Class clsDLLMLSupport
 
     Private ReadOnly vTexts As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
 
-    Public Sub New()
-    End Sub
-
     Public Sub New(ByVal csvFile As String, ByVal textTable As String)
         ReadTable(textTable)
         If File.Exists(csvFile) Then ReadTable(File.ReadAllText(csvFile))

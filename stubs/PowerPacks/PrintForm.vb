@@ -26,9 +26,6 @@ Public Class PrintForm
         End Set
     End Property
 
-    Public Sub New()
-    End Sub
-
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         If container IsNot Nothing Then container.Add(Me)
     End Sub
