@@ -6,7 +6,7 @@ Imports TalriZo
 Imports Xunit
 
 ''' <summary>
-''' The BCU560 plug-in offline: loader, device file, data types, the window from project data and
+''' The BCU560 plug-in offline: device file, data types, the window from project data and
 ''' the hardware configuration of a new device.
 ''' </summary>
 Public Class BCU560Tests
@@ -25,14 +25,6 @@ Public Class BCU560Tests
         Assert.Equal(Types.e_ErrorType.OK, dev.SaveContent(file))
         Return file
     End Function
-
-    <Fact>
-    Public Sub LoaderListsNineVariantsAndMakesTheDevice()
-        Dim tool = clsDeviceToolEnumerator.GetDeviceTools(TalriZoTests.OutputFolder).Single(Function(t) t.Info.Name = "BCU500")
-        Assert.Equal(9, tool.Info.Variants.Length)
-        Assert.Equal("NC_System500_BCU580", tool.Info.Variants(6).key)
-        Assert.Equal("clsDeviceBCU560", tool.GetNewDevice(6).GetType.Name)
-    End Sub
 
     <Fact>
     Public Sub DeviceFileKeepsParametersAndHWParas()

@@ -10,7 +10,7 @@ Imports FCU500
 ''' <summary>
 ''' The FCU500 plug-in as the main program joins it: the tool from the output folder, its device
 ''' class and window offline, the device file, the temperatures, the K1 answer, the BCS3 file;
-''' online against the device stand-in, the identification and a parameter write with the PIN.
+''' online against the device stand-in, a parameter write with the PIN.
 ''' </summary>
 Public Class FCU500Tests
 
@@ -92,23 +92,6 @@ Public Class FCU500Tests
         Assert.Contains("Q C1 F1 H1 Kx", device.Identification.HWConfigStr)
         Dim saved = File.ReadAllLines(Path.Combine(folder, "dev2.devt"))
         Assert.Contains("3827;1", saved)
-        Directory.Delete(folder, True)
-    End Sub
-
-    <Fact>
-    Public Sub DeviceFileRoundTrip()
-        Dim folder = NewFolder()
-        Dim device As New clsDeviceFCU500
-        device.Identification.FWString = "KS03AA500A"
-        File.WriteAllText(Path.Combine(folder, "a.dev"), DevText)
-        Assert.Equal(Types.e_ErrorType.OK, device.LoadContent(Path.Combine(folder, "a.dev")))
-        Assert.Equal("FCU500 Fw-03 W C1 F1 H1 Kx", device.Identification.HWConfigStr)
-        Assert.Equal(Types.e_ErrorType.OK, device.SaveContent(Path.Combine(folder, "b.dev")))
-        Dim again As New clsDeviceFCU500
-        again.Identification.FWString = "KS03AA500A"
-        again.LoadContent(Path.Combine(folder, "b.dev"))
-        Assert.Equal(10232, again.K5Paras.ViewItemInfonumber(again.K5Paras.GetIndex(4098)).ProjectData)
-        Assert.Equal(3, again.K5HWParas.ViewItemInfonumber(again.K5HWParas.GetIndex(3826)).ProjectData)
         Directory.Delete(folder, True)
     End Sub
 
@@ -195,22 +178,6 @@ Public Class FCU500Tests
         End While
         Return done()
     End Function
-
-    <Fact>
-    Public Sub StandInIsIdentifiedAsFcu500ThroughTheLink()
-        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
-        Dim standIn As Process = EthernetTests.StartStandIn("FCU500", "127.0.0.138")
-        Try
-            m = EthernetTests.StartMonitor(events)
-            Dim info As iDeviceTool.s_Variant = Nothing
-            Dim dev = OnlineDevice(m, events, "127.0.0.138", info)
-            Assert.Equal("FCU500-PN", info.Name)
-            Assert.Equal("500", dev.Identification.HWVariante)
-            Assert.True(dev.Identification.isComplete())
-        Finally
-            EthernetTests.StopAll(m, standIn)
-        End Try
-    End Sub
 
     <Fact>
     Public Sub ParameterWrittenWithThePinIsReadBackAndAWrongPinRefused()

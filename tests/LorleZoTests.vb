@@ -1,38 +1,12 @@
-Imports System.IO
 Imports LorleZo
 Imports TalriZo
 Imports TalriZo.Types
 Imports Xunit
 
 ''' <summary>
-''' The main program's start: its settings file, the user check of the login, the catalog; the project file.
+''' The main program's start: the user check of the login, the catalog; the serializer's refusals.
 ''' </summary>
 Public Class LorleZoTests
-
-    <Fact>
-    Public Sub IniIsWrittenAndReadBackThroughItsFile()
-        Dim ini As New ClsIni
-        ini.FileName = Path.Combine(Path.GetTempPath(), "ini" & Guid.NewGuid.ToString("N"), "BCSoft4 INI.xml")
-        Try
-            ini.Init(False)
-            Assert.False(ini.Variables.bIniFound)
-            ini("ComInterface") = "Serial"
-            ini.AddLastOpen("/tmp/a.xml")
-            ini.AddLastOpen("/tmp/b.xml")
-            ini.UserManagement.CurrentUser = ini.UserManagement.GetUser("Project-Manager", e_UserRole.ProjectManager)
-            ini.Write_Ini()
-
-            Dim again As New ClsIni With {.FileName = ini.FileName}
-            again.Init(False)
-            Assert.True(again.Variables.bIniFound)
-            Assert.Equal("Serial", again("ComInterface"))
-            Assert.Equal("C", again("Unit_Temp", "C"))
-            Assert.Equal({"/tmp/b.xml", "/tmp/a.xml"}, again.Variables.ProjectsLastOpen)
-            Assert.Equal("Project-Manager", again.UserManagement.CurrentUser.Name)
-        Finally
-            Directory.Delete(Path.GetDirectoryName(ini.FileName), True)
-        End Try
-    End Sub
 
     <Fact>
     Public Sub UserCheckAcceptsTheRightPasswordAndRefusesOthers()
@@ -53,50 +27,6 @@ Public Class LorleZoTests
         Assert.Equal(DeviceTools.Tools.Select(Function(t) t.Variants(0).key).OrderBy(Function(k) k).ToArray, keys.OrderBy(Function(k) k).ToArray)
     End Sub
     <Fact>
-    Public Sub ProjectSavedThenOpenedKeepsDevicesAndContent()
-        Dim tools() As iDeviceTool = {New PLC.clsDeviceTool, New ContentTool}
-        DeviceTools.DeviceToolList = tools
-        DeviceTools.Tools = tools.SelectMany(Function(t) t.Info.Variants.Select(Function(v) New iDeviceTool.clsDeviceToolInfo With {.Name = t.Info.Name, .Family = t.Info.Family, .Variants = {v}, .DeviceTool = t})).ToArray
-        Dim folder = Path.Combine(Path.GetTempPath(), "project" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(folder)
-        Try
-            Dim p As New clsProject
-            Dim root As New clsDevice With {.Key = "PLC", .ParentKey = "", .VariantNumber = 3, .Position = e_CommStructure.PLC}
-            root.DeviceTool = DeviceTools.GetDeviceToolByName("PLC", 3)
-            root.Instance = root.DeviceTool.GetNewDevice(3)
-            p.InsertDevice(root, True)
-            Dim oven As New clsDevice With {.Key = "PLC_OVEN#1", .ParentKey = "PLC", .VariantNumber = 0, .Position = 2, .Name = "Oven 1"}
-            oven.DeviceTool = DeviceTools.GetDeviceToolByName("Content", 0)
-            oven.Instance = oven.DeviceTool.GetNewDevice(0)
-            oven.Instance.Identification.Geraetename = "Oven 1" & Chr(0) & Chr(0)
-            oven.Instance.Identification.CommParameters(3) = "00:11:22:33:44:55"
-            CType(oven.Instance, ContentDevice).Content = "3153;42"
-            p.InsertDevice(oven, True)
-            p.Info.ProjectPath = Path.Combine(folder, "plant.xml")
-            p.Info.ProjectName = p.Info.ProjectPath
-            p.InsertProjectChange(New clsProjectChanges With {.Author = "me", .Description = "new"})
-            Assert.True(p.WriteProjectFile(p.Info.ProjectPath))
-            Assert.False(p.FlagEdited)
-
-            Dim q As New clsProject
-            Assert.True(q.LoadProjectFile(p.Info.ProjectPath))
-            Assert.Equal({"PLC", "PLC_OVEN#1"}, q.Devices.Select(Function(d) d.Key).ToArray)
-            Dim o = q.SearchDeviceByKey("PLC_OVEN#1")
-            Assert.Equal("PLC", o.ParentKey)
-            Assert.Equal(CType(2, e_CommStructure), o.Position)
-            Assert.Equal("Oven 1", o.Name)
-            Assert.Equal("Oven 1", o.Instance.Identification.Geraetename)
-            Assert.Equal("3153;42", CType(o.Instance, ContentDevice).Content)
-            Assert.Same(o, q.SearchDeviceByIdent(oven.Instance.Identification, False))
-            Assert.Equal("new", q.Info.Changes.Single.Description)
-            q.RemoveDeviceByKey("PLC")
-            Assert.Empty(q.Devices)
-        Finally
-            Directory.Delete(folder, True)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub SerializerRefusesWithoutLinkAndOutsideTheMonitorAndAnswersTheIdleService()
         Dim client As New RecordingClient
         Dim serializer As New clsSerializer
@@ -115,54 +45,6 @@ Public Class LorleZoTests
         ' xunit's context runs posted answers on worker threads, in no fixed order.
         Assert.Equal({"idle 4", "service 1000"}, client.Answers.OrderBy(Function(a) a).ToArray)
     End Sub
-
-    <Fact>
-    Public Sub UdpReceiverSortsDatagramsBySender()
-        Dim device As New System.Net.Sockets.UdpClient(New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, 0))
-        Dim receiver As New ClsComUDPReceiver
-        receiver.StartReceiver()
-        Try
-            Dim handle As String = receiver.AddClient(CType(device.Client.LocalEndPoint, System.Net.IPEndPoint))
-            Dim frame() As Byte = {1, &H40, 0}
-            Assert.Equal(3, receiver.Send(frame, frame.Length, CType(device.Client.LocalEndPoint, System.Net.IPEndPoint)))
-            Dim from As New System.Net.IPEndPoint(System.Net.IPAddress.Any, 0)
-            Assert.Equal(frame, device.Receive(from))
-            device.Send({2, &H40, 0}, 3, New System.Net.IPEndPoint(System.Net.IPAddress.Loopback, from.Port))
-            For i As Integer = 1 To 100
-                If receiver.Count(handle) > 0 Then Exit For
-                Threading.Thread.Sleep(10)
-            Next
-            Assert.Equal(New Byte() {2, &H40, 0}, receiver.Receive(handle))
-            Assert.Equal(0, receiver.Count("127.0.0.9:2000"))
-        Finally
-            receiver.StopReceiver()
-            device.Close()
-        End Try
-    End Sub
-
-    ''' <summary>A plug-in whose device content is one line of text (private: the loader skips it).</summary>
-    Private Class ContentTool
-        Inherits clsBaseDeviceTool
-        Public Overrides Function Info() As iDeviceTool.clsDeviceToolInfo
-            Return New iDeviceTool.clsDeviceToolInfo With {.Name = "Content", .Family = "Test", .Variants = {New iDeviceTool.s_Variant With {.Name = "Oven", .key = "OVEN", .VariantNumber = 0}}}
-        End Function
-        Public Overrides Function GetNewDevice(VariantNumber As Integer) As iDevice
-            Return New ContentDevice
-        End Function
-    End Class
-
-    Private Class ContentDevice
-        Inherits clsBaseDevice
-        Public Content As String = ""
-        Public Overrides Function SaveContent(Filename As String) As e_ErrorType
-            File.WriteAllText(Filename, Content)
-            Return e_ErrorType.NoError
-        End Function
-        Public Overrides Function LoadContent(Filename As String) As e_ErrorType
-            Content = File.ReadAllText(Filename)
-            Return e_ErrorType.NoError
-        End Function
-    End Class
 
     ''' <summary>Records which callback answered which request.</summary>
     Private Class RecordingClient

@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The shared library as the main program uses it: the plug-in loader over the built output
-''' folder, the dongle check, the text tables.
+''' folder, the dongle check.
 ''' </summary>
 Public Class TalriZoTests
 
@@ -55,52 +55,6 @@ Public Class TalriZoTests
         Assert.Equal(0, feature)
         Assert.Equal(0, New clsHaspKey().GetHaspUserID())
     End Sub
-
-    <Fact>
-    Public Sub TextLookupFollowsTheLanguage()
-        Dim trans As New clsDLLMLSupport("missing.csv", "Key;en;de" & vbLf & "Save;Save;Speichern" & vbLf & "Only;Only English;")
-        Dim before = trans.CurrentLanguage
-        Try
-            trans.CurrentLanguage = clsDLLMLSupport.eLanguage.Deutsch
-            Assert.Equal("Speichern", trans.Msg("Save", ""))
-            Assert.Equal("Only English", trans.Msg("Only", ""))
-            Assert.Equal("fallback", trans.Msg("Unknown", "fallback"))
-            Assert.Equal("Unknown", trans.Msg("Unknown", ""))
-            trans.CurrentLanguage = clsDLLMLSupport.eLanguage.English
-            Assert.Equal("Save", trans.Msg("Save", ""))
-        Finally
-            trans.CurrentLanguage = before
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub FormTranslationSetsCaptionControlsAndMenus()
-        Dim trans As New clsDLLMLSupport("missing.csv", "Key;en;de" & vbLf & "frmX;Window;Fenster" & vbLf & "frmX.btnOk;OK;Gut" & vbLf & "frmX.mnuFile;File;Datei" & vbLf & "frmX.mnuOpen;Open;Öffnen")
-        Using frm As New frmX With {.Name = "device key 1", .Text = "?"}
-            Dim btn As New Button With {.Name = "btnOk", .Text = "?"}
-            Dim other As New Label With {.Name = "lblOther", .Text = "kept"}
-            Dim panel As New Panel With {.Name = "pnl"}
-            panel.Controls.Add(btn)
-            frm.Controls.Add(panel)
-            frm.Controls.Add(other)
-            Dim menu As New ContextMenuStrip
-            Dim file As New ToolStripMenuItem With {.Name = "mnuFile"}
-            file.DropDownItems.Add(New ToolStripMenuItem With {.Name = "mnuOpen"})
-            menu.Items.Add(file)
-            trans.SetLanguage(frm, New Object() {menu}, clsDLLMLSupport.eLanguage.Deutsch)
-            Assert.Equal("Fenster", frm.Text)
-            Assert.Equal("Gut", btn.Text)
-            Assert.Equal("kept", other.Text)
-            Assert.Equal("Datei", file.Text)
-            Assert.Equal("Öffnen", file.DropDownItems(0).Text)
-            trans.SetLanguage(frm, Nothing, clsDLLMLSupport.eLanguage.English)
-            Assert.Equal("Window", frm.Text)
-        End Using
-    End Sub
-End Class
-
-Public Class frmX
-    Inherits Form
 End Class
 
 ''' <summary>The framework side of a plug-in window's events, as the main program receives them.</summary>

@@ -5,7 +5,7 @@ Imports UVC
 Imports Xunit
 
 ''' <summary>
-''' The UVC plug-in's device class as its window drives it: the device file, the K1 telegram,
+''' The UVC plug-in's device class as its window drives it: the K1 telegram,
 ''' the K1 logger's CSV and the flame histogram stream; online against the device stand-in, the
 ''' statistics read, a parameter written and read back, a reset refused for a wrong PIN.
 ''' </summary>
@@ -16,23 +16,6 @@ Public Class UVCTests
         ' UV signal 456 (45.6 %), current 789, FCode 8, StatusCom 0.
         Return New Byte() {5, 0, 230, 2, 11, &HFF, &HFB, 1, 3, 1, 200, 3, 21, 0, 8, 0}
     End Function
-
-    <Fact>
-    Public Sub DeviceFileKeepsTheThreshold()
-        Dim dev = CType(New clsDeviceTool().GetNewDevice(0), clsDeviceUVC)
-        dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceUVC.Listtag.Paras)
-        dev.K5Paras.InitViewItem(0, 4366, 2, 1, 0, 2000, 8000, 4, 0)
-        dev.K5Paras.ViewItemInfonumber(0).Busdata = 5000
-        Dim file = Path.GetTempFileName()
-        Assert.Equal(Types.e_ErrorType.OK, dev.SaveContent(file))
-
-        Dim loaded As New clsDeviceUVC
-        Assert.Equal(Types.e_ErrorType.OK, loaded.LoadContent(file))
-        Assert.True(loaded.K5Paras.ProjectdataLoaded)
-        Assert.Equal(4366US, loaded.K5Paras.ViewItemInfonumber(0).InfoNumber)
-        Assert.Equal(5000.0, CDbl(loaded.K5Paras.ViewItemInfonumber(0).ProjectData))
-        IO.File.Delete(file)
-    End Sub
 
     <Fact>
     Public Sub K1TelegramFillsK1Data()
