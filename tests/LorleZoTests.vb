@@ -1,3 +1,4 @@
+Imports System.IO
 Imports LorleZo
 Imports TalriZo
 Imports TalriZo.Types
