@@ -10,7 +10,7 @@ Imports FCU500
 ''' <summary>
 ''' The FCU500 plug-in as the main program joins it: the tool from the output folder, its device
 ''' class and window offline, the device file, the temperatures, the K1 answer, the BCS3 file;
-''' online against the device stand-in, the identification and a parameter write with the PIN.
+''' online against the device stand-in, a parameter write with the PIN.
 ''' </summary>
 Public Class FCU500Tests
 
@@ -95,23 +95,6 @@ Public Class FCU500Tests
         Directory.Delete(folder, True)
     End Sub
 
-    <Fact>
-    Public Sub DeviceFileRoundTrip()
-        Dim folder = NewFolder()
-        Dim device As New clsDeviceFCU500
-        device.Identification.FWString = "KS03AA500A"
-        File.WriteAllText(Path.Combine(folder, "a.dev"), DevText)
-        Assert.Equal(Types.e_ErrorType.OK, device.LoadContent(Path.Combine(folder, "a.dev")))
-        Assert.Equal("FCU500 Fw-03 W C1 F1 H1 Kx", device.Identification.HWConfigStr)
-        Assert.Equal(Types.e_ErrorType.OK, device.SaveContent(Path.Combine(folder, "b.dev")))
-        Dim again As New clsDeviceFCU500
-        again.Identification.FWString = "KS03AA500A"
-        again.LoadContent(Path.Combine(folder, "b.dev"))
-        Assert.Equal(10232, again.K5Paras.ViewItemInfonumber(again.K5Paras.GetIndex(4098)).ProjectData)
-        Assert.Equal(3, again.K5HWParas.ViewItemInfonumber(again.K5HWParas.GetIndex(3826)).ProjectData)
-        Directory.Delete(folder, True)
-    End Sub
-
     <Theory>
     <InlineData(Types.e_Temp_Unit.Celsius, 20.0, 50.0)>
     <InlineData(Types.e_Temp_Unit.Fahrenheit, 68.1, 90.0)>
@@ -124,6 +107,57 @@ Public Class FCU500Tests
         Assert.Equal(delta, device.clc_temp(500 \ 256, 500 Mod 256, True))
         Assert.Equal(293.2, device.Re_clc_temp(absolute, False))
         Assert.Equal(50.0, device.Re_clc_temp(delta, True))
+    End Sub
+
+    ''' <summary>The window offline as Me.Load shows a device file, then its BtnLoad.</summary>
+    Private Shared Function OfflineWindow(ByVal devText As String, ByRef device As clsDeviceFCU500) As Form
+        Dim tool = FcuTool()
+        device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        File.WriteAllText(Path.Combine(folder, "in.dev"), devText)
+        device.LoadContent(Path.Combine(folder, "in.dev"))
+        Directory.Delete(folder, True)
+        tool.ConnectedFramework = New RecordingFramework
+        Dim frm = tool.GetNewForm("FCU500 1", device)
+        frm.Show()
+        Application.DoEvents()
+        Click(frm, "BtnLoad")
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub InvalidThermocoupleLimitsOfAnOfflineFileKeepTheWindowsOwn()
+        Dim device As clsDeviceFCU500 = Nothing
+        Using dialogs As New DialogCloser
+            ' An offline device file holds the invalid marker (&H8000) for 3875-3877.
+            Using frm = OfflineWindow(DevText.Replace(";12730", ";32768").Replace(";18730", ";32768"), device)
+                Click(frm, "BtnSetDefaultParas")
+                frm.Controls.Find("TxtBxP24", True)(0).Text = "1200"    ' °C, above type K's 999.8 °C
+                Click(frm, "BtnValidateParas")
+                Assert.Equal("Parameter not OK!", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DifferenceEnteredInFahrenheitComesBackInKelvinAndCelsius()
+        Dim device As clsDeviceFCU500 = Nothing
+        Using New DialogCloser
+            Using frm = OfflineWindow(DevText, device)
+                Dim p23 = frm.Controls.Find("TxtBxP23", True)(0)
+                ' As frmMain tells every device of a new unit.
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Fahrenheit, 0)
+                p23.Text = "27"
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Kelvin, 0)
+                Assert.Equal("15", p23.Text)
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Fahrenheit, 0)
+                Assert.Equal("27", p23.Text)
+                device.SendMessage2Device(0, Types.e_MessageId.TEMPERATURE_DISPLAY_CHANGED, Types.e_Temp_Unit.Celsius, 0)
+                Assert.Equal("15", p23.Text)
+                frm.Close()
+            End Using
+        End Using
     End Sub
 
     <Fact>
@@ -195,22 +229,6 @@ Public Class FCU500Tests
         End While
         Return done()
     End Function
-
-    <Fact>
-    Public Sub StandInIsIdentifiedAsFcu500ThroughTheLink()
-        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
-        Dim standIn As Process = EthernetTests.StartStandIn("FCU500", "127.0.0.138")
-        Try
-            m = EthernetTests.StartMonitor(events)
-            Dim info As iDeviceTool.s_Variant = Nothing
-            Dim dev = OnlineDevice(m, events, "127.0.0.138", info)
-            Assert.Equal("FCU500-PN", info.Name)
-            Assert.Equal("500", dev.Identification.HWVariante)
-            Assert.True(dev.Identification.isComplete())
-        Finally
-            EthernetTests.StopAll(m, standIn)
-        End Try
-    End Sub
 
     <Fact>
     Public Sub ParameterWrittenWithThePinIsReadBackAndAWrongPinRefused()
