@@ -239,12 +239,18 @@ Module Program
 #Region "K1 data exchange replies: one function per device type, plain defaults (adjust here)"
     ''' <summary>
     ''' The bytes after the length byte and before the CRC. BCU560: Data(1)..Data(33) as
-    ''' clsDeviceBCU560.DataExchangeResult decodes them, all 0 (StatusCom Data(24) = 0 lets writes
-    ''' through).
+    ''' clsDeviceBCU560.DataExchangeResult decodes them, 0 but for ModusHB, the device status
+    ''' (6 programming mode, 2 manual mode, else 1) and the display: two digits of the fault code
+    ''' while the fault bit (Data(1) bit 7) is set, else of the device status (StatusCom Data(24) =
+    ''' 0 lets writes through).
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
         data(16) = HBModeBCU560 ' ModusHB (Data(17))
+        data(22) = If(ProgMode, 6, If(HBModeBCU560 <> 0, 2, 1)) ' StatusGeraet (Data(23))
+        Dim shown As String = (If((data(0) And &H80) <> 0, data(11) * 256 + data(12), data(22)) Mod 100).ToString("00")
+        data(17) = AscW(shown(0)) ' Anzeige (Data(18), Data(19))
+        data(18) = AscW(shown(1))
         Return data
     End Function
 
@@ -371,8 +377,11 @@ Module Program
 
     ''' <summary>
     ''' UVC: 15 bytes as clsDeviceUVC.DataExchangeResult decodes them (its bytes 1..15): mains
-    ''' voltage 230 V, device status 1, operating status 0, 25 °C, no inputs or outputs, no UV
-    ''' signal or current, no fault code, StatusCom 0.
+    ''' voltage 230 V, device status 1, operating status 0, 25 °C, no inputs, a moving UV signal,
+    ''' no current, as fault code the code of the history's first entry (until the history is
+    ''' reset), StatusCom 0; the outputs from that state: flame while the UV signal is above the
+    ''' switch-off threshold 4366 (0.01 %), operation while it runs (not in programming mode),
+    ''' fault while a fault code is set.
     ''' </summary>
     Private Function K1ReplyUVC(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(14) As Byte
@@ -382,6 +391,8 @@ Module Program
         ' UV signal (0.1 %): a slow ramp 0..99.9 % so the live values and the logger move
         Dim uv As Integer = (Environment.TickCount \ 100) Mod 1000
         data(8) = CByte(uv >> 8) : data(9) = CByte(uv And &HFF)
+        data(13) = GetStream(4)(18)
+        data(7) = CByte(If(uv * 10 > GetInfo(4366), 1, 0) Or If(ProgMode, 0, 2) Or If(data(13) <> 0, 4, 0))
         Return data
     End Function
 
