@@ -53,6 +53,48 @@ Public Class ProjectTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' File → Save project after the FCU500 window's Save (P62 = 7) keeps the device file that
+    ''' Save wrote; a Save As to another folder takes it along.
+    ''' </summary>
+    <Fact>
+    Public Sub ProjectSaveKeepsTheFileTheDeviceWindowSaved()
+        Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Dim p = NewProject()
+        Dim fcu As New clsDevice With {.Key = "PLC_NC_System500_FCU500#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "FCU"}
+        fcu.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_System500_FCU500", fcu.VariantNumber).DeviceTool
+        fcu.Instance = fcu.DeviceTool.GetNewDevice(fcu.VariantNumber)
+        p.InsertDevice(fcu, True)
+        Try
+            Directory.CreateDirectory(dir & "/plant")
+            ' The device file as the window's hardware configuration left it, loaded as the window's opening does.
+            File.WriteAllText(dir & "/plant/" & fcu.Key & ".dev", "[Parameter]" & vbLf & "3127;0" & vbLf & "3875;12730" & vbLf & "3876;12730" & vbLf & "3877;18730" & vbLf & "[HWParas]" & vbLf & "3167;500" & vbLf &
+                "3176;1" & vbLf & "3826;3" & vbLf & "3827;1" & vbLf & "3828;1" & vbLf & "3829;1" & vbLf & "3166;0" & vbLf & "[END]")
+            fcu.Instance.Identification.sProjectFolder = dir & "/plant"
+            fcu.Instance.Identification.sDeviceKey = fcu.Key
+            fcu.Instance.LoadContent(dir & "/plant/" & fcu.Key & ".dev")
+            fcu.DeviceTool.ConnectedFramework = New RecordingFramework
+            Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
+                frm.Show()
+                Application.DoEvents()
+                Dim click = Sub(name As String) GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.Controls.Find(name, True)(0), {EventArgs.Empty})
+                click("BtnLoad")
+                click("BtnSetDefaultParas")
+                frm.Controls.Find("TxtBxP62", True)(0).Text = "7"
+                click("BtnSave")
+                Assert.Equal("File saved", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            Assert.Contains("3127;7", File.ReadAllLines(dir & "/plant/" & fcu.Key & ".dev"))
+            Assert.True(p.WriteProjectFile(dir & "/copy.xml"))
+            Assert.Contains("3127;7", File.ReadAllLines(dir & "/copy/" & fcu.Key & ".dev"))
+            Assert.True(File.Exists(dir & "/copy/PLC_NC_Sensor_UVC#1.dev"))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TopologyRefusesADropWhereTheVariantIsNotAllowed()
         Project = NewProject()

@@ -146,8 +146,16 @@ Public Class clsProject
                 If Not IsNothing(d.Instance) Then
                     x.Add(IdentToXml(d.Instance.Identification))
                     If d.ParentKey <> "" Then
-                        If d.Instance.SaveContent(Path.Combine(sDeviceDir, d.Key & ".dev")) <> e_ErrorType.NoError Then
-                            MessageBox.Show("Error saving: " & Path.Combine(sDeviceDir, d.Key & ".dev"))
+                        ' A device whose values differ from its project data (CompareContent) keeps
+                        ' the file its window's Save wrote; a save to another folder takes it along.
+                        Dim sFile As String = Path.Combine(sDeviceDir, d.Key & ".dev")
+                        Dim sSaved As String = Path.Combine(d.Instance.Identification.sProjectFolder, d.Key & ".dev")
+                        If d.Instance.CompareContent() Or Not File.Exists(sSaved) Then
+                            If d.Instance.SaveContent(sFile) <> e_ErrorType.NoError Then
+                                MessageBox.Show("Error saving: " & sFile)
+                            End If
+                        ElseIf Not File.Exists(sFile) Then
+                            File.Copy(sSaved, sFile)
                         End If
                     End If
                 End If
