@@ -70,6 +70,35 @@ Public Class FCU500Tests
         Directory.Delete(folder, True)
     End Sub
 
+    ''' <summary>
+    ''' A device of a reopened project offline: choosing a parameter page starts no read, which no
+    ''' device would answer, so the parameter tools stay usable.
+    ''' </summary>
+    <Fact>
+    Public Sub ReopenedDeviceOfflineStartsNoReadWhenAPageIsChosen()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        File.WriteAllText(Path.Combine(folder, "dev1.dev"), DevText)
+        device.LoadContent(Path.Combine(folder, "dev1.dev"))
+        ' As the project joins it offline: a data interface over a serializer without a link.
+        device.ConnectedDataInterface = New clsDataInterfaceChipCom With {.CommInterface = New clsSerializer}
+        tool.ConnectedFramework = New RecordingFramework
+        Using frm = tool.GetNewForm("FCU500 1", device)
+            frm.Show()
+            CType(frm.Controls.Find("TC", True)(0), TabControl).SelectedIndex = 1
+            Application.DoEvents()
+            CType(frm.Controls.Find("TCParameter", True)(0), TabControl).SelectedIndex = 1
+            Dim until As Date = Now.AddSeconds(1)
+            While Now < until
+                Application.DoEvents()
+            End While
+            Assert.True(frm.Controls.Find("BtnSetDefaultParas", True)(0).Enabled)
+            frm.Close()
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
     <Fact>
     Public Sub NewDeviceGetsItsHardwareConfiguration()
         Dim tool = FcuTool()

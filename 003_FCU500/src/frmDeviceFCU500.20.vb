@@ -185,6 +185,11 @@ Partial Public Class frmDeviceFCU500
         Set_Temperature_Unit()
         P22_changed()
         Disable_enable_buttons()
+        ' As in the BCU560 window, every page but the hardware page (2) counts as read: choosing a
+        ' page starts no read (offline its request is never answered); the Read buttons read.
+        For i As Integer = 0 To aDataRead.Length - 1
+            If i <> 2 Then aDataRead(i) = True
+        Next
     End Sub
 
     ''' <summary>

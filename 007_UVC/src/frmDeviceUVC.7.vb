@@ -115,6 +115,11 @@ Partial Public Class frmDeviceUVC
         ProgBarParas.Visible = False
         ProgBarParas.Value = 0
         Disable_enable_buttons()
+        ' As in the BCU560 window, every page but the hardware page (1) counts as read: choosing a
+        ' page starts no read (offline its request is never answered); the Read buttons read.
+        For i As Integer = 0 To aDataRead.Length - 1
+            If i <> 1 Then aDataRead(i) = True
+        Next
         TbPgStat_Hist_Resize(sender, e)
         TbPgStat_ges_Resize(sender, e)
         TbPgUserStat__Resize(sender, e)
