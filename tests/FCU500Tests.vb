@@ -124,6 +124,36 @@ Public Class FCU500Tests
         Directory.Delete(folder, True)
     End Sub
 
+    ''' <summary>
+    ''' The first item of each hardware box (no Temperature and TC pages): the project data that
+    ''' Apply writes hold no thermocouple limit 0, so the window's defaults pass its check.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstHardwareItemsKeepDefaultsThatPass()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        device.Identification.sProjectFolder = folder
+        device.Identification.sDeviceKey = "dev3"
+        tool.ConnectedFramework = New RecordingFramework
+        Using dialogs As New DialogCloser
+            Using frm = tool.GetNewForm("FCU500 1", device)
+                frm.Show()
+                Application.DoEvents()
+                For Each name In {"CbBxHWPara2", "CbBxHWPara3", "CbBxHWPara4", "CbBxHWPara5", "CbBxHWPara6"}
+                    CType(frm.Controls.Find(name, True)(0), ComboBox).SelectedIndex = 0
+                Next
+                Click(frm, "BtnHWConfig")
+                Click(frm, "BtnLoad")
+                Click(frm, "BtnSetDefaultParas")
+                Click(frm, "BtnSave")
+                Assert.Equal("File saved", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
     <Theory>
     <InlineData(Types.e_Temp_Unit.Celsius, 20.0, 50.0)>
     <InlineData(Types.e_Temp_Unit.Fahrenheit, 68.1, 90.0)>

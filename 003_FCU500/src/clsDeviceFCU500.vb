@@ -537,6 +537,9 @@ Public Class clsDeviceFCU500
         aList.tag = LstTag
         For i As Integer = 0 To anz - 1
             aList.ViewItemInfonumber(i) = New clsViewItemInfonumber
+            ' No project value either: 32768 as LoadContent marks it. At 0, Apply took a new device's
+            ' first hardware items as unchanged (no defaults) and the window 0 as thermocouple limits.
+            aList.ViewItemInfonumber(i).ProjectData = 32768
             aList.ViewItemInfonumber(i).Busdata = 32768
             aList.ViewItemInfonumber(i).Userdata = 32768
             aList.ViewItemInfonumber(i).Offset = 0.0
