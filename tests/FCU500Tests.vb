@@ -70,6 +70,35 @@ Public Class FCU500Tests
         Directory.Delete(folder, True)
     End Sub
 
+    ''' <summary>
+    ''' A device of a reopened project offline: choosing a parameter page starts no read, which no
+    ''' device would answer, so the parameter tools stay usable.
+    ''' </summary>
+    <Fact>
+    Public Sub ReopenedDeviceOfflineStartsNoReadWhenAPageIsChosen()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        File.WriteAllText(Path.Combine(folder, "dev1.dev"), DevText)
+        device.LoadContent(Path.Combine(folder, "dev1.dev"))
+        ' As the project joins it offline: a data interface over a serializer without a link.
+        device.ConnectedDataInterface = New clsDataInterfaceChipCom With {.CommInterface = New clsSerializer}
+        tool.ConnectedFramework = New RecordingFramework
+        Using frm = tool.GetNewForm("FCU500 1", device)
+            frm.Show()
+            CType(frm.Controls.Find("TC", True)(0), TabControl).SelectedIndex = 1
+            Application.DoEvents()
+            CType(frm.Controls.Find("TCParameter", True)(0), TabControl).SelectedIndex = 1
+            Dim until As Date = Now.AddSeconds(1)
+            While Now < until
+                Application.DoEvents()
+            End While
+            Assert.True(frm.Controls.Find("BtnSetDefaultParas", True)(0).Enabled)
+            frm.Close()
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
     <Fact>
     Public Sub NewDeviceGetsItsHardwareConfiguration()
         Dim tool = FcuTool()
@@ -92,6 +121,36 @@ Public Class FCU500Tests
         Assert.Contains("Q C1 F1 H1 Kx", device.Identification.HWConfigStr)
         Dim saved = File.ReadAllLines(Path.Combine(folder, "dev2.devt"))
         Assert.Contains("3827;1", saved)
+        Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' The first item of each hardware box (no Temperature and TC pages): the project data that
+    ''' Apply writes hold no thermocouple limit 0, so the window's defaults pass its check.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstHardwareItemsKeepDefaultsThatPass()
+        Dim tool = FcuTool()
+        Dim device = CType(tool.GetNewDevice(0), clsDeviceFCU500)
+        Dim folder = NewFolder()
+        device.Identification.sProjectFolder = folder
+        device.Identification.sDeviceKey = "dev3"
+        tool.ConnectedFramework = New RecordingFramework
+        Using dialogs As New DialogCloser
+            Using frm = tool.GetNewForm("FCU500 1", device)
+                frm.Show()
+                Application.DoEvents()
+                For Each name In {"CbBxHWPara2", "CbBxHWPara3", "CbBxHWPara4", "CbBxHWPara5", "CbBxHWPara6"}
+                    CType(frm.Controls.Find(name, True)(0), ComboBox).SelectedIndex = 0
+                Next
+                Click(frm, "BtnHWConfig")
+                Click(frm, "BtnLoad")
+                Click(frm, "BtnSetDefaultParas")
+                Click(frm, "BtnSave")
+                Assert.Equal("File saved", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+        End Using
         Directory.Delete(folder, True)
     End Sub
 
