@@ -244,4 +244,36 @@ Public Class IC40Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WindowOpensOnAProjectSavedBeforeItWasEverOpened()
+        Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            ' The project saved with a new IC40: its device file holds the section headers only.
+            DeviceTools.LoadDeviceTools()
+            Dim p As New clsProject
+            Dim plc As New clsDevice With {.Key = "PLC", .VariantNumber = DeviceCategory.PLC, .Position = Types.e_CommStructure.V2_Major}
+            plc.DeviceTool = DeviceTools.GetDeviceToolByName("PLC", DeviceCategory.PLC)
+            plc.Instance = plc.DeviceTool.GetNewDevice(plc.VariantNumber)
+            p.InsertDevice(plc, True)
+            Dim ic As New clsDevice With {.Key = "PLC_NC_Sensor_IC40#1", .ParentKey = "PLC", .Position = Types.e_CommStructure.C0b}
+            ic.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_Sensor_IC40", ic.VariantNumber).DeviceTool
+            ic.Instance = ic.DeviceTool.GetNewDevice(ic.VariantNumber)
+            p.InsertDevice(ic, True)
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            ' Opened again (LoadContent), then the window opened: OpenNewForm loads the file once more.
+            p = New clsProject
+            Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
+            ic = p.SearchDeviceByKey("PLC_NC_Sensor_IC40#1")
+            Assert.Equal(Types.e_ErrorType.OK, ic.Instance.LoadContent(dir & "/plant/PLC_NC_Sensor_IC40#1.dev"))
+            ic.DeviceTool.ConnectedFramework = New RecordingFramework
+            Using frm = CType(ic.DeviceTool.GetNewForm(ic.Key, ic.Instance), frmDeviceIC40)
+                frm.Show()
+                Assert.True(frm.Visible)
+            End Using
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class

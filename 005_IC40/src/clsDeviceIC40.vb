@@ -301,16 +301,9 @@ Public Class clsDeviceIC40
             Dim ndxPara As Integer = listData.IndexOf("[Parameter]")
             Dim ndxHWParas As Integer = listData.IndexOf("[HWParas]")
 
-            If IsNothing(K5Paras) Then
-
-                Init_ListInfonumbers(K5Paras, AnzParas, Listtag.Paras)
-            Else
-
-                ' ReDim drops all existing items. InitViewItem1 recreates them with Busdata
-                ' 32768, so earlier device values are gone for the loaded lists. Lines beyond
-                ' AnzParas are ignored by InitViewItem1.
-                ReDim K5Paras.ViewItemInfonumber(AnzParas - 1)
-            End If
+            ' Fresh lists, as a new device's: earlier values are gone, slots the file leaves out
+            ' stay free. Lines beyond AnzParas are ignored by InitViewItem1.
+            Init_ListInfonumbers(K5Paras, AnzParas, Listtag.Paras)
 
             For i As Integer = ndxPara + 1 To ndxHWParas - 1    'now get Parameter
                 Dim LineValue As String = listData.Item(i)
@@ -326,13 +319,7 @@ Public Class clsDeviceIC40
 
             ndxPara = listData.IndexOf("[HWParas]")
             Dim ndxEnd As Integer = listData.IndexOf("[END]")
-            If IsNothing(K5HWParas) Then
-
-                Init_ListInfonumbers(K5HWParas, AnzHWParas, Listtag.HWParas)
-            Else
-
-                ReDim K5HWParas.ViewItemInfonumber(AnzHWParas - 1)
-            End If
+            Init_ListInfonumbers(K5HWParas, AnzHWParas, Listtag.HWParas)
             For i As Integer = ndxPara + 1 To ndxEnd - 1    'now get HWParas
                 Dim LineValue As String = listData.Item(i)
                 Dim Values() As String = Split(LineValue, ";", 2)  '0: Infonr , 1: Data
