@@ -197,6 +197,44 @@ Public Class BCU560Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The window's display online: the stand-in reports its history's first fault (code 8) with
+    ''' the fault output until the history is reset; the display shows the code in red with the
+    ''' fault lamp, then the device status (1) again.
+    ''' </summary>
+    <Fact>
+    Public Sub DisplayShowsTheFaultCodeInRedUntilTheHistoryIsReset()
+        Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing
+        Dim standIn As Process = EthernetTests.StartStandIn("BCU560", "127.0.0.215")
+        Try
+            m = EthernetTests.StartMonitor(events)
+            Dim dev = OnlineDevice(m, events, "127.0.0.215")
+            Dim tool As New clsDeviceTool With {.ConnectedFramework = New RecordingFramework}
+            Using frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
+                frm.Show()
+                Dim shows = Function(text As String) As Boolean
+                                Dim until As Date = Now.AddSeconds(15)
+                                While frm.RTBxAnzeige.Text <> text And Now < until
+                                    Windows.Forms.Application.DoEvents()
+                                End While
+                                frm.RTBxAnzeige.SelectAll()
+                                Return frm.RTBxAnzeige.Text = text
+                            End Function
+                Assert.True(shows("08"))
+                Assert.Equal(Drawing.Color.Red.ToArgb, frm.RTBxAnzeige.SelectionColor.ToArgb)
+                Assert.True(frm.ChckBxStoermeldung.Checked)
+
+                dev.DevicePin = 1234
+                dev.StartResetHistory()
+                Assert.True(shows("01"))
+                Assert.Equal(Drawing.Color.Black.ToArgb, frm.RTBxAnzeige.SelectionColor.ToArgb)
+                Assert.False(frm.ChckBxStoermeldung.Checked)
+            End Using
+        Finally
+            EthernetTests.StopAll(m, standIn)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CustomerNameWrittenWithThePinIsReadBack()
         Dim events As New EthernetTests.Events, m As ClsMonitorEthernet = Nothing

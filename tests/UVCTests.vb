@@ -7,8 +7,8 @@ Imports Xunit
 ''' <summary>
 ''' The UVC plug-in's device class as its window drives it: the K1 telegram, the K1 logger's
 ''' CSV and colours and the flame histogram stream; online against the device stand-in, the
-''' statistics read, a parameter written and read back, the window's status lamps, a reset
-''' refused for a wrong PIN.
+''' statistics read, a parameter written and read back (a write with a wrong PIN after it
+''' refused), the window's status lamps, a reset refused for a wrong PIN.
 ''' </summary>
 Public Class UVCTests
 
@@ -192,6 +192,15 @@ Public Class UVCTests
             WaitUntil(Function() dev.StateParaRW = clsDeviceUVC.eStatePara.ReadingReady)
             Assert.Equal(clsDeviceUVC.eStatePara.ReadingReady, dev.StateParaRW)
             Assert.Equal(7000.0, dev.K5Paras.GetValue(4366))
+
+            ' Leaving programming mode dropped the PIN's access level: the next write asks for
+            ' the PIN again and a wrong one is refused.
+            dev.K5Paras.ViewItemInfonumber(0).Writedata = 8000
+            dev.K5Paras.ViewItemInfonumber(0).DataValid = False
+            dev.DevicePin = 9999
+            dev.StartWriteParas()
+            Assert.True(WaitUntil(Function() dev.bWrongPin))
+            Assert.Equal(clsDeviceUVC.eStatePara.None, dev.StateParaRW)
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try

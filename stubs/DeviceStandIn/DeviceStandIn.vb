@@ -240,12 +240,15 @@ Module Program
     ''' <summary>
     ''' The bytes after the length byte and before the CRC. BCU560: Data(1)..Data(33) as
     ''' clsDeviceBCU560.DataExchangeResult decodes them, 0 but for ModusHB, the device status
-    ''' (6 programming mode, 2 manual mode, else 1) and the display: two digits of the fault code
-    ''' while the fault bit (Data(1) bit 7) is set, else of the device status (StatusCom Data(24) =
-    ''' 0 lets writes through).
+    ''' (6 programming mode, 2 manual mode, else 1), as fault code (FCode Data(12), Data(13)) the
+    ''' code of the history's first entry (until the history is reset) with the fault bit
+    ''' (Data(1) bit 7) while it is set, and the display: two digits of the fault code while the
+    ''' fault bit is set, else of the device status (StatusCom Data(24) = 0 lets writes through).
     ''' </summary>
     Private Function K1ReplyBCU560(ByVal cmd As Byte, ByVal d0 As Byte, ByVal d1 As Byte) As Byte()
         Dim data(32) As Byte
+        data(12) = GetStream(4)(18)
+        If data(12) <> 0 Then data(0) = &H80
         data(16) = HBModeBCU560 ' ModusHB (Data(17))
         data(22) = If(ProgMode, 6, If(HBModeBCU560 <> 0, 2, 1)) ' StatusGeraet (Data(23))
         Dim shown As String = (If((data(0) And &H80) <> 0, data(11) * 256 + data(12), data(22)) Mod 100).ToString("00")
@@ -263,9 +266,10 @@ Module Program
     ''' BCU560 statistics as clsDeviceBCU560.ReadK9_1_ResponseResult reads them: streams 12 (total)
     ''' and 13 (user) list counter info numbers, low word then high word, two little-endian words
     ''' a 4-byte packet; stream 3 is the bitmap of statistic info numbers (bit n of byte 0 = base
-    ''' 3200/3500 + n + 1). A few entries, the values stay 0.
+    ''' 3200/3500 + n + 1). A few entries, the values stay 0. Stream 4 the fault history.
     ''' </summary>
     Private Sub StreamsBCU560()
+        SetHistory(8, 2)
         Dim lists As New Dictionary(Of Integer, Integer()) From {
             {12, {3458, 3459, 3462, 3463, 3456, 3457, 3460, 3461}},
             {13, {3758, 3759, 3762, 3763, 3756, 3757, 3760, 3761}}}
@@ -431,13 +435,7 @@ Module Program
         bitmap(0) = &H82
         Streams(3) = bitmap
         Info(3202) = 4 : Info(3208) = 1 : Info(3502) = 2 : Info(3508) = 1
-        Dim hist(199) As Byte
-        For i As Integer = 0 To 2
-            Dim std As Integer = 3600 * (10 + 5 * i)
-            hist(20 * i + 12) = CByte(std And &HFF) : hist(20 * i + 13) = CByte((std >> 8) And &HFF) : hist(20 * i + 14) = CByte(std >> 16)
-            hist(20 * i + 18) = CByte(If(i = 1, 8, 2))
-        Next
-        Streams(4) = hist
+        SetHistory(2, 8, 2)
         Dim events(399) As Byte
         For i As Integer = 0 To 11
             events(8 * i) = CByte(1 + i Mod 7)
@@ -454,7 +452,22 @@ Module Program
         Streams(24) = bins
     End Sub
 
-    ''' <summary>UVC resets (K8): 2898 the user statistics, 2925 the history.</summary>
+    ''' <summary>
+    ''' Fault history (stream 4) as the BCU560 and UVC windows read it: ten 20-byte entries, hours
+    ''' (seconds, little-endian, bytes 12-14) and fault code (byte 18), the codes given first.
+    ''' None given: the history after its reset (K8 2925).
+    ''' </summary>
+    Private Sub SetHistory(ByVal ParamArray codes() As Byte)
+        Dim hist(199) As Byte
+        For i As Integer = 0 To codes.Length - 1
+            Dim std As Integer = 3600 * (10 + 5 * i)
+            hist(20 * i + 12) = CByte(std And &HFF) : hist(20 * i + 13) = CByte((std >> 8) And &HFF) : hist(20 * i + 14) = CByte(std >> 16)
+            hist(20 * i + 18) = codes(i)
+        Next
+        Streams(4) = hist
+    End Sub
+
+    ''' <summary>UVC reset (K8) 2898: the user statistics.</summary>
     Private Sub ResetUVC(ByVal cmd As Integer)
         If cmd = 2898 Then
             For Each n As Integer In {3756, 4376, 4380, 4384, 4372, 4388}
@@ -463,10 +476,6 @@ Module Program
             For Each n As Integer In {4393, 4394, 4395, 3502, 3508}
                 Info(n) = 0
             Next
-        End If
-        If cmd = 2925 Then
-            Dim hist(199) As Byte
-            Streams(4) = hist
         End If
     End Sub
 #End Region
@@ -552,7 +561,10 @@ Module Program
             Select Case code
                 Case &H10 ' programming mode on (0xFF) needs an access level from a PIN
                     If t(2) = 0 Then
+                        ' leaving it restarts the device: the level granted for the PIN goes too
                         ProgMode = False
+                        AccessLevel = 0
+                        TestMode = 0
                     ElseIf AccessLevel > 0 Then
                         ProgMode = True
                     Else
@@ -622,6 +634,7 @@ Module Program
                         If t(8) = 3 Then HBModeBCU560 = 0
                     End If
                     If DeviceType = "UVC" And t.Length > 4 Then ResetUVC(t(2) * 256 + t(3))
+                    If (DeviceType = "UVC" Or DeviceType = "BCU560") AndAlso t.Length > 4 AndAlso t(2) * 256 + t(3) = 2925 Then SetHistory()
                     If DeviceType = "FCU500" AndAlso code = &H8A AndAlso t.Length >= 11 AndAlso t(2) = &H80 AndAlso t(3) = 2 Then
                         If t(8) = 2 Then HBModeFCU500 = t(6)
                         If t(8) = 3 Then HBModeFCU500 = 0
