@@ -210,8 +210,9 @@ Public Class BCU560Tests
             m = EthernetTests.StartMonitor(events)
             Dim dev = OnlineDevice(m, events, "127.0.0.215")
             Dim tool As New clsDeviceTool With {.ConnectedFramework = New RecordingFramework}
-            Using frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
-                frm.Show()
+            Dim frm = CType(tool.GetNewForm("dev1", dev), frmDeviceBCU560)
+            frm.Show()
+            Try
                 Dim shows = Function(text As String) As Boolean
                                 Dim until As Date = Now.AddSeconds(15)
                                 While frm.RTBxAnzeige.Text <> text And Now < until
@@ -229,7 +230,9 @@ Public Class BCU560Tests
                 Assert.True(shows("01"))
                 Assert.Equal(Drawing.Color.Black.ToArgb, frm.RTBxAnzeige.SelectionColor.ToArgb)
                 Assert.False(frm.ChckBxStoermeldung.Checked)
-            End Using
+            Finally
+                frm.Close()     ' as its close box does: FormClosing stops the polling timer
+            End Try
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try
