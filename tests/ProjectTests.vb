@@ -95,6 +95,41 @@ Public Class ProjectTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A project saved, opened and saved again before its FCU500 window was ever opened: the
+    ''' window opens as a new device's and asks for the hardware configuration.
+    ''' </summary>
+    <Fact>
+    Public Sub FCU500WindowOpensOnAProjectSavedTwiceBeforeItWasEverOpened()
+        Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Dim p = NewProject()
+        Dim fcu As New clsDevice With {.Key = "PLC_NC_System500_FCU500#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "FCU"}
+        fcu.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_System500_FCU500", fcu.VariantNumber).DeviceTool
+        fcu.Instance = fcu.DeviceTool.GetNewDevice(fcu.VariantNumber)
+        p.InsertDevice(fcu, True)
+        Try
+            Directory.CreateDirectory(dir)
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            p = New clsProject
+            Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            p = New clsProject
+            Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
+            fcu = p.SearchDeviceByKey(fcu.Key)
+            ' OpenNewForm loads the file once more.
+            fcu.Instance.LoadContent(dir & "/plant/" & fcu.Key & ".dev")
+            fcu.DeviceTool.ConnectedFramework = New RecordingFramework
+            Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
+                frm.Show()
+                Application.DoEvents()
+                Assert.Equal("Please select Hardware-configuration.", dialogs.Texts.Last)
+                frm.Close()
+            End Using
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TopologyRefusesADropWhereTheVariantIsNotAllowed()
         Project = NewProject()

@@ -51,6 +51,18 @@ Public Class SerialTests
         Assert.Null(Monitor.GetOnlineDevices())
     End Sub
 
+    ''' <summary>
+    ''' A project loaded while the device is on the line starts the running monitor again: the
+    ''' device is reported found once more, for the project's devices to go online.
+    ''' </summary>
+    <Fact>
+    Public Sub StartingTheRunningMonitorReportsTheDeviceAgain()
+        Assert.True(WaitFor(Function() Not IsNothing(Found)))
+        Found = Nothing
+        Monitor.StartMonitor()
+        Assert.True(WaitFor(Function() Not IsNothing(Found)))
+    End Sub
+
     Private Shared Function WaitFor(ByVal done As Func(Of Boolean)) As Boolean
         Dim until As Date = Now.AddSeconds(15)
         While Not done() And Now < until

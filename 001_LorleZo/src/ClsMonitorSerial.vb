@@ -58,6 +58,8 @@ Public Class ClsMonitorSerial
 
     Public Sub StartMonitor() Implements iConnectionMonitor.StartMonitor
         If IsNothing(myFramework) Then Return
+        ' On a running monitor the search starts again: the device is reported found once more.
+        bFound = False
         myComInterface.Open()
         bRunning = True
         bWaiting = False

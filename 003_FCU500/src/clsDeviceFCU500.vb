@@ -404,7 +404,7 @@ Public Class clsDeviceFCU500
 
     ''' <summary>
     ''' Section headers are written even for lists that do not exist, so LoadContent always
-    ''' finds all three markers.
+    ''' finds all three markers. A slot without an info number writes no line.
     ''' </summary>
     Public Overrides Function SaveContent(ByVal Filename As String) As e_ErrorType
         Dim outFile As IO.FileStream
@@ -421,7 +421,7 @@ Public Class clsDeviceFCU500
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
@@ -431,7 +431,7 @@ Public Class clsDeviceFCU500
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
 
                 Next
 
