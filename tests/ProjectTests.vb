@@ -30,6 +30,15 @@ Public Class ProjectTests
         Return p
     End Function
 
+    ''' <summary>A drop of the FCU500 under the PLC root.</summary>
+    Private Shared Function AddFCU500(p As clsProject) As clsDevice
+        Dim fcu As New clsDevice With {.Key = "PLC_NC_System500_FCU500#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "FCU"}
+        fcu.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_System500_FCU500", fcu.VariantNumber).DeviceTool
+        fcu.Instance = fcu.DeviceTool.GetNewDevice(fcu.VariantNumber)
+        p.InsertDevice(fcu, True)
+        Return fcu
+    End Function
+
     <Fact>
     Public Sub SaveThenOpenKeepsDevicesKeysNamesPositionsAndContent()
         Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
@@ -61,10 +70,7 @@ Public Class ProjectTests
     Public Sub ProjectSaveKeepsTheFileTheDeviceWindowSaved()
         Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
         Dim p = NewProject()
-        Dim fcu As New clsDevice With {.Key = "PLC_NC_System500_FCU500#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "FCU"}
-        fcu.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_System500_FCU500", fcu.VariantNumber).DeviceTool
-        fcu.Instance = fcu.DeviceTool.GetNewDevice(fcu.VariantNumber)
-        p.InsertDevice(fcu, True)
+        Dim fcu = AddFCU500(p)
         Try
             Directory.CreateDirectory(dir & "/plant")
             ' The device file as the window's hardware configuration left it, loaded as the window's opening does.
@@ -103,10 +109,7 @@ Public Class ProjectTests
     Public Sub FCU500WindowOpensOnAProjectSavedTwiceBeforeItWasEverOpened()
         Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
         Dim p = NewProject()
-        Dim fcu As New clsDevice With {.Key = "PLC_NC_System500_FCU500#1", .ParentKey = "PLC", .Position = e_CommStructure.C0b, .Name = "FCU"}
-        fcu.DeviceTool = DeviceTools.GetDeviceToolVariantFromKey("NC_System500_FCU500", fcu.VariantNumber).DeviceTool
-        fcu.Instance = fcu.DeviceTool.GetNewDevice(fcu.VariantNumber)
-        p.InsertDevice(fcu, True)
+        Dim fcu = AddFCU500(p)
         Try
             Directory.CreateDirectory(dir)
             Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
