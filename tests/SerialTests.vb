@@ -63,6 +63,24 @@ Public Class SerialTests
         Assert.True(WaitFor(Function() Not IsNothing(Found)))
     End Sub
 
+    ''' <summary>
+    ''' SetComInterface drops the monitor and makes a new one when the same port is chosen again:
+    ''' the stopped monitor reads the line no more, so the new one gets the answers.
+    ''' </summary>
+    <Fact>
+    Public Sub ANewMonitorOnTheSamePortFindsTheDevice()
+        Assert.True(WaitFor(Function() Not IsNothing(Found)))
+        Monitor.StopMonitor()
+        Found = Nothing
+        Dim second As New ClsMonitorSerial With {.Framework = Me}
+        second.StartMonitor()
+        Try
+            Assert.True(WaitFor(Function() Not IsNothing(Found)))
+        Finally
+            second.StopMonitor()
+        End Try
+    End Sub
+
     Private Shared Function WaitFor(ByVal done As Func(Of Boolean)) As Boolean
         Dim until As Date = Now.AddSeconds(15)
         While Not done() And Now < until

@@ -22,6 +22,7 @@ Public Class ClsComSerial
     Private myPortName As String
     Private myPort As SerialPort = Nothing
     Private myPty As IO.FileStream = Nothing
+    Private myPtyRead As IO.FileStream = Nothing
     Private myPtyRx As Concurrent.BlockingCollection(Of Integer) = Nothing
     Private Const c_Timeout As Integer = 1000
 
@@ -55,6 +56,7 @@ Public Class ClsComSerial
         Try
             If Not IsNothing(myPort) AndAlso myPort.IsOpen Then myPort.Close()
             If Not IsNothing(myPty) Then myPty.Close() : myPty = Nothing
+            If Not IsNothing(myPtyRead) Then myPtyRead.Close() : myPtyRead = Nothing
         Catch ex As Exception
             GlobalCatch(ex)
         End Try
@@ -113,6 +115,7 @@ Public Class ClsComSerial
                                  End Sub)
         reader.IsBackground = True
         myPtyRx = bytes
+        myPtyRead = pty
         myPty = tx
         reader.Start()
     End Sub
