@@ -116,22 +116,52 @@ Public Class ProjectTests
             p = New clsProject
             Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
             Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
-            p = New clsProject
-            Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
-            fcu = p.SearchDeviceByKey(fcu.Key)
-            ' OpenNewForm loads the file once more.
-            fcu.Instance.LoadContent(dir & "/plant/" & fcu.Key & ".dev")
-            fcu.DeviceTool.ConnectedFramework = New RecordingFramework
-            Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
-                frm.Show()
-                Application.DoEvents()
-                Assert.Equal("Please select Hardware-configuration.", dialogs.Texts.Last)
-                frm.Close()
-            End Using
+            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(dir, fcu.Key))
         Finally
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A project saved after its FCU500 window was opened and closed without Apply: the device
+    ''' file takes no empty slots, and the window opens again asking for the hardware.
+    ''' </summary>
+    <Fact>
+    Public Sub FCU500WindowOpensOnAProjectSavedAfterTheWindowWasOpenedAndClosed()
+        Dim dir = Path.Combine(Path.GetTempPath(), "prj" & Guid.NewGuid.ToString("N"))
+        Dim p = NewProject()
+        Dim fcu = AddFCU500(p)
+        Try
+            Directory.CreateDirectory(dir)
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            fcu.DeviceTool.ConnectedFramework = New RecordingFramework
+            Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
+                frm.Show()
+                Application.DoEvents()
+                frm.Close()
+            End Using
+            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
+            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(dir, fcu.Key))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ''' <summary>Opens the saved project and its FCU500's window; the last message it showed.</summary>
+    Private Shared Function OpenFCU500Window(dir As String, key As String) As String
+        Dim p As New clsProject
+        Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
+        Dim fcu = p.SearchDeviceByKey(key)
+        ' OpenNewForm loads the file once more.
+        fcu.Instance.LoadContent(dir & "/plant/" & fcu.Key & ".dev")
+        fcu.DeviceTool.ConnectedFramework = New RecordingFramework
+        Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
+            frm.Show()
+            Application.DoEvents()
+            frm.Close()
+            Return dialogs.Texts.Last
+        End Using
+    End Function
 
     <Fact>
     Public Sub TopologyRefusesADropWhereTheVariantIsNotAllowed()

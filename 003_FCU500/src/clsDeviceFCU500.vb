@@ -208,7 +208,7 @@ Public Class clsDeviceFCU500
                 ' The slot index is the line position within the section, not the info number.
                 K5Paras.InitViewItem1(i - (ndxPara + 1), InfoNr, Data)
 
-                K5Paras.ProjectdataLoaded = True
+                If Data <> 32768 Then K5Paras.ProjectdataLoaded = True
             Next
 
             ndxPara = listData.IndexOf("[HWParas]")
@@ -228,7 +228,7 @@ Public Class clsDeviceFCU500
 
                 K5HWParas.InitViewItem1(i - (ndxPara + 1), InfoNr, Data)
 
-                K5HWParas.ProjectdataLoaded = True
+                If Data <> 32768 Then K5HWParas.ProjectdataLoaded = True
             Next
 
 
@@ -404,7 +404,8 @@ Public Class clsDeviceFCU500
 
     ''' <summary>
     ''' Section headers are written even for lists that do not exist, so LoadContent always
-    ''' finds all three markers. A slot without an info number writes no line.
+    ''' finds all three markers. A slot without an info number writes no line, nor does one
+    ''' without a value: no device value, not valid, and project data 32768.
     ''' </summary>
     Public Overrides Function SaveContent(ByVal Filename As String) As e_ErrorType
         Dim outFile As IO.FileStream
@@ -421,7 +422,7 @@ Public Class clsDeviceFCU500
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5Paras.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5Paras.ViewItemInfonumber(i).DataValid OrElse K5Paras.ViewItemInfonumber(i).ProjectData <> 32768) Then sw.WriteLine(line)
 
                 Next
 
@@ -431,7 +432,7 @@ Public Class clsDeviceFCU500
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5HWParas.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5HWParas.ViewItemInfonumber(i).DataValid OrElse K5HWParas.ViewItemInfonumber(i).ProjectData <> 32768) Then sw.WriteLine(line)
 
                 Next
 

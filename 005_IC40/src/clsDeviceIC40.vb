@@ -463,7 +463,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5Paras.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5Paras.ViewItemInfonumber(i).DataValid OrElse K5Paras.ViewItemInfonumber(i).ProjectData <> 0) Then sw.WriteLine(line)
 
                 Next
 
@@ -473,7 +473,7 @@ Public Class clsDeviceIC40
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5HWParas.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5HWParas.ViewItemInfonumber(i).DataValid OrElse K5HWParas.ViewItemInfonumber(i).ProjectData <> 0) Then sw.WriteLine(line)
 
                 Next
 

@@ -346,7 +346,8 @@ Partial Public Class clsDeviceUVC
 
     ''' <summary>
     ''' Section headers are written even for lists that do not exist, so LoadContent always
-    ''' finds all three markers. A slot without an info number writes no line.
+    ''' finds all three markers. A slot without an info number writes no line, nor does one
+    ''' without a value: no device value, not valid, and project data 0.
     ''' </summary>
     Public Overrides Function SaveContent(ByVal Filename As String) As e_ErrorType
         Dim outFile As IO.FileStream
@@ -363,7 +364,7 @@ Partial Public Class clsDeviceUVC
             If Not IsNothing(K5Paras) Then
                 For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                     line = GetContent(K5Paras, i)
-                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5Paras.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5Paras.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5Paras.ViewItemInfonumber(i).DataValid OrElse K5Paras.ViewItemInfonumber(i).ProjectData <> 0) Then sw.WriteLine(line)
 
                 Next
 
@@ -373,7 +374,7 @@ Partial Public Class clsDeviceUVC
             If Not IsNothing(K5HWParas) Then
                 For i As Integer = 0 To K5HWParas.ViewItemInfonumber.Length - 1
                     line = GetContent(K5HWParas, i)
-                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 Then sw.WriteLine(line)
+                    If K5HWParas.ViewItemInfonumber(i).InfoNumber <> 0 AndAlso (K5HWParas.ViewItemInfonumber(i).Busdata <> 32768 OrElse K5HWParas.ViewItemInfonumber(i).DataValid OrElse K5HWParas.ViewItemInfonumber(i).ProjectData <> 0) Then sw.WriteLine(line)
 
                 Next
 

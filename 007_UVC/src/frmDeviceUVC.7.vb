@@ -100,9 +100,8 @@ Partial Public Class frmDeviceUVC
 
         aDataRead(1) = myDevice.K5HWParas.ProjectdataLoaded
         If myDevice.K5Paras.ProjectdataLoaded And Not myDevice.Identification.BeOnline Then
-            myDevice.ConvertLoadedData(myDevice.K5HWParas)
+            If myDevice.K5HWParas.ProjectdataLoaded Then myDevice.ConvertLoadedData(myDevice.K5HWParas) : ShowHWParas()
             myDevice.ConvertLoadedData(myDevice.K5Paras)
-            ShowHWParas()
             ShowParas(myDevice.K5Paras, True)
         End If
         If myDevice.Identification.BeOnline Then
