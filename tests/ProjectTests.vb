@@ -113,18 +113,16 @@ Public Class ProjectTests
         Try
             Directory.CreateDirectory(dir)
             Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
-            p = New clsProject
-            Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
-            Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
-            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(dir, fcu.Key))
+            Assert.True(Reopen(dir).WriteProjectFile(dir & "/plant.xml"))
+            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(Reopen(dir), dir, fcu.Key))
         Finally
             Directory.Delete(dir, True)
         End Try
     End Sub
 
     ''' <summary>
-    ''' A project saved after its FCU500 window was opened and closed without Apply: the device
-    ''' file takes no empty slots, and the window opens again asking for the hardware.
+    ''' A reopened project saved after its FCU500 window was opened and closed without Apply: the
+    ''' device file takes no empty slots, and the window opens again asking for the hardware.
     ''' </summary>
     <Fact>
     Public Sub FCU500WindowOpensOnAProjectSavedAfterTheWindowWasOpenedAndClosed()
@@ -134,23 +132,22 @@ Public Class ProjectTests
         Try
             Directory.CreateDirectory(dir)
             Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
-            fcu.DeviceTool.ConnectedFramework = New RecordingFramework
-            Using dialogs As New DialogCloser, frm = fcu.DeviceTool.GetNewForm("FCU500 1", fcu.Instance)
-                frm.Show()
-                Application.DoEvents()
-                frm.Close()
-            End Using
+            p = Reopen(dir)
+            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(p, dir, fcu.Key))
             Assert.True(p.WriteProjectFile(dir & "/plant.xml"))
-            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(dir, fcu.Key))
+            Assert.Equal("Please select Hardware-configuration.", OpenFCU500Window(Reopen(dir), dir, fcu.Key))
         Finally
             Directory.Delete(dir, True)
         End Try
     End Sub
 
-    ''' <summary>Opens the saved project and its FCU500's window; the last message it showed.</summary>
-    Private Shared Function OpenFCU500Window(dir As String, key As String) As String
-        Dim p As New clsProject
-        Assert.True(p.LoadProjectFile(dir & "/plant.xml"))
+    Private Shared Function Reopen(dir As String) As clsProject
+        Reopen = New clsProject
+        Assert.True(Reopen.LoadProjectFile(dir & "/plant.xml"))
+    End Function
+
+    ''' <summary>Opens and closes the FCU500's window of a loaded project; the last message it showed.</summary>
+    Private Shared Function OpenFCU500Window(p As clsProject, dir As String, key As String) As String
         Dim fcu = p.SearchDeviceByKey(key)
         ' OpenNewForm loads the file once more.
         fcu.Instance.LoadContent(dir & "/plant/" & fcu.Key & ".dev")

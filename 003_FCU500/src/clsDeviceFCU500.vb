@@ -2590,7 +2590,8 @@ Public Class clsDeviceFCU500
             Dim ConvData As Integer
 
             For ndx1 = 0 To ViewItemInfonumber.Length - 1
-                If IsNothing(ViewItemInfonumber(ndx1)) Then ViewItemInfonumber(ndx1) = New clsViewItemInfonumber
+                ' A slot that LoadContent's ReDim left empty starts without values, as Init_ListInfonumbers makes it.
+                If IsNothing(ViewItemInfonumber(ndx1)) Then ViewItemInfonumber(ndx1) = New clsViewItemInfonumber With {.Busdata = 32768, .ProjectData = 32768, .Userdata = 32768, .Writedata = 32768}
 
                 If ViewItemInfonumber(ndx1).InfoNumber = aInfoNr Then
                     bFound = True
