@@ -74,7 +74,8 @@ Public Class clsComEthernet
     End Function
     Public Sub Close() Implements iCommunication.Close
         ' ThreadState is 0 before Open, 1 while running, 2 when a stop is asked for and 3 after an
-        ' error or a missing Receiver; the loop runs only while it is below 2.
+        ' error or a missing Receiver; the loop runs only while it is below 2, and the worker sets it
+        ' back to 0 when it ends.
         ThreadState = 2
         ' The worker clears myHandle when it exits, so the handle is kept here for RemoveClient.
         Dim sv As String = myHandle
@@ -93,7 +94,7 @@ Public Class clsComEthernet
 
     Public Function Open() As e_ErrorType Implements iCommunication.Open
         Dim t As System.Threading.Thread
-        If myIP = "" Then Return Nothing
+        If myIP = "" Then Return e_ErrorType.InvalidParameter
         ' A second Open on a live link only logs.
         If ComState = eCOMState.CS_DEACTIVATED Then
             ' The endpoint is built only here, so a new IP from ChangeIP takes effect only at the
@@ -109,6 +110,7 @@ Public Class clsComEthernet
         Else
             System.Diagnostics.Debug.Print("clsComEthernet bereits offen")
         End If
+        Return e_ErrorType.Ack
     End Function
 
     Public Sub New(ByVal IP As String, StationAddress As Integer)
@@ -246,6 +248,7 @@ Public Class clsComEthernet
                                         t.RX(Nothing, e_ErrorType.Timeout)
                                         t = Nothing
                                     End If
+                                    Exit Select
                                 End If
                             End If
                         End If
@@ -274,7 +277,7 @@ Public Class clsComEthernet
                             myMonitor.MonitorDeviceLost(Nothing)
                         End If
                     Else
-                        If Not IsNothing(WaitingClient) Then
+                        If Not IsNothing(WaitingData) Then
                             ' Holds WaitingData.Length + 3 bytes: three header bytes followed by
                             ' the payload.
                             Dim s(WaitingData.Length + 2) As Byte
@@ -426,6 +429,7 @@ Public Class clsComEthernet
         If Not IsNothing(myMonitor) Then            ' melden Verloren
             myMonitor.MonitorDeviceLost(Nothing)
         End If
+        ThreadState = 0
         System.Threading.Thread.Sleep(100)
     End Sub
 End Class
