@@ -450,6 +450,10 @@ Public Class ClsMonitorEthernetSingle
                     ActualIdentification.Geraetename_copy = ChangeSerialDevTarget.Geraetename_copy
                     ChangeSerialDevState = eChangeSerialDevState.ChangeSerialDev_PROGMODE_OFF
                     myDataInterface.SetProgrammingMode(Me, False)
+                Else
+                    MessageBox.Show("Error during Transfer (Devicename)")
+                    ChangeSerialDevState = eChangeSerialDevState.ChangeSerialDev_NONE
+                    myDataInterface.SetProgrammingMode(Me, False)
                 End If
             Else
                 'error Messagebox
@@ -522,6 +526,7 @@ Public Class ClsMonitorEthernetSingle
             Return e_ErrorType.No_Error
         Else
             'request failed
+            Return e_ErrorType.ErrTimeout
         End If
     End Function
     Public Function SendBlinkCommand(bIP As Boolean, blinkOn As Boolean, reference As String) As e_ErrorType Implements iConnectionMonitor.SendBlinkCommand
