@@ -77,10 +77,24 @@ Public Class frmK1LoggerMMIDlg
 
         ' str always has at least two parts here, because the constructor calls this only for
         ' values with ":".
-        If Not bContLvL2 And str.Length > 1 Then
+        If str.Length > 1 Then
             For Each item As TreeNode In Me.trViwInput.Nodes
                 If item.Text.Contains(str(0)) Then
-                    item.Nodes.Add(New TreeNode(str(1)))
+                    Dim grpNode As TreeNode = Nothing
+                    For Each child As TreeNode In item.Nodes
+                        If child.Text = str(1) AndAlso IsNothing(child.Tag) Then
+                            grpNode = child
+                        End If
+                    Next
+                    If str.Length = 2 Then
+                        grpNode = item
+                    ElseIf grpNode Is Nothing Then
+                        grpNode = New TreeNode(str(1))
+                        item.Nodes.Add(grpNode)
+                    End If
+                    If newNode.TreeView Is Nothing Then
+                        grpNode.Nodes.Add(newNode)
+                    End If
                 End If
             Next
 
@@ -97,7 +111,7 @@ Public Class frmK1LoggerMMIDlg
     ''' </summary>
     Private Sub btnAddElement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddElement.Click
         Dim found As Boolean = False
-        If Not IsNothing(Me.trViwInput.SelectedNode.Tag) Then
+        If Not IsNothing(Me.trViwInput.SelectedNode) AndAlso Not IsNothing(Me.trViwInput.SelectedNode.Tag) Then
             For Each item In clsLogInterf
                 If item.Key = CType(Me.trViwInput.SelectedNode.Tag, Integer) Then 'compare int
                     found = True
