@@ -328,7 +328,7 @@ Partial Class frmMain
         For iDeviceNr = 0 To Project.Devices.Count - 1
             ' The device is found by comparing its sDeviceKey with the Name of the active MDI
             ' child, so window names must equal device keys.
-            If Project.Devices(iDeviceNr).Instance.Identification.sDeviceKey = ActiveMdiChild.Name Then
+            If ActiveMdiChild IsNot Nothing AndAlso Project.Devices(iDeviceNr).Instance.Identification.sDeviceKey = ActiveMdiChild.Name Then
                 bFound = True
                 ' A protocol file needs both parameters and statistics already read out.
                 ' Parameters are checked first.
@@ -353,6 +353,7 @@ Partial Class frmMain
         ' With three devices and a match at index 1, iProjectIndex is 1.
         aDlg.iProjectIndex = iDeviceNr
         aDlg.ShowDialog()
+        aDlg.Dispose()
     End Sub
 
     Private Sub TSB_CreateZip_Click(sender As Object, e As EventArgs) Handles TSB_CreateZip.Click
@@ -549,7 +550,7 @@ Partial Class frmMain
 
     End Sub
 
-    Private Sub TSM_Options_Options_WSOrderPath_Click(sender As Object, e As EventArgs)
+    Private Sub TSM_Options_Options_WSOrderPath_Click(sender As Object, e As EventArgs) Handles TSM_Options_Options_WSOrderPath.Click
         Dim WSOrderPath As String = ""
 
         Dim myBrowser As FolderBrowserDialog = New FolderBrowserDialog
@@ -575,6 +576,8 @@ Partial Class frmMain
                 End Try
                 INI.Variables.WSOrderPath = WSOrderPath
                 TSL_WSOrderPath.Text = WSOrderPath
+            Else
+                Exit Sub
             End If
         End With
 
