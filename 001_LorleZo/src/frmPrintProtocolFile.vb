@@ -32,6 +32,7 @@ Public Class frmPrintProtocolFile
         e.Graphics.MeasureString(StringToPrint, prtFont, sze, StrFrmt, ChrLstLin, LinCnt)
         Dim Str = StringToPrint.Substring(0, ChrLstLin)
         e.Graphics.DrawString(Str, prtFont, Brushes.Black, rctg, StrFrmt)
+        StrFrmt.Dispose()
         If ChrLstLin < StringToPrint.Length Then
             ' The rest is kept for the next PrintPage call, which HasMorePages requests.
             StringToPrint = StringToPrint.Substring(ChrLstLin)
