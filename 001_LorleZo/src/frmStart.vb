@@ -73,7 +73,7 @@ Public Class frmStart
         ClickAll()
     End Sub
 
-    Private Sub lblCopyright_Click(sender As Object, e As EventArgs)
+    Private Sub lblCopyright_Click(sender As Object, e As EventArgs) Handles lblCopyright.Click
         ClickAll()
     End Sub
 
