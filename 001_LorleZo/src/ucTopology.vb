@@ -96,6 +96,7 @@ Public Class ucTopology
                     If Not IsNothing(Monitor) Then Monitor.StartMonitor()
                     If IsNothing(TV.SelectedNode) Then TV.SelectedNode = TV.Nodes.Item(0)
                 End If
+                frmParam.Dispose()
 
             End If
         ElseIf (e.Data.GetDataPresent("System.Windows.Forms.ListViewItem", False)) Then
@@ -680,7 +681,7 @@ Public Class ucTopology
         TopoNodeAtMouseDown = TV.SelectedNode
         If Not IsNothing(TopoNodeAtMouseDown) Then
 
-            If e.KeyCode = Keys.Delete Then
+            If e.KeyCode = Keys.Delete AndAlso INI.UserManagement.CurrentUser.Role >= e_OperatorLevel.E_OPERATOR Then
                 Project.RemoveDeviceByKey(TopoNodeAtMouseDown.Name)
                 ShowTopology()
                 If Not IsNothing(ActualDeviceSearcher) Then
@@ -759,7 +760,7 @@ Public Class ucTopology
         End If
     End Sub
     Private Sub CMS_ChangeName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMS_ChangeName.Click
-        Dim frmname As New frmDeviceParameter
+        Using frmname As New frmDeviceParameter
 
         Dim tmpdevice As clsDevice = Project.SearchDeviceByKey(TopoNodeAtMouseDown.Name)
         frmname.device = tmpdevice.Instance
@@ -802,6 +803,7 @@ Public Class ucTopology
                             ShowTopology()
                         End If
                     End If
+                    frmpw.Dispose()
                 End If
             Else
                 ' An offline device is only changed in the project, with no device communication.
@@ -813,20 +815,24 @@ Public Class ucTopology
             MessageBox.Show(msg("msgNoDataChanged"))
             Exit Sub
         End If
-
+        End Using
 
     End Sub
 
     Private Sub CMS_ChangeNetwork_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMS_ChangeNetwork.Click
-        Dim frmParam As New frmDeviceParameter
+        Using frmParam As New frmDeviceParameter
         Dim tmpdevice As clsDevice = Project.SearchDeviceByKey(TopoNodeAtMouseDown.Name)
         ' CommParameters and NetzwerkName are snapshotted before the dialog edits them in place,
-        ' so they can be restored if the password is rejected. CommParameters must not be Nothing
-        ' here.
-        ReDim tmpdevice.Instance.Identification.CommParameters_copy(tmpdevice.Instance.Identification.CommParameters.Length - 1)
-        For i = 0 To tmpdevice.Instance.Identification.CommParameters_copy.Length - 1
-            tmpdevice.Instance.Identification.CommParameters_copy(i) = tmpdevice.Instance.Identification.CommParameters(i)
-        Next
+        ' so they can be restored if the password is rejected. When CommParameters is Nothing
+        ' no copy of it is kept.
+        If Not IsNothing(tmpdevice.Instance.Identification.CommParameters) Then
+            ReDim tmpdevice.Instance.Identification.CommParameters_copy(tmpdevice.Instance.Identification.CommParameters.Length - 1)
+            For i = 0 To tmpdevice.Instance.Identification.CommParameters_copy.Length - 1
+                tmpdevice.Instance.Identification.CommParameters_copy(i) = tmpdevice.Instance.Identification.CommParameters(i)
+            Next
+        Else
+            tmpdevice.Instance.Identification.CommParameters_copy = Nothing
+        End If
         tmpdevice.Instance.Identification.NetzwerkName_copy = tmpdevice.Instance.Identification.NetzwerkName
 
         frmParam.device = tmpdevice.Instance
@@ -858,10 +864,13 @@ Public Class ucTopology
                         ' The password was rejected, so the snapshot is restored and the dialog's
                         ' edits are discarded.
                         tmpdevice.Instance.Identification.NetzwerkName = tmpdevice.Instance.Identification.NetzwerkName_copy
-                        For i = 0 To tmpdevice.Instance.Identification.CommParameters.Length - 1
-                            tmpdevice.Instance.Identification.CommParameters(i) = tmpdevice.Instance.Identification.CommParameters_copy(i)
-                        Next
+                        If Not IsNothing(tmpdevice.Instance.Identification.CommParameters_copy) Then
+                            For i = 0 To tmpdevice.Instance.Identification.CommParameters.Length - 1
+                                tmpdevice.Instance.Identification.CommParameters(i) = tmpdevice.Instance.Identification.CommParameters_copy(i)
+                            Next
+                        End If
                     End If
+                    frmpw.Dispose()
 
                 Else
                     ' On a non-serial interface the change is sent by MAC address and the device
@@ -881,6 +890,7 @@ Public Class ucTopology
             MessageBox.Show(msg("msgNoDataChanged"))
             Exit Sub
         End If
+        End Using
     End Sub
     Private Sub CMS_ChangeFSoE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMS_ChangeFSoE.Click
     End Sub
