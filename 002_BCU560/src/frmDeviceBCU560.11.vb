@@ -292,6 +292,7 @@ Partial Public Class frmDeviceBCU560
                     Else
                         nochmal = True
                     End If
+                    a.Dispose()
                 Else
                     nochmal = True
                 End If
@@ -389,6 +390,7 @@ Partial Public Class frmDeviceBCU560
                     Else
                         nochmal = True
                     End If
+                    a.Dispose()
                 Else
                     nochmal = True
                 End If
@@ -501,7 +503,7 @@ Partial Public Class frmDeviceBCU560
 
             DataRW(8) = Not ReadStatFinished
             ' The stream gives no progress figure, so the bar steps by 10 per tick.
-            If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then Me.ProgressBarStat.Value += 10
+            If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + 10, Me.ProgressBarStat.Maximum)
             If ReadStatFinished Then
                 TimerK5.Enabled = False
                 Me.ProgressBarStat.Value = 0
@@ -526,7 +528,7 @@ Partial Public Class frmDeviceBCU560
             ReadStatFinished = myDevice.GetK9_Counter_Stream_Status(13)
 
             DataRW(9) = Not ReadStatFinished
-            If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then Me.ProgressBarUserStat.Value += 10
+            If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + 10, Me.ProgressBarUserStat.Maximum)
             If ReadStatFinished Then
                 TCStat.Enabled = True
                 TimerK5.Enabled = False
