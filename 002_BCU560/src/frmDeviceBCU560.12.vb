@@ -59,7 +59,7 @@ Partial Public Class frmDeviceBCU560
                 MessageBox.Show("No data changed!")
                 Exit Sub
             End If
-            Dim frmdlg As New frmPasswordDlg
+            Using frmdlg As New frmPasswordDlg
             frmdlg.ShowDialog()
             ' Only a Match above zero counts as accepted. Closing the dialog or a failed login
             ' leaves the flag and timer untouched.
@@ -73,6 +73,7 @@ Partial Public Class frmDeviceBCU560
                 Me.myDevice.StartWriteKdName(Me.TxtBxKundenName.Text)
                 Me.TimerK5.Enabled = True
             End If
+            End Using
         End If
 
     End Sub
