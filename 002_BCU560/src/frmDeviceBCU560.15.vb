@@ -223,13 +223,16 @@ Partial Public Class frmDeviceBCU560
             MessageBox.Show("New PIN <> 2. PIN")
             Exit Sub
         End If
+        ' Narrowing to UShort below accepts only 0 to 65535; any other value is rejected here.
+        If nNewPIN1 < UShort.MinValue Or nNewPIN1 > UShort.MaxValue Then
+            MessageBox.Show("New PIN is invalid")
+            Exit Sub
+        End If
         Dim frmDlg As New frmPasswordDlg     ' pw old device
         frmDlg.ShowDialog()
         If frmDlg.Match <= 0 Then Exit Sub
         myDevice.DevicePin = frmDlg.Password
         Dim uNewPin As UShort
-        ' Narrowing to UShort accepts only 0 to 65535; any other value raises OverflowException
-        ' here.
         uNewPin = nNewPIN1
         myDevice.StartWritePIN(uNewPin)
         nNewPIN1 = uNewPin
