@@ -98,6 +98,7 @@ Partial Public Class frmDeviceBCU560
 
                     ' The new image replaces the previous image in PictureBox2.
                     PictureBox2.Image = tempImage
+                    .Dispose()
                 End With
             End With
         End If
