@@ -27,9 +27,12 @@ Partial Public Class frmDeviceFCU500
                     ip = myList.ViewItemInfonumber(lip).InfoNumber
                     lVal = myList.ViewItemInfonumber(lip).Userdata
                     ' Only non-negative Userdata is converted, because converting a negative value
-                    ' to UInt16 throws OverflowException.
+                    ' to UInt16 throws OverflowException. No list has a negative index: a value
+                    ' past every list clears the selection.
                     If lVal >= 0 Then
                         uVal = CType(lVal, UInt16)
+                    Else
+                        uVal = Short.MaxValue
                     End If
                     ' Busdata is split into a low byte (comp1) and a high byte (comp2). For
                     ' example, 4660 gives comp1 = 52 and comp2 = 18. A value that does not fit in
@@ -304,13 +307,13 @@ Partial Public Class frmDeviceFCU500
             iInfoNr -= 3500
         End If
         If iInfoNr >= 3200 Then iInfoNr -= 3200
-        ' The search key is the number plus ";", such as "212;". The first item that contains it
-        ' anywhere matches, and the text after its first ";" is returned.
+        ' The search key is the number plus ";", such as "212;". The first item that starts with
+        ' it matches, and the text after its first ";" is returned.
         StringToFind = iInfoNr.ToString & ";"
         For k = 0 To CbBxFcodesTexts.Items.Count - 1
             CbBxFcodesTexts.SelectedIndex = k
             Text1 = CStr(CbBxFcodesTexts.SelectedItem)
-            If Text1.Contains(StringToFind) Then
+            If Text1.StartsWith(StringToFind) Then
                 Text1 = Text1.Remove(0, (Text1.IndexOf(";") + 1))
                 Return Text1
             End If
