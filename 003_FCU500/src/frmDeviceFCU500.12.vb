@@ -248,6 +248,7 @@ Partial Public Class frmDeviceFCU500
                     Else
                         Failed = True
                     End If
+                    frmdlg.Dispose()
                 Else
                     Failed = True
                 End If
@@ -342,6 +343,7 @@ Partial Public Class frmDeviceFCU500
                     Else
                         Failed = True
                     End If
+                    frmdlg.Dispose()
                 Else
                     Failed = True
                 End If
@@ -453,7 +455,7 @@ Partial Public Class frmDeviceFCU500
             DataRW(8) = Not bReady
             ProgressBarStat.Visible = Not bReady
             If (ProgressBarStat.Value < ProgressBarStat.Maximum) Then
-                ProgressBarStat.Value = ProgressBarStat.Value + 10
+                ProgressBarStat.Value = Math.Min(ProgressBarStat.Value + 10, ProgressBarStat.Maximum)
             End If
 
             If (bReady) Then    ' Writing ready 'My added
@@ -486,7 +488,7 @@ Partial Public Class frmDeviceFCU500
             DataRW(9) = Not bReady
             ProgressBarUserStat.Visible = Not bReady
             If (ProgressBarUserStat.Value < ProgressBarUserStat.Maximum) Then
-                ProgressBarUserStat.Value = ProgressBarUserStat.Value + 10
+                ProgressBarUserStat.Value = Math.Min(ProgressBarUserStat.Value + 10, ProgressBarUserStat.Maximum)
             End If
             If (bReady) Then
                 ' The statistics tab is enabled again only after the user counter stream is
