@@ -52,6 +52,7 @@ Partial Public Class frmDeviceFCU500
             myDevice.StartWriteKdName(TxtBxKundenName.Text)
             TimerK5.Enabled = True
         End If
+        aDlg.Dispose()
     End Sub
 
 #End Region
@@ -282,11 +283,17 @@ Partial Public Class frmDeviceFCU500
         Dim fNr As Boolean = False
         aTextBox.ForeColor = Color.Black
         ' "??" is the marker written into an empty failed box, so it is rejected here without
-        ' parsing. Any other non-numeric text makes the CType below throw.
+        ' parsing. Any other non-numeric text fails when the CType below throws.
         fNr = (aTextBox.Text <> "") And (aTextBox.Text <> "??")
         ' The value is converted the same way as in Paras_from_dlg before the range check, so the
         ' device checks the number that would be written.
-        If fNr Then fNr = myDevice.K5Paras.ValidateUserData(iNr, myDevice.Re_clc_temp(CType(aTextBox.Text, Double), bDelta))
+        If fNr Then
+            Try
+                fNr = myDevice.K5Paras.ValidateUserData(iNr, myDevice.Re_clc_temp(CType(aTextBox.Text, Double), bDelta))
+            Catch ex As InvalidCastException
+                fNr = False
+            End Try
+        End If
         If Not fNr Then
             TCParameter.SelectedIndex = ndx
             ' Existing wrong text is kept for correction and only coloured red.
@@ -301,7 +308,13 @@ Partial Public Class frmDeviceFCU500
         Dim fNr As Boolean = False
         aTextBox.ForeColor = Color.Black
         fNr = (aTextBox.Text <> "") And (aTextBox.Text <> "??")
-        If fNr Then fNr = myDevice.K5Paras.ValidateUserData(iNr, CType(aTextBox.Text, Double))
+        If fNr Then
+            Try
+                fNr = myDevice.K5Paras.ValidateUserData(iNr, CType(aTextBox.Text, Double))
+            Catch ex As InvalidCastException
+                fNr = False
+            End Try
+        End If
         If Not fNr Then
             TCParameter.SelectedIndex = ndx
             If aTextBox.Text = "" Then aTextBox.Text = "??"
