@@ -19,7 +19,8 @@ Partial Public Class frmDeviceFCU500
         End If
 
         ' The temperature limits are checked only when TempAnz.Unit is 1 or 2. CDbl throws on text
-        ' that is not a number, so these boxes must hold numbers when this runs.
+        ' that is not a number, so such text is reported as a parameter that is not OK.
+        Try
         If myDevice.TempAnz.Unit = 1 Or myDevice.TempAnz.Unit = 2 Then
             If Not CheckTempLimit(4215, CDbl(TxtBxP23.Text), True) Then
                 TxtBxP23.Focus()
@@ -38,6 +39,10 @@ Partial Public Class frmDeviceFCU500
                 Exit Sub
             End If
         End If
+        Catch ex As InvalidCastException
+            MessageBox.Show("Parameter not OK!")
+            Exit Sub
+        End Try
 
         If Not validate_Paras() Then
             MessageBox.Show("Parameter not OK!")
@@ -92,6 +97,7 @@ Partial Public Class frmDeviceFCU500
             Next
             myDevice.StartWriteParas()
         End If
+        aPass.Dispose()
     End Sub
 #End Region
 
@@ -242,6 +248,7 @@ Partial Public Class frmDeviceFCU500
             DataRW(2) = True
             TimerK5.Enabled = True
         End If
+        aPass.Dispose()
     End Sub
 
     Private Sub BtnResetHistorie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnResetHistorie.Click
@@ -268,6 +275,7 @@ Partial Public Class frmDeviceFCU500
             DataRW(4) = True
             TimerK5.Enabled = True
         End If
+        aPass.Dispose()
     End Sub
 #End Region
 
@@ -308,6 +316,10 @@ Partial Public Class frmDeviceFCU500
             MessageBox.Show("New PIN <> 2. PIN")
             Exit Sub
         End If
+        If NewPin < 0 Or NewPin > UShort.MaxValue Then
+            MessageBox.Show("New PIN is invalid")
+            Exit Sub
+        End If
 
         aPass = New frmPasswordDlg
         aPass.ShowDialog()
@@ -320,6 +332,7 @@ Partial Public Class frmDeviceFCU500
             DataRW(6) = True
             TimerK5.Enabled = True
         End If
+        aPass.Dispose()
     End Sub
 #End Region
 
