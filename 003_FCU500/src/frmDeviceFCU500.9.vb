@@ -79,7 +79,10 @@ Partial Public Class frmDeviceFCU500
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangKlappeZuend"), GetTopPos("K1Data.AusgangKlappeZuend"), 16, 16) '"KZE"
             g.FillEllipse(Brushes.White, GetLeftPos("K1Data.AusgangGeblaese"), GetTopPos("K1Data.AusgangGeblaese"), 16, 16) '"Gebläse EIN"
 
+            g.Dispose()
+            Dim oldImage As Image = PictureBox2.Image
             PictureBox2.Image = bit
+            If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox1.Image Then oldImage.Dispose()
         End If
 
     End Sub
