@@ -122,7 +122,7 @@ Partial Public Class clsDLLMLSupport
     Public Function ContainsLanguageKey(Keyword As String, CultureInfo As String) As Boolean
 
         ' The second argument is compared with each entry's English text, not with a culture name.
-        If translation_list Is Nothing OrElse translation_list.Item(classnames_list.IndexOf(Keyword)) Is Nothing Then
+        If translation_list Is Nothing OrElse classnames_list.IndexOf(Keyword) < 0 OrElse translation_list.Item(classnames_list.IndexOf(Keyword)) Is Nothing Then
             Return False
         End If
 
@@ -238,7 +238,11 @@ Partial Public Class clsDLLMLSupport
                 If sAssemblyName.EndsWith(_LanguageNamespace & ".xml") Then ' richtige Sprache finden
                     resources = currentAssembly.GetManifestResourceStream(sAssemblyName)
                     reader = New System.IO.StreamReader(resources)
-                    xmlText = reader.ReadToEnd
+                    Try
+                        xmlText = reader.ReadToEnd
+                    Finally
+                        reader.Dispose()
+                    End Try
 
                     return_sum &= Translate_Content(xmlText)
                     Exit For
