@@ -21,7 +21,7 @@ Public Class clsFSoEData
             'Begin calculation CRC
             For X = 0 To Datalength - 3
                 'Calculate shift Crc and shift by 8 bits left
-                crcHi = crcHi Xor DataArray(X) << 8
+                crcHi = crcHi Xor (CUShort(DataArray(X)) << 8)
                 ' The loop makes eight passes, one for each bit of the byte just mixed in.
                 Y = 0
                 Do
@@ -45,7 +45,7 @@ Public Class clsFSoEData
     ''' <summary>
     ''' Master record of 416 bytes: 0-1 ConfigType, 2-3 OwnDeviceID, 4-7 ConfigID, 8-27 project
     ''' name, 28-29 nMaster_Inst, then 64 slave entries of 6 bytes from byte 30 (device ID 2 bytes,
-    ''' profile type 4 bytes). The checksum is written to 413-414. ComState and Want2Write are not
+    ''' profile type 4 bytes). The checksum is written to 414-415. ComState and Want2Write are not
     ''' packed.
     ''' </summary>
     Public Class myMasterConfig
@@ -168,8 +168,8 @@ Public Class clsFSoEData
             ' The checksum is taken after all fields are in place, so it must stay the last step
             ' before storing.
             CRC = Config_crc.clc_Config_CRC(RawData)
-            RawData(413) = CRC Mod 256
-            RawData(414) = CRC \ 256
+            RawData(414) = CRC Mod 256
+            RawData(415) = CRC \ 256
             Return True
         End Function
 
@@ -208,7 +208,7 @@ Public Class clsFSoEData
                 ConfigID_CPY = ConfigID_CPY + (RawData(32 + nIdx * 6) + 256 * RawData(33 + nIdx * 6))
                 SlaveIdent(nIdx).ProfileType = ConfigID_CPY
             Next
-            CRC = (RawData(413) + 256 * RawData(414))
+            CRC = (RawData(414) + 256 * RawData(415))
             Return True
         End Function
 
@@ -218,8 +218,8 @@ Public Class clsFSoEData
             Dim nIdx As Integer
             For nIdx = 0 To RawData.Length - 1
                 ' Data needs at least 416 characters, or the index throws. Each character is
-                ' turned into one byte through Val on its own.
-                RawData(nIdx) = Val(Data(nIdx))
+                ' turned into one byte through its character code.
+                RawData(nIdx) = AscW(Data(nIdx))
             Next
             FromRawData()
             Return True
@@ -229,9 +229,8 @@ Public Class clsFSoEData
             GetMasterConfigWriteData = ""
             ToRawData()
             For nIdx = 0 To RawData.Length - 1
-                ' Each byte is written as decimal text with no separator, so one byte takes one to
-                ' three characters.
-                GetMasterConfigWriteData &= RawData(nIdx).ToString
+                ' Each byte is written as the one character whose code is the byte value.
+                GetMasterConfigWriteData &= ChrW(RawData(nIdx))
             Next
         End Function
         ''' <summary>
@@ -371,7 +370,7 @@ Public Class clsFSoEData
             GetSlaveConfigWriteData = ""
             ToRawData()
             For nIdx = 0 To RawData.Length - 1
-                GetSlaveConfigWriteData &= RawData(nIdx).ToString
+                GetSlaveConfigWriteData &= ChrW(RawData(nIdx))
             Next
 
         End Function
@@ -380,7 +379,7 @@ Public Class clsFSoEData
             Dim nIdx As Integer
             For nIdx = 0 To RawData.Length - 1
                 ' Data needs at least 38 characters; a shorter string throws.
-                RawData(nIdx) = Val(Data(nIdx))
+                RawData(nIdx) = AscW(Data(nIdx))
             Next
             FromRawData()
             Return True
