@@ -86,7 +86,7 @@ Public Class clsIdentifikation
         liData.Add("FSoE_active: " & FSoE_active.ToString)
         Dim sTemp As String = ""
         ' Copies up to the first Chr(0), so the padding and anything after it are not listed.
-        For i As Integer = 0 To Geraetename.Length - 1
+        For i As Integer = 0 To If(Geraetename, "").Length - 1
             If Geraetename(i) = Chr(0) Then
                 Exit For
             End If
