@@ -122,7 +122,7 @@ Partial Public Class frmDeviceIC40
         ' or 26 also place grpBxCurve2.
         If (id_BA <> 0) Then
             If id_BA > 20 Then
-                grpBxCurve1.Location = New Point(TbPgLimits.Width - grpBxCurve1.Width - distance, TbPgLimits.Height - distance)
+                grpBxCurve1.Location = New Point(TbPgLimits.Width - grpBxCurve1.Width - distance, TbPgLimits.Height - grpBxCurve1.Height - distance)
                 If (id_BA = 25) Or (id_BA = 26) Then
                     grpBxCurve2.Location = New Point(TbPgLimits.Width - grpBxCurve2.Width - distance, TbPgLimits.Height - grpBxCurve2.Height)
                 End If
