@@ -8,12 +8,12 @@ Partial Public Class frmDeviceIC40
         sender.tag = 0
         If sender.Text <> "" Then
             Try
-                Select Case sender.ToString
-                    Case txtBxCurve1_4mA.ToString, txtBxCurve1_8mA.ToString, txtBxCurve1_12mA.ToString, txtBxCurve1_16mA.ToString, txtBxCurve1_20mA.ToString, txtBxCurve2_4mA.ToString, txtBxCurve2_8mA.ToString, txtBxCurve2_12mA.ToString, txtBxCurve2_16mA.ToString, txtBxCurve2_20mA.ToString, txtBxMid.ToString, txtBxLow.ToString, txtBxIORO1Max.ToString, txtBxIORO1Min.ToString, txtBxIORO2Max.ToString, txtBxIORO2Min.ToString
+                Select Case sender.Name
+                    Case txtBxCurve1_4mA.Name, txtBxCurve1_8mA.Name, txtBxCurve1_12mA.Name, txtBxCurve1_16mA.Name, txtBxCurve1_20mA.Name, txtBxCurve2_4mA.Name, txtBxCurve2_8mA.Name, txtBxCurve2_12mA.Name, txtBxCurve2_16mA.Name, txtBxCurve2_20mA.Name, txtBxMid.Name, txtBxLow.Name, txtBxIORO1Max.Name, txtBxIORO1Min.Name, txtBxIORO2Max.Name, txtBxIORO2Min.Name
                         ' For the relay min/max boxes, switching point index 5 also requires Max
                         ' to be greater than Min, in addition to the 0..100 % range below.
                         If String.Compare(sender.name.ToString, txtBxIORO1Max.Name) = 0 Or String.Compare(sender.name.ToString, txtBxIORO1Min.Name) = 0 Or String.Compare(sender.name.ToString, txtBxIORO2Max.Name) = 0 Or String.Compare(sender.name.ToString, txtBxIORO2Min.Name) = 0 Then
-                            If cbBxIORO1SwitchingPoint.SelectedIndex = 5 Then
+                            If cbBxIORO1SwitchingPoint.SelectedIndex = 5 And (sender Is txtBxIORO1Max Or sender Is txtBxIORO1Min) Then
                                 Dim ro1Max As String = remStringUnit(txtBxIORO1Max.Text, "%")
                                 Dim ro1Min As String = remStringUnit(txtBxIORO1Min.Text, "%")
                                 ' A blank partner field makes the pair invalid.
@@ -23,14 +23,14 @@ Partial Public Class frmDeviceIC40
                                     If CDbl(ro1Max) <= CDbl(ro1Min) Then
                                         sender.tag = 1
                                     Else
-                                        ' Once the pair is ordered, both tags are cleared, so the
+                                        ' Once the pair is ordered, both tags are cleared unless a value lies outside 0..100 %, so the
                                         ' partner box flagged earlier no longer blocks writing.
-                                        txtBxIORO1Max.Tag = 0
-                                        txtBxIORO1Min.Tag = 0
+                                        txtBxIORO1Max.Tag = IIf(CDbl(ro1Max) < 0 Or CDbl(ro1Max) > 100, 1, 0)
+                                        txtBxIORO1Min.Tag = IIf(CDbl(ro1Min) < 0 Or CDbl(ro1Min) > 100, 1, 0)
                                     End If
                                 End If
                             End If
-                            If cbBxIORO2SwitchingPoint.SelectedIndex = 5 Then
+                            If cbBxIORO2SwitchingPoint.SelectedIndex = 5 And (sender Is txtBxIORO2Max Or sender Is txtBxIORO2Min) Then
                                 Dim ro2Max As String = remStringUnit(txtBxIORO2Max.Text, "%")
                                 Dim ro2Min As String = remStringUnit(txtBxIORO2Min.Text, "%")
                                 If ro2Max = "" Or ro2Min = "" Then
@@ -39,8 +39,8 @@ Partial Public Class frmDeviceIC40
                                     If CDbl(ro2Max) <= CDbl(ro2Min) Then
                                         sender.tag = 1
                                     Else
-                                        txtBxIORO2Max.Tag = 0
-                                        txtBxIORO2Min.Tag = 0
+                                        txtBxIORO2Max.Tag = IIf(CDbl(ro2Max) < 0 Or CDbl(ro2Max) > 100, 1, 0)
+                                        txtBxIORO2Min.Tag = IIf(CDbl(ro2Min) < 0 Or CDbl(ro2Min) > 100, 1, 0)
                                     End If
                                 End If
                             End If
@@ -55,7 +55,7 @@ Partial Public Class frmDeviceIC40
                             sender.BackColor = Color.White
                         End If
                         ckBxShowCurve_CheckedChanged(sender, e)
-                    Case txtBxHigh.ToString
+                    Case txtBxHigh.Name
                         ' High has a narrower range of 10..100 % inclusive.
                         If remStringUnit(sender.Text, "%") < 10 Or remStringUnit(sender.Text, "%") > 100 Then
                             sender.BackColor = Color.Red
@@ -63,7 +63,7 @@ Partial Public Class frmDeviceIC40
                         Else
                             sender.BackColor = Color.White
                         End If
-                    Case txtBxLimitDirection.ToString, txtBxLimitFullCycle.ToString, txtBxLimitRelay.ToString
+                    Case txtBxLimitDirection.Name, txtBxLimitFullCycle.Name, txtBxLimitRelay.Name
                         If sender.Text <> "" Then
                             ' Counter limits are whole numbers up to 5,000,000. A negative number
                             ' makes CULng throw, which marks the field invalid.
@@ -74,7 +74,7 @@ Partial Public Class frmDeviceIC40
                                 sender.BackColor = Color.White
                             End If
                         End If
-                    Case txtBxIOFilter.ToString
+                    Case txtBxIOFilter.Name
                         If sender.Text <> "" Then
                             ' The filter time is accepted from 0.1 s to 1 s inclusive.
                             If remStringUnit(sender.Text, "s") < 0.1 Or remStringUnit(sender.Text, "s") > 1 Then
@@ -84,7 +84,7 @@ Partial Public Class frmDeviceIC40
                                 sender.BackColor = Color.White
                             End If
                         End If
-                    Case txtBxIOHysterese.ToString
+                    Case txtBxIOHysterese.Name
                         If sender.Text <> "" Then
                             ' Hysteresis is accepted from 0.02 mA to 0.2 mA inclusive.
                             If remStringUnit(sender.Text, "mA") < 0.02 Or remStringUnit(sender.Text, "mA") > 0.2 Then
@@ -96,7 +96,7 @@ Partial Public Class frmDeviceIC40
                         End If
                     ' Both combo boxes are checked whenever either changes. SelectedIndex -1 means
                     ' nothing is chosen.
-                    Case cbBxIORO1SwitchingPoint.ToString, cbBxIORO2SwitchingPoint.ToString
+                    Case cbBxIORO1SwitchingPoint.Name, cbBxIORO2SwitchingPoint.Name
                         If cbBxIORO1SwitchingPoint.SelectedIndex < 0 Then
                             sender.BackColor = Color.Red
                             sender.tag = 1
