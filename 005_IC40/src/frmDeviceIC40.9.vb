@@ -380,9 +380,9 @@ Partial Public Class frmDeviceIC40
 
         ' Three rows and two columns with PanelOffset gaps, e.g. a 420 x 310 page with offset 10
         ' gives rows 90 high, columns 190 wide, and a right column starting at x = 220.
-        sectorHeight = CUShort((TbPgIO.Height - (4 * PanelOffset)) / 3)
-        sectorWidth = CUShort(TbPgIO.Width - 2 * PanelOffset)
-        halfSectorWidth = CUShort(sectorWidth / 2 - PanelOffset)
+        sectorHeight = CUShort(Math.Max(0.0, (TbPgIO.Height - (4 * PanelOffset)) / 3))
+        sectorWidth = CUShort(Math.Max(0, TbPgIO.Width - 2 * PanelOffset))
+        halfSectorWidth = CUShort(Math.Max(0.0, sectorWidth / 2 - PanelOffset))
         halfSectorLeft = CUShort(3 * PanelOffset + halfSectorWidth)
 
         ' Falls die Raster noch nicht definiert sind, soll bis zum Ende der Prozedur keine weitere Berechnung statt finden
