@@ -33,11 +33,11 @@ Public Class frmDevicePLC
     End Sub
 
     Private Sub frmDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        SetLanguage(TalriZo.clsDLLMLSupport.eLanguage.german)
+        SetLanguage(Trans.CurrentLanguage)
     End Sub
 
     Public Sub SetLanguage(Optional ByVal lang As TalriZo.clsDLLMLSupport.eLanguage = TalriZo.clsDLLMLSupport.eLanguage.default_) Implements TalriZo.iSetLanguage.SetLanguage
-        Trans.SetLanguage(Me, New Object() {}, TalriZo.clsDLLMLSupport.eLanguage.default_)
+        Trans.SetLanguage(Me, New Object() {}, lang)
     End Sub
 
 End Class
