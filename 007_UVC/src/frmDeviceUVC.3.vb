@@ -141,7 +141,10 @@ Partial Public Class frmDeviceUVC
         ' stroke falls inside the bitmap.
         gFSA.DrawLine(pFSOL, 0, 0, 0, Me.PictureBoxDrawHystA.Height)
 
+        gFSA.Dispose()
+        Dim oldA As Image = Me.PictureBoxDrawHystA.Image
         Me.PictureBoxDrawHystA.Image = eimg
+        If oldA IsNot Nothing Then oldA.Dispose()
 
         Dim gFSB As Graphics
         Dim bimg As New Bitmap(Me.PictureBoxDrawHystB.Width, Me.PictureBoxDrawHystB.Height)
@@ -149,7 +152,12 @@ Partial Public Class frmDeviceUVC
         Me.PictureBoxDrawHystB.DrawToBitmap(bimg, FieldDimension)
         gFSB = Graphics.FromImage(bimg)
         gFSB.DrawLine(pFSCL, 0, 0, 0, Me.PictureBoxDrawHystB.Height)
+        gFSB.Dispose()
+        Dim oldB As Image = Me.PictureBoxDrawHystB.Image
         Me.PictureBoxDrawHystB.Image = bimg
+        If oldB IsNot Nothing Then oldB.Dispose()
+        pFSOL.Dispose()
+        pFSCL.Dispose()
 
 
     End Sub
@@ -315,10 +323,10 @@ Partial Public Class frmDeviceUVC
                 Me.ClearStat()
                 Me.SetStatContent()
             End If
-            If myDevice.StateUserStatRW = clsDeviceUVC.eStatePara.Abort Then
-                myDevice.StateUserStatRW = clsDeviceUVC.eStatePara.None
-                Me.DataRW(1) = False
-                MessageBox.Show(Me.myDevice.MessageStateUserStaRW)
+            If myDevice.StateStatRW = clsDeviceUVC.eStatePara.Abort Then
+                myDevice.StateStatRW = clsDeviceUVC.eStatePara.None
+                Me.DataRW(2) = False
+                MessageBox.Show(Me.myDevice.MessageStateStatRW)
             End If
         End If
 
@@ -357,7 +365,7 @@ Partial Public Class frmDeviceUVC
             ' The bar advances by a fixed step of 10 per tick, not by measured progress. With
             ' Maximum 100 it is full after ten ticks and then holds.
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TimerK5.Enabled = False
@@ -386,7 +394,7 @@ Partial Public Class frmDeviceUVC
             Me.DataRW(7) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
@@ -414,7 +422,7 @@ Partial Public Class frmDeviceUVC
             Me.DataRW(8) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 ' Finishing the user max values starts the user time counters. Block 9 runs later
@@ -445,7 +453,7 @@ Partial Public Class frmDeviceUVC
             Me.DataRW(9) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 ' Finishing the user time counters starts user statistics (flag 1). Block 1 sits
@@ -474,9 +482,9 @@ Partial Public Class frmDeviceUVC
             Checked = Me.myDevice.TransferReady(Me.myDevice.K5MaxValue, False)
 
             Me.DataRW(StreamMaxValue) = Not Checked
-            Me.ProgressBarUserStat.Visible = Not Checked
+            Me.ProgressBarStat.Visible = Not Checked
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
@@ -504,7 +512,7 @@ Partial Public Class frmDeviceUVC
             Me.DataRW(StreamTimeCnt) = Not Checked
             Me.ProgressBarStat.Visible = Not Checked
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
