@@ -149,6 +149,10 @@ Partial Public Class frmDeviceUVC
         Dim Index As Integer = 0
         Dim Validate As Boolean = True
         Index = TCParameter.TabPages.IndexOf(TbPgLimits)
+        If cbbxP4366.Text.Split("%"c)(0).Trim() = "" Then
+            ColorInvalidCbbx(cbbxP4366, Index)
+            Return False
+        End If
 
         Return True
     End Function
@@ -257,6 +261,7 @@ Partial Public Class frmDeviceUVC
             posHysterese()
             myDevice.StartWriteParas()
         End If
+        dlg.Dispose()
 
     End Sub
 
@@ -394,6 +399,7 @@ Partial Public Class frmDeviceUVC
             DataRW(1) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub BtnResetHistorie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnResetHistorie.Click
@@ -410,6 +416,7 @@ Partial Public Class frmDeviceUVC
             DataRW(3) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub BtnChangePIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChangePIN.Click
@@ -441,6 +448,10 @@ Partial Public Class frmDeviceUVC
             MessageBox.Show("New PIN <> 2. PIN")
             Exit Sub
         End If
+        If iPin < 0 Or iPin > UShort.MaxValue Then
+            MessageBox.Show("New PIN is invalid")
+            Exit Sub
+        End If
         Dim dlg As New frmPasswordDlg
         dlg.ShowDialog()
         If dlg.Match > 0 Then
@@ -449,6 +460,7 @@ Partial Public Class frmDeviceUVC
             DataRW(4) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub ClearHWParameter()
