@@ -368,49 +368,49 @@ Partial Public Class frmDeviceUVC
                         ' clicked point index. This assumes events of one code follow each other
                         ' in K9_Event_Stream. An exception from the search ends in the Catch
                         ' below.
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 1 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_Verriegelung"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 2 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_Blockade"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 3 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_Warnung"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 4 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_Betrieb"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 5 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_FlammeEin"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 6 Then
                                 Exit For
                             End If
                         Next
                         j += cResult.PointIndex
                     Case "Serie_FlammeAus"
-                        For j = 0 To myDevice.K9_Event_Stream.Length
+                        For j = 0 To myDevice.K9_Event_Stream.Length - 1
                             If myDevice.K9_Event_Stream(j).sEvent = 7 Then
                                 Exit For
                             End If
@@ -493,9 +493,8 @@ Partial Public Class frmDeviceUVC
         If (PanelOffset <> 0) Then
             ' Three group rows share the height left after five offsets and the button row. For
             ' example, height 500, offset 15 and button 23 give (500 - 75 - 23) / 3 = 134. A page
-            ' shorter than 5 * PanelOffset plus the button gives a negative value, which does not
-            ' fit UInt16 and raises OverflowException.
-            ItemHeight = ((TbPgUserStat_.Height - (5 * PanelOffset) - BtnReadUserStat.Height) / 3)
+            ' shorter than 5 * PanelOffset plus the button gives a height of 0.
+            ItemHeight = Math.Max(0, (TbPgUserStat_.Height - (5 * PanelOffset) - BtnReadUserStat.Height) / 3)
 
             GrpBxUserCounter1.Height = ItemHeight
             GrpBxUserCounter1.Width = TbPgUserStat_.Width - 2 * PanelOffset
