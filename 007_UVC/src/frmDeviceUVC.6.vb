@@ -61,9 +61,9 @@ Partial Public Class frmDeviceUVC
         If PanelOffset Then
             ' Three equal rows share the height left after five offsets and the button row.
             ' Example: tab 400, offset 5, button 23 gives (400-25-23)/3 = 117.33, rounded to 117.
-            ' A tab shorter than that makes the value negative and CUShort throws
-            ' OverflowException.
-            GrpBxHeight = CUShort((TbPgStat_ges.Height - 5 * PanelOffset - BtnReadStat.Height) / 3.0R)
+            ' A tab shorter than that makes the value negative, and the height is then held at
+            ' zero.
+            GrpBxHeight = CUShort(Math.Max(0.0R, (TbPgStat_ges.Height - 5 * PanelOffset - BtnReadStat.Height) / 3.0R))
             GrpBxCounter1.Height = GrpBxHeight
             GrpBxCounter1.Width = TbPgStat_ges.Width - 2 * PanelOffset
             GrpBxCounter1.Location = New Point(PanelOffset, PanelOffset)
@@ -142,6 +142,7 @@ Partial Public Class frmDeviceUVC
                 DataRW(2) = True
                 TimerK5.Enabled = True
             End If
+            PwdDlg.Dispose()
         End If
 
     End Sub
