@@ -2080,7 +2080,7 @@ Partial Class frmDeviceUVC
         'btnUpdate
         '
         Me.btnUpdate.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
-        Me.btnUpdate.Location = New System.Drawing.Point(19, 632)
+        Me.btnUpdate.Location = New System.Drawing.Point(19, 588)
         Me.btnUpdate.Name = "btnUpdate"
         Me.btnUpdate.Size = New System.Drawing.Size(75, 23)
         Me.btnUpdate.TabIndex = 66
