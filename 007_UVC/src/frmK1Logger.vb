@@ -122,6 +122,15 @@ Public Class frmK1Logger
             ChartK1Logger.ChartAreas("ChartArea1").AxisX.ScaleView.Position += 1
         End If
 
+        ChartK1Logger.Series("UV-Signal (Sensor)").Points.ResumeUpdates()
+        ChartK1Logger.Series("Stromsignal (out)").Points.ResumeUpdates()
+        ChartK1Logger.Series("Ausgang (Flamme)").Points.ResumeUpdates()
+        ChartK1Logger.Series("Taster").Points.ResumeUpdates()
+        ChartK1Logger.Series("Temperatur").Points.ResumeUpdates()
+        ChartK1Logger.Series("Betriebsstatus").Points.ResumeUpdates()
+        ChartK1Logger.Series("Gerätestatus").Points.ResumeUpdates()
+        ChartK1Logger.Series("Netzspannung").Points.ResumeUpdates()
+
         ChartK1Logger.Invalidate()
     End Sub
 
@@ -436,6 +445,14 @@ Public Class frmK1Logger
         g.DrawLine(p4, 5, 65, 40, 65)
         g.DrawLine(p6, 5, 80, 40, 80)
         g.DrawLine(p5, 5, 95, 40, 95)
+        g.Dispose()
+        p.Dispose()
+        p1.Dispose()
+        p2.Dispose()
+        p3.Dispose()
+        p4.Dispose()
+        p5.Dispose()
+        p6.Dispose()
 
         pcbLegend.Image = bmp
 

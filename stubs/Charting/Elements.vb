@@ -314,6 +314,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Sub SuspendUpdates()
         End Sub
 
+        Public Sub ResumeUpdates()
+        End Sub
+
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As DataPoint)
             MyBase.InsertItem(index, item)
             mySeries.Changed()
