@@ -520,7 +520,7 @@ Partial Public Class frmDeviceBCU560
             CbBxFcodesTexts.SelectedIndex = ci
             FCodeTextList = CbBxFcodesTexts.SelectedItem
 
-            If FCodeTextList.Contains(CodeNr) Then
+            If FCodeTextList.StartsWith(CodeNr) Then
                 ' Everything after the first ";" of the item is returned.
                 FCodeTextList = FCodeTextList.Remove(0, FCodeTextList.IndexOf(";") + 1)
                 Return FCodeTextList

@@ -405,9 +405,9 @@ Partial Public Class frmDeviceIC40
         For Ind = 0 To CbBxFcodesTexts.Items.Count - 1 'FcodeTexte
             CbBxFcodesTexts.SelectedIndex = Ind
             tmpStr = CStr(CbBxFcodesTexts.SelectedItem)
-            ' Matches "number;" anywhere in the entry, so "259;" is also found inside "1259;". The
-            ' text after the first ";" is returned.
-            If tmpStr.Contains(iInfoNr.ToString & ";") Then
+            ' Matches the entry that starts with "number;", so "259;" is not found inside "1259;".
+            ' The text after the first ";" is returned.
+            If tmpStr.StartsWith(iInfoNr.ToString & ";") Then
                 tmpStr = tmpStr.Remove(0, tmpStr.IndexOf(";") + 1)
                 Return tmpStr
             End If
