@@ -586,6 +586,7 @@ Partial Public Class frmDeviceIC40
             Next i
             myDevice.StartWriteParas()
         End If
+        dlg.Dispose()
 
     End Sub
 
@@ -723,6 +724,7 @@ Partial Public Class frmDeviceIC40
             DataRW(1) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub BtnResetHistorie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnResetHistorie.Click
@@ -739,6 +741,7 @@ Partial Public Class frmDeviceIC40
             DataRW(3) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub BtnChangePIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnChangePIN.Click
@@ -770,6 +773,10 @@ Partial Public Class frmDeviceIC40
             MessageBox.Show("New PIN <> 2. PIN")
             Exit Sub
         End If
+        If iPin < 0 Or iPin > UShort.MaxValue Then
+            MessageBox.Show("New PIN is invalid")
+            Exit Sub
+        End If
         Dim dlg As New frmPasswordDlg
         dlg.ShowDialog()
         If dlg.Match > 0 Then
@@ -778,6 +785,7 @@ Partial Public Class frmDeviceIC40
             DataRW(4) = True
             TimerK5.Enabled = True
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub BtnReadHWParas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnReadHWParas.Click
@@ -1206,9 +1214,8 @@ Partial Public Class frmDeviceIC40
         If (PanelOffset <> 0) Then
             ' Three group rows share the height left after five offsets and the button row. For
             ' example, height 500, offset 15 and button 23 give (500 - 75 - 23) / 3 = 134. A page
-            ' shorter than 5 * PanelOffset plus the button gives a negative value, which does not
-            ' fit UInt16 and raises OverflowException.
-            ItemHeight = ((TbPgUserStat_.Height - (5 * PanelOffset) - BtnReadUserStat.Height) / 3)
+            ' shorter than 5 * PanelOffset plus the button gives a height of 0.
+            ItemHeight = Math.Max(0, (TbPgUserStat_.Height - (5 * PanelOffset) - BtnReadUserStat.Height) / 3)
 
             GrpBxUserCounter1.Height = ItemHeight
             GrpBxUserCounter1.Width = TbPgUserStat_.Width - 2 * PanelOffset
@@ -1262,9 +1269,9 @@ Partial Public Class frmDeviceIC40
         If PanelOffset Then
             ' Three equal rows share the height left after five offsets and the button row.
             ' Example: tab 400, offset 5, button 23 gives (400-25-23)/3 = 117.33, rounded to 117.
-            ' A tab shorter than that makes the value negative and CUShort throws
-            ' OverflowException.
-            GrpBxHeight = CUShort((TbPgStat_ges.Height - 5 * PanelOffset - BtnReadStat.Height) / 3.0R)
+            ' A tab shorter than that makes the value negative, and the height is then held at
+            ' zero.
+            GrpBxHeight = CUShort(Math.Max(0.0R, (TbPgStat_ges.Height - 5 * PanelOffset - BtnReadStat.Height) / 3.0R))
             GrpBxCounter1.Height = GrpBxHeight
             GrpBxCounter1.Width = TbPgStat_ges.Width - 2 * PanelOffset
             GrpBxCounter1.Location = New Point(PanelOffset, PanelOffset)
@@ -1341,6 +1348,7 @@ Partial Public Class frmDeviceIC40
                 DataRW(2) = True
                 TimerK5.Enabled = True
             End If
+            PwdDlg.Dispose()
         End If
 
     End Sub
@@ -1464,6 +1472,7 @@ Partial Public Class frmDeviceIC40
             a.tbPassword.UseSystemPasswordChar = False
             a.ShowDialog()
             bOk = a.Match > 0 AndAlso myDevice.Identification.CodierschalterAdr = CUShort(a.Password)
+            a.Dispose()
         End If
         If bOk Then
             If myDevice.StateParaRW = clsDeviceIC40.eStatePara.EthernetRequest Then myDevice.StateParaRW = clsDeviceIC40.eStatePara.Ethernet_OK
@@ -1647,10 +1656,10 @@ Partial Public Class frmDeviceIC40
                 Me.ClearStat()
                 Me.SetStatContent()
             End If
-            If myDevice.StateUserStatRW = clsDeviceIC40.eStatePara.Abort Then
-                myDevice.StateUserStatRW = clsDeviceIC40.eStatePara.None
-                Me.DataRW(1) = False
-                MessageBox.Show(Me.myDevice.MessageStateUserStaRW)
+            If myDevice.StateStatRW = clsDeviceIC40.eStatePara.Abort Then
+                myDevice.StateStatRW = clsDeviceIC40.eStatePara.None
+                Me.DataRW(2) = False
+                MessageBox.Show(Me.myDevice.MessageStateStatRW)
             End If
         End If
 
@@ -1689,7 +1698,7 @@ Partial Public Class frmDeviceIC40
             ' The bar advances by a fixed step of 10 per tick, not by measured progress. With
             ' Maximum 100 it is full after ten ticks and then holds.
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TimerK5.Enabled = False
@@ -1725,7 +1734,7 @@ Partial Public Class frmDeviceIC40
             Me.DataRW(7) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
@@ -1753,7 +1762,7 @@ Partial Public Class frmDeviceIC40
             Me.DataRW(8) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 ' Finishing the user max values starts the user time counters. Block 9 runs later
@@ -1784,7 +1793,7 @@ Partial Public Class frmDeviceIC40
             Me.DataRW(9) = Not Checked
             Me.ProgressBarUserStat.Visible = Not Checked
             If Me.ProgressBarUserStat.Value < Me.ProgressBarUserStat.Maximum Then
-                Me.ProgressBarUserStat.Value = Me.ProgressBarUserStat.Value + StreamMaxValue
+                Me.ProgressBarUserStat.Value = Math.Min(Me.ProgressBarUserStat.Value + StreamMaxValue, Me.ProgressBarUserStat.Maximum)
             End If
             If Checked Then
                 ' Finishing the user time counters starts user statistics (flag 1). Block 1 sits
@@ -1813,9 +1822,9 @@ Partial Public Class frmDeviceIC40
             Checked = Me.myDevice.TransferReady(Me.myDevice.K5MaxValue, False)
 
             Me.DataRW(StreamMaxValue) = Not Checked
-            Me.ProgressBarUserStat.Visible = Not Checked
+            Me.ProgressBarStat.Visible = Not Checked
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
@@ -1843,7 +1852,7 @@ Partial Public Class frmDeviceIC40
             Me.DataRW(StreamTimeCnt) = Not Checked
             Me.ProgressBarStat.Visible = Not Checked
             If Me.ProgressBarStat.Value < Me.ProgressBarStat.Maximum Then
-                Me.ProgressBarStat.Value = Me.ProgressBarStat.Value + StreamMaxValue
+                Me.ProgressBarStat.Value = Math.Min(Me.ProgressBarStat.Value + StreamMaxValue, Me.ProgressBarStat.Maximum)
             End If
             If Checked Then
                 Me.TCStat.Enabled = True
