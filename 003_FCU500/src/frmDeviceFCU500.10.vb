@@ -97,7 +97,10 @@ Partial Public Class frmDeviceFCU500
                 GR.FillEllipse(GetColor("K1Data.AusgangKlappeZuend"), GetLeftPos("K1Data.AusgangKlappeZuend"), GetTopPos("K1Data.AusgangKlappeZuend"), 14.5F, 14.5F)
                 GR.FillEllipse(GetColor("K1Data.AusgangGeblaese"), GetLeftPos("K1Data.AusgangGeblaese"), GetTopPos("K1Data.AusgangGeblaese"), 14.5F, 14.5F)
 
+                GR.Dispose()
+                Dim oldImage As Image = PictureBox2.Image
                 PictureBox2.Image = bm
+                If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox1.Image Then oldImage.Dispose()
             End If
 
             TxtBxWCode.Text = FCodeToerror(myDevice.K1Data.WCode)
