@@ -97,7 +97,10 @@ Partial Public Class frmDeviceBCU560
                 grfxOrig.FillEllipse(GetColor("K1Data.AusgangKlappeZuend"), GetLeftPos("K1Data.AusgangKlappeZuend"), GetTopPos("K1Data.AusgangKlappeZuend"), 14.5F, 14.5F)
                 grfxOrig.FillEllipse(GetColor("K1Data.AusgangKlappeZu"), GetLeftPos("K1Data.AusgangKlappeZu"), GetTopPos("K1Data.AusgangKlappeZu"), 14.5F, 14.5F)
                 grfxOrig.FillEllipse(GetColor("K1Data.AusgangKlappeAuf"), GetLeftPos("K1Data.AusgangKlappeAuf"), GetTopPos("K1Data.AusgangKlappeAuf"), 14.5F, 14.5F)
+                grfxOrig.Dispose()
+                Dim oldImage As Image = PictureBox2.Image
                 PictureBox2.Image = bmOrig
+                If oldImage IsNot Nothing AndAlso oldImage IsNot PictureBox1.Image Then oldImage.Dispose()
             End If
             ChckBxStart.Checked = myDevice.K1Data.EingangStart
             ChckBxVentilation.Checked = myDevice.K1Data.EingangVentilieren
