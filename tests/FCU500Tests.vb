@@ -199,6 +199,30 @@ Public Class FCU500Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Text the window cannot take is refused with its message: a word in a temperature box, a new
+    ''' PIN above 65535. A fault code's text is the one its own number starts.
+    ''' </summary>
+    <Fact>
+    Public Sub WrongInputIsRefusedAndFaultCodesFindTheirOwnText()
+        Dim device As clsDeviceFCU500 = Nothing
+        Using dialogs As New DialogCloser
+            Using frm = OfflineWindow(DevText, device)
+                Click(frm, "BtnSetDefaultParas")
+                frm.Controls.Find("TxtBxP24", True)(0).Text = "abc"
+                Click(frm, "BtnValidateParas")
+                Assert.Equal("Parameter not OK!", dialogs.Texts.Last)
+                frm.Controls.Find("TxtBxNewPIN", True)(0).Text = "70000"
+                frm.Controls.Find("TxtBxNewPIN2", True)(0).Text = "70000"
+                Click(frm, "BtnChangePIN")
+                Assert.Equal("New PIN is invalid", dialogs.Texts.Last)
+                Assert.Equal("39;Sicherung defekt", CType(frm, frmDeviceFCU500).GetFcodeText(39))
+                Assert.Equal("unknown 9", CType(frm, frmDeviceFCU500).GetFcodeText(9))
+                frm.Close()
+            End Using
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DifferenceEnteredInFahrenheitComesBackInKelvinAndCelsius()
         Dim device As clsDeviceFCU500 = Nothing

@@ -48,6 +48,10 @@ Public Class IC40Tests
             Assert.Equal(1, CInt(f.txtBxHigh.Tag))
             f.txtBxHigh.Text = "5x %"
             Assert.Equal(1, CInt(f.txtBxHigh.Tag))
+            ' The same text in another box does not lend it that box's range.
+            f.txtBxMid.Text = "5 %"
+            f.txtBxHigh.Text = "5 %"
+            Assert.Equal(1, CInt(f.txtBxHigh.Tag))
             f.txtBx_t1.Text = "26 s"
             Assert.Equal(1, CInt(f.txtBx_t1.Tag))
         End Using
