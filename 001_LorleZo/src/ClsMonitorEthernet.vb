@@ -303,6 +303,7 @@ Public Class ClsMonitorEthernet
             ThreadState = 3
 
         End Try
+        If ThreadState = 2 Then ThreadState = 0
 
         Thread.Sleep(DEVICESEARCHCOUNTER)
 
