@@ -63,6 +63,7 @@ Public Class frmProtocolFileHeaderDlg
         frmPrint.Text = dlg.FileName
         frmPrint.TxtBxPrint.Text = sText
         frmPrint.ShowDialog()
+        frmPrint.Dispose()
     End Sub
 
     Private Sub BtnCancel_Click(sender As Object, e As EventArgs) Handles BtnCancel.Click
