@@ -328,7 +328,7 @@ Module Program
 
     ' IC40 state kept for the K1 answer: the manual mode the window switches with the K8 enhanced
     ' request (type 10, command &H8002, code in byte 9, two data bytes after it; codes 13-18 of
-    ' frmDeviceIC40.10.vb ManCmd): step 2 manual positioning, step 3 input simulation (device
+    ' frmDeviceIC40.Handlers.vb ManCmd): step 2 manual positioning, step 3 input simulation (device
     ' status 2 while either is on), the position the program sends (actual = set), the simulated
     ' inputs, the zero-point calibration (codes 2/3 start it, 1 stops it: operating status &H50
     ' while it runs), and a maintenance warning (&HED) that stands until the warn-reset dates (stream 35)
