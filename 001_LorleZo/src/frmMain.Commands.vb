@@ -443,9 +443,8 @@ Partial Class frmMain
         Next
     End Sub
 
-    Private Sub limbaSumba(sender As Object, e As EventArgs)
+    Private Sub OpenLoggerWindow(sender As Object, e As EventArgs)
         Dim dummy As New clsDevice
-        Dim obdev As Object = Nothing
         Dim senderMenuItem As ToolStripMenuItem = sender
         Dim deviceName As String = senderMenuItem.Text
 
@@ -630,17 +629,17 @@ Partial Class frmMain
     Private Sub DatenloggerToolStripMenuItem1_DropDownOpening(sender As Object, e As EventArgs)
         Try
             Dim dummy As New clsDevice
-            Dim dumbdev As ToolStripMenuItem
+            Dim LoggerItem As ToolStripMenuItem
             Dim devicesList() As TalriZo.clsIdentifikation = Monitor.GetOnlineDevices
             DatenloggerToolStripMenuItem1.DropDownItems.Clear()
 
             ' A Nothing list from GetOnlineDevices makes this loop throw after the menu was
             ' cleared, so the empty Catch leaves the menu empty.
             For Each device In devicesList
-                dumbdev = New ToolStripMenuItem
-                dumbdev.Text = device.Geraetename
-                AddHandler dumbdev.Click, AddressOf limbaSumba
-                DatenloggerToolStripMenuItem1.DropDownItems.AddRange({dumbdev})
+                LoggerItem = New ToolStripMenuItem
+                LoggerItem.Text = device.Geraetename
+                AddHandler LoggerItem.Click, AddressOf OpenLoggerWindow
+                DatenloggerToolStripMenuItem1.DropDownItems.AddRange({LoggerItem})
             Next
         Catch ex As Exception
 
