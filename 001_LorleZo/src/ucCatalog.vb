@@ -18,7 +18,7 @@ Public Class ucCatalog
     Public Sub ShowCatalog(ByVal View As e_CatalogView)
         TV.Nodes.Clear()
         For Each tool As iDeviceTool.clsDeviceToolInfo In DeviceTools.Tools
-            Dim family As String = CStr(tool.Family)
+            Dim family As String = tool.Family
             If Not TV.Nodes.ContainsKey(family) Then TV.Nodes.Add(family, family)
             With tool.Variants(0)
                 Dim node As TreeNode = TV.Nodes(family).Nodes.Add(.key, .Name)

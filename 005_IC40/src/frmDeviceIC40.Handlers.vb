@@ -1448,7 +1448,7 @@ Partial Public Class frmDeviceIC40
                     Case Is = 4371
                         ' Low part 7200 with Userdata 1 gives 7200 + 65536 = 72736. Divided by
                         ' 3600 that is about 20.2, shown as 20.
-                        value = Math.Round(CDbl(CDbl(Me.myDevice.K5History.GetValue(Info - 1) + (CLng(Me.myDevice.K5History.ViewItemInfonumber(i).Userdata) << 16)) / 3600))
+                        value = Math.Round(CDbl(Me.myDevice.K5History.GetValue(Info - 1) + (CLng(Me.myDevice.K5History.ViewItemInfonumber(i).Userdata) << 16)) / 3600)
                         Me.TxtBxHistAktBetriebstd.Text = value.ToString
                     Case Else
 

@@ -183,7 +183,7 @@ Partial Public Class frmDeviceUVC
                 CbbxGeraeteStatus.Text = GetCbbxText(CbbxGeraeteStatus, CInt(.StatusGeraet) - 1)
                 cbBxBetriebsStatus.Text = GetCbbxText(cbBxBetriebsStatus, .StatusBetrieb)
                 TxtBxFCode.Text = ECodeToerror(.FCode)
-                pgbFlameIntense.Value = Math.Min(CInt(.UV_Signal \ 10), pgbFlameIntense.Maximum)
+                pgbFlameIntense.Value = Math.Min(.UV_Signal \ 10, pgbFlameIntense.Maximum)
                 PicBxFlame2.Visible = (.Outputs And 1) > 0
                 PicBxBetrieb2.Visible = (.Outputs And 2) > 0
                 PicBxStoerung2.Visible = (.Outputs And 4) > 0

@@ -72,7 +72,7 @@ Partial Public Class frmDeviceUVC
                     Case Is = 4371
                         ' Low part 7200 with Userdata 1 gives 7200 + 65536 = 72736. Divided by
                         ' 3600 that is about 20.2, shown as 20.
-                        value = Math.Round(CDbl(CDbl(Me.myDevice.K5History.GetValue(Info - 1) + (CLng(Me.myDevice.K5History.ViewItemInfonumber(i).Userdata) << 16)) / 3600))
+                        value = Math.Round(CDbl(Me.myDevice.K5History.GetValue(Info - 1) + (CLng(Me.myDevice.K5History.ViewItemInfonumber(i).Userdata) << 16)) / 3600)
                         Me.TxtBxHistAktBetriebstd.Text = value.ToString
                     Case Else
 
@@ -359,7 +359,7 @@ Partial Public Class frmDeviceUVC
         If Me.DataRW(6) = True Then
             'StatusCounter
             'info 17
-            Checked = Me.myDevice.GetK9_Counter_Stream_Status(17)
+            Checked = Me.myDevice.GetK9_Counter_Stream_Status(CounterStatus.K9_Counter_Release)
             Me.DataRW(6) = Not Checked
             Me.ProgressBarStat.Visible = Not Checked
             ' The bar advances by a fixed step of 10 per tick, not by measured progress. With
