@@ -793,7 +793,7 @@ Partial Public Class clsDeviceUVC
             ret = StartReadUserCounter()
 
         Else
-            ret = StartStreamCounter(18)
+            ret = StartStreamCounter(CounterStatus.K9_CustomCounter_Release)
         End If
 
         If ret Then
@@ -829,7 +829,7 @@ Partial Public Class clsDeviceUVC
             ret = StartReadStatCounter()
 
         Else
-            ret = StartStreamCounter(17)
+            ret = StartStreamCounter(CounterStatus.K9_Counter_Release)
 
         End If
 
@@ -895,8 +895,8 @@ Partial Public Class clsDeviceUVC
 
         ret = CBool(myDataInterface.ReadK9_1(Me, StreamID, 0, 4, 100))
 
-        If StreamID = 17 Then Counter_stream_ready = False
-        If StreamID = 18 Then CustomCounter_stream_ready = False
+        If StreamID = CounterStatus.K9_Counter_Release Then Counter_stream_ready = False
+        If StreamID = CounterStatus.K9_CustomCounter_Release Then CustomCounter_stream_ready = False
 
         Return ret
 
@@ -1854,9 +1854,9 @@ Partial Public Class clsDeviceUVC
     Public Function GetK9_Counter_Stream_Status(ByVal StreamID As UInt16) As Boolean
 
         Select Case StreamID
-            Case 17
+            Case CounterStatus.K9_Counter_Release
                 Return Counter_stream_ready
-            Case 18
+            Case CounterStatus.K9_CustomCounter_Release
                 Return CustomCounter_stream_ready
             Case Else
                 Return False

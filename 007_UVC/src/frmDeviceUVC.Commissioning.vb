@@ -518,7 +518,7 @@ Partial Public Class frmDeviceUVC
             If Not aDataRead(2) Then
                 ' If stream status 18 is not ready, aDataRead(2) stays False and the read is tried
                 ' again on the next selection.
-                If Not myDevice.GetK9_Counter_Stream_Status(18) Then
+                If Not myDevice.GetK9_Counter_Stream_Status(CounterStatus.K9_CustomCounter_Release) Then
                     Exit Sub
                 End If
                 BtnReadUserStat_Click(Me, e)
@@ -538,7 +538,7 @@ Partial Public Class frmDeviceUVC
                 End If
                 ' aDataRead(3) stays False while the stream status is false, so each later
                 ' selection of this tab checks again.
-                If Not myDevice.GetK9_Counter_Stream_Status(17) Then
+                If Not myDevice.GetK9_Counter_Stream_Status(CounterStatus.K9_Counter_Release) Then
                     Exit Sub
                 End If
                 BtnReadStat_Click(Me, e)
