@@ -200,8 +200,8 @@ Public Class FCU500Tests
     End Sub
 
     ''' <summary>
-    ''' Text the window cannot take is refused with its message: a word in a temperature box, a new
-    ''' PIN above 65535. A fault code's text is the one its own number starts.
+    ''' Text the window cannot take is refused with its message: a word in a temperature box, a
+    ''' negative new PIN. A fault code's text is the one its own number starts.
     ''' </summary>
     <Fact>
     Public Sub WrongInputIsRefusedAndFaultCodesFindTheirOwnText()
@@ -212,8 +212,8 @@ Public Class FCU500Tests
                 frm.Controls.Find("TxtBxP24", True)(0).Text = "abc"
                 Click(frm, "BtnValidateParas")
                 Assert.Equal("Parameter not OK!", dialogs.Texts.Last)
-                frm.Controls.Find("TxtBxNewPIN", True)(0).Text = "70000"
-                frm.Controls.Find("TxtBxNewPIN2", True)(0).Text = "70000"
+                frm.Controls.Find("TxtBxNewPIN", True)(0).Text = "-1"
+                frm.Controls.Find("TxtBxNewPIN2", True)(0).Text = "-1"
                 Click(frm, "BtnChangePIN")
                 Assert.Equal("New PIN is invalid", dialogs.Texts.Last)
                 Assert.Equal("39;Sicherung defekt", CType(frm, frmDeviceFCU500).GetFcodeText(39))
