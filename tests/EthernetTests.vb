@@ -133,6 +133,7 @@ Public Class EthernetTests
             ' A new search reads the identification from the device again.
             m.StartMonitor()
             Assert.NotNull(WaitFor(events.Found, Function(i) i.Anzeigename() = "Ofen 7"))
+
         Finally
             StopAll(m, standIn)
         End Try
@@ -153,6 +154,11 @@ Public Class EthernetTests
             Dim moved = WaitFor(events.Found, Function(i) i.CommParameters(0) = "127.0.0.24")
             Assert.NotNull(moved)
             Assert.Equal("uvc-neu", moved.NetzwerkName)
+            ' A stopped monitor answers a network change at once, with an error.
+            m.StopMonitor()
+            Dim change = Task.Run(Function() m.ChangeNetworkDevice(id.CommParameters(3), target))
+            Assert.True(change.Wait(5000))
+            Assert.Equal(e_ErrorType.er_ComPortUnknownDefective, change.Result)
         Finally
             StopAll(m, standIn)
         End Try

@@ -31,6 +31,8 @@ Public Class ClsMonitorEthernet
     Public ReadOnly Property Serializer(ByVal device As clsIdentifikation) As clsSerializer Implements iConnectionMonitor.Item
         Get
             Dim lpMonitor As ClsMonitorEthernetSingle
+            ' The worker thread enumerates and adds to the same dictionary.
+            SyncLock myMonitors
             For Each scanvalue As KeyValuePair(Of String, ClsMonitorEthernetSingle) In myMonitors
                 If scanvalue.Value.myIdent.MacAddress = device.CommParameters(3) Then
                     Return scanvalue.Value.Serializer(device)
@@ -57,6 +59,7 @@ Public Class ClsMonitorEthernet
             myMonitors.Add(device.CommParameters(3), lpMonitor)
 
             Return lpMonitor.Serializer(device)
+            End SyncLock
         End Get
     End Property
 
@@ -98,6 +101,7 @@ Public Class ClsMonitorEthernet
                 ' States: 0 counts down and then sends, 1 collects search answers, 2 waits for the
                 ' configuration answer, 10 is a restart request from StartMonitor. Every pass
                 ' sleeps DEVICESEARCHCOUNTER ms, so callcounter = 10 means about 1 s.
+                SyncLock myMonitors
                 Select Case ScanState
                     Case 0
                         'Demand Scan-Frame senden
@@ -206,12 +210,13 @@ Public Class ClsMonitorEthernet
 
                                         ' A known MAC keeps its monitor and only gets the new
                                         ' ident data. If its CommPermission was False, it is
-                                        ' started again after the update.
+                                        ' started again after the update. Without an IP the
+                                        ' permission stays False.
                                         If myMonitors.ContainsKey(MacAddr) Then
                                             If myMonitors.Item(MacAddr).myIdent.CommPermission = False Then
                                                 bActivate1 = True
                                             End If
-                                            ik.CommPermission = True
+                                            ik.CommPermission = (ik.IPAddress <> "0.0.0.0")
                                             myMonitors.Item(MacAddr).ActualizeIdentData(ik)
                                             Debug.Print("myMonitors.ActualizeIdentData")
 
@@ -222,7 +227,7 @@ Public Class ClsMonitorEthernet
                                             ike.BroadcastAnswer = True
                                             ike.Framework = Me
                                             myMonitors.Add(MacAddr, ike)
-                                            ik.CommPermission = True
+                                            ik.CommPermission = (ik.IPAddress <> "0.0.0.0")
                                             bActivate1 = True
                                         End If
                                         If bActivate1 Then
@@ -291,6 +296,7 @@ Public Class ClsMonitorEthernet
                         callcounter = 1
                         bActivate = True
                 End Select
+                End SyncLock
 
                 Thread.Sleep(DEVICESEARCHCOUNTER)
             End While
@@ -341,10 +347,10 @@ Public Class ClsMonitorEthernet
     Public Sub StopMonitor() Implements iConnectionMonitor.StopMonitor
         'für den kompletten Monitor stopen (wegen Disposing)
         ThreadState = 2
-        ' Waits at most 10 × 10 ms, while the worker checks ThreadState only once per 100 ms pass.
+        ' Waits at most 10 passes of the worker, which checks ThreadState once per pass.
         Dim ti As Integer = 10
         While ThreadState = 2 And ti > 0
-            System.Threading.Thread.Sleep(10)
+            System.Threading.Thread.Sleep(DEVICESEARCHCOUNTER)
             ti -= 1
         End While
         If Not IsNothing(myUDPClient) Then
@@ -371,6 +377,7 @@ Public Class ClsMonitorEthernet
 
     Function GetOnlineDevices() As clsIdentifikation() Implements iConnectionMonitor.GetOnlineDevices
         Dim res() As clsIdentifikation = {}
+        SyncLock myMonitors
         For Each mapItem As KeyValuePair(Of String, ClsMonitorEthernetSingle) In myMonitors
             ' Only the first identification of each monitor is collected, and the array grows by
             ' one per monitor with a non-Nothing result.
@@ -380,11 +387,13 @@ Public Class ClsMonitorEthernet
                 res(res.Length - 1) = lp(0)
             End If
         Next
+        End SyncLock
         Return res
     End Function
 
     Public Function GetNetworkDevices() As ClsScanDeviceIdent() Implements iConnectionMonitor.GetNetworkDevices
         Dim res() As ClsScanDeviceIdent = {}
+        SyncLock myMonitors
         For Each mapItem As KeyValuePair(Of String, ClsMonitorEthernetSingle) In myMonitors
             ' Lists devices that answered a search but have no online identification: visible on
             ' the network, not connected.
@@ -395,6 +404,7 @@ Public Class ClsMonitorEthernet
                 End If
             End If
         Next
+        End SyncLock
         Return res
     End Function
 
@@ -496,12 +506,14 @@ Public Class ClsMonitorEthernet
 
         ConfigResult = e_ErrorType.er_ComPortUnknownDefective
         bConfigFrame = True
-        While ConfigResult = e_ErrorType.er_ComPortUnknownDefective
+        ' A worker that has failed or was stopped leaves er_ComPortUnknownDefective as the result.
+        While ConfigResult = e_ErrorType.er_ComPortUnknownDefective And ThreadState = 1
             Thread.Sleep(DEVICESEARCHCOUNTER)
         End While
         bConfigFrame = False
 
         'vom Monitor entfernen
+        SyncLock myMonitors
         If myMonitors.ContainsKey(TargetMacAddress) Then
             'Ab dem Zeitpunkt kann man ihn so wie vorher sehen - er ist getrennt
             myMonitors(TargetMacAddress).StopMonitor()
@@ -527,6 +539,7 @@ Public Class ClsMonitorEthernet
 
             End If
         End If
+        End SyncLock
         Return ConfigResult
 
     End Function
