@@ -70,14 +70,65 @@ Public Class LorleZoTests
         End Sub
     End Class
 
-    ''' <summary>A link that answers every telegram at once with the telegram itself.</summary>
+    ''' <summary>
+    ''' The device link's telegrams through the data interface: EEPROM addresses by page and
+    ''' offset; a K9 answer reaches the client that asked; a text shorter than its chunk, whose
+    ''' failed answer leaves the next write free; a reply shorter than the idle request.
+    ''' </summary>
+    <Fact>
+    Public Sub DataInterfaceAddressesTheEepromAndAnswersFailedRequests()
+        Dim link As New EchoLink
+        Dim di As New clsDataInterfaceChipCom
+        di.CommInterface = New clsSerializer With {.CommInterface = link}
+        Dim dev As New RecordingDevice
+        Dim answered = Function(a As String) As Boolean
+                           For i As Integer = 1 To 100
+                               If dev.Answers.Contains(a) Then Return True
+                               Threading.Thread.Sleep(10)
+                           Next
+                           Return False
+                       End Function
+        ' The echo is no answer, so each request fails.
+        di.ReadK9_1(dev, 3, 0, 20, 20)
+        Assert.True(answered("K9_1 " & e_ErrorType.WrongResult))
+        di.DirectReadRequest(dev, Asc("R"), &H123, 1)
+        di.DirectWriteRequest(dev, Asc("W"), &H123, {7})
+        Assert.Equal({&H81, &H23}, link.Sent(1).Skip(2).Take(2).Select(Function(b) CInt(b)))
+        Assert.Equal({&H81, &H23}, link.Sent(2).Skip(2).Take(2).Select(Function(b) CInt(b)))
+        Assert.Equal(e_ErrorType.OK, di.WriteK10_1(dev, 1, 0, 16, "abc", 32))
+        Assert.True(answered("response " & e_ErrorType.WrongResult))
+        Assert.Equal(e_ErrorType.OK, di.WriteK10_1(dev, 1, 0, 16, "abc", 32))
+        link.Reply = {1, 0}
+        di.StartIdleService(dev)
+        Assert.True(answered("idle " & e_ErrorType.TXRX_Mismatch))
+    End Sub
+
+    ''' <summary>Records the data interface's answers.</summary>
+    Private Class RecordingDevice
+        Inherits clsBaseDevice
+        Public Answers As New Concurrent.ConcurrentQueue(Of String)
+        Public Overrides Sub ReadK9_1_ResponseResult(Result As e_ErrorType, ID As UShort, offset As UShort, Data() As Byte)
+            Answers.Enqueue("K9_1 " & Result)
+        End Sub
+        Public Overrides Sub ServiceRequestResponseResult(Result As e_ErrorType, TelType As Byte, Cmd As UShort, Para1 As Byte, Para2 As Byte, Data1 As Byte, Data2 As Byte, Data3 As Byte)
+            Answers.Enqueue("response " & Result)
+        End Sub
+        Public Overrides Sub GetIdleServiceResult(Result As e_ErrorType, Progmode As Boolean, AccessLevel As Byte, Testmode As Byte, Timeout As Byte)
+            Answers.Enqueue("idle " & Result)
+        End Sub
+    End Class
+
+    ''' <summary>A link that answers every telegram at once with the telegram itself, or with Reply.</summary>
     Private Class EchoLink
         Implements iCommunication
+        Public Sent As New List(Of Byte())
+        Public Reply() As Byte
         Public Function InterfaceType() As iCommunication.e_Connector Implements iCommunication.InterfaceType
             Return iCommunication.e_Connector.SERIAL
         End Function
         Public Function TX(client As iCallbackCommunication, daten() As Byte) As e_ErrorType Implements iCommunication.TX
-            client.RX(daten, e_ErrorType.Ack)
+            Sent.Add(daten)
+            client.RX(If(Reply, daten), e_ErrorType.Ack)
             Return e_ErrorType.Ack
         End Function
         Public Sub Close() Implements iCommunication.Close

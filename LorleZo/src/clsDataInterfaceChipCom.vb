@@ -433,6 +433,7 @@ Public Class clsDataInterfaceChipCom
         If IsNothing(Offset) Then Return e_ErrorType.NoDeviceID
         If IsNothing(nn) Then Return e_ErrorType.NoDeviceID
 
+        myClient = client
         lResult = build_K9_1_x_telegramm(ID_K9_1_ext + ID, ID, Offset, nn, nMax)
 
         ReadK9_1 = lResult
@@ -520,9 +521,10 @@ Public Class clsDataInterfaceChipCom
         MerkerK10.iAnz = nn
         MerkerK10.iMax = nMax
         MerkerK10.Text = orgText
-        ReDim MerkerK10.TextBytes(nn)
+        ' The whole text: the answers send it on from their offset.
+        ReDim MerkerK10.TextBytes(orgText.Length - 1)
 
-        For n = 0 To nn - 1
+        For n = 0 To orgText.Length - 1
             MerkerK10.TextBytes(n) = CByte(AscW(orgText(n)))
         Next
 
@@ -532,6 +534,7 @@ Public Class clsDataInterfaceChipCom
         build_K10_1_telegramm(ID, Offset, nn, MerkerK10.TextBytes, TxStr)
 
         lResult = myCommInterface.ServiceRequest(Me, TxStr, 0, ID_K10_1_ext + ID)
+        If lResult <> e_ErrorType.OK Then MerkerK10.iState = 0
 
         WriteK10_1 = lResult
     End Function
@@ -597,14 +600,14 @@ Public Class clsDataInterfaceChipCom
                     Address = Address And &HFFF
                     adr = myVI_ADR_EEPROM_LO + Address
                 Else
-                    adr = &H8000 + (Address >> 8) + (Address Mod 256)
+                    adr = &H8000 + ((Address >> 8) << 8) + (Address Mod 256)
                 End If
             Case Asc("G")
                 'REGISTER
                 adr = &HFE00 + (Address Mod 256)
             Case Asc("C")
                 'OEM
-                adr = &HA000 + (Address >> 8) + (Address Mod 256)
+                adr = &HA000 + ((Address >> 8) << 8) + (Address Mod 256)
             Case Else
                 If Address > (myXramPageDefault << 8) + &HFFF Then
                     Address = hi - &H10 - myXramPageDefault
@@ -648,7 +651,7 @@ Public Class clsDataInterfaceChipCom
                     Address = Address And &HFFF
                     adr = myVI_ADR_EEPROM_LO + Address
                 Else
-                    adr = &H8000 + (Address >> 8) + (Address Mod 256)
+                    adr = &H8000 + ((Address >> 8) << 8) + (Address Mod 256)
                 End If
             Case Asc("P")
                 'REGISTER
@@ -1140,7 +1143,7 @@ Public Class clsDataInterfaceChipCom
 
         IsEqual = True
         'remove TX bytes from response string
-        For s = 0 To TXDaten.Length - 1
+        For s = 0 To Math.Min(TXDaten.Length, RXDaten.Length) - 1
             IsEqual = (TXDaten(s) = RXDaten(s))
             If Not IsEqual Then Exit For
         Next
@@ -1544,7 +1547,8 @@ Public Class clsDataInterfaceChipCom
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Setidentification:" & ID.ToString() & "0:" & RXDaten(0).ToString() & "1:" & RXDaten(1).ToString() & "2:" & RXDaten(2).ToString() & "3:" & RXDaten(3).ToString())
+            MessageBox.Show("Setidentification:" & ID.ToString() & " " & BitConverter.ToString(RXDaten))
+            myClient.IdentResult(e_ErrorType.WrongResult, Identifikation)
         End Try
     End Sub
 
@@ -1657,8 +1661,8 @@ Public Class clsDataInterfaceChipCom
                     getResult = myCommInterface.ServiceRequest(Me, out_array, 0, ID_K9_1 + Adr)
                     Exit Sub
                 Else
-                    build_K9_0_telegramm(Adr, out_array)
-                    getResult = myCommInterface.ServiceRequest(Me, out_array, 0, ID_K9_0 + Adr)
+                    ' The identification ends with the error; the monitor starts a new search.
+                    myClient.IdentResult(e_ErrorType.WrongResult, Identifikation)
                     Exit Sub
                 End If
             End If
@@ -2046,6 +2050,7 @@ Public Class clsDataInterfaceChipCom
                                                                                         Next
                                                                                     End If
                                                                                     If getResult = e_ErrorType.WrongResult Or getResult = e_ErrorType.TXRX_Mismatch Or getResult = e_ErrorType.Busy Then
+                                                                                        MerkerK10.iState = 0
                                                                                         myClient.ServiceRequestResponseResult(getResult, TXDaten(1), TXDaten(2) * 256 + TXDaten(3), TXDaten(4), TXDaten(5), 0, 0, 0)
                                                                                     Else
                                                                                         If RXDaten.Length >= 3 Then ' K10 needs to send new chars
@@ -2071,12 +2076,13 @@ Public Class clsDataInterfaceChipCom
                                                                                                     Else
                                                                                                         build_K10_1_telegramm(MerkerK10.ID, MerkerK10.Offset, MerkerK10.iMax - MerkerK10.Offset, MerkerK10.TextBytes, out_array)
                                                                                                     End If
-                                                                                                    myCommInterface.ServiceRequest(Me, out_array, 0, ID)
+                                                                                                    If myCommInterface.ServiceRequest(Me, out_array, 0, ID) <> e_ErrorType.OK Then MerkerK10.iState = 0
                                                                                                 Else
                                                                                                     MerkerK10.iState = 0
                                                                                                 End If
                                                                                             End If
                                                                                         Else
+                                                                                            MerkerK10.iState = 0
                                                                                             myClient.ServiceRequestResponseResult(Result, TXDaten(1), TXDaten(2) * 256 + TXDaten(3), TXDaten(4), TXDaten(5), RXDaten(0), 0, 0)
                                                                                         End If
                                                                                     End If
