@@ -688,10 +688,10 @@ Partial Public Class frmMain
 
                 Project.Info.ProjectName = .FileName
                 Dim ProjectNamePHP As String = Project.Info.ProjectName
-                ' The search root is the folder holding the chosen file, so every *.dev file in
-                ' that folder and all its subfolders is deleted, and any delete failure propagates
-                ' out of this function.
-                ProjectNamePHP = ProjectNamePHP.Substring(0, ProjectNamePHP.LastIndexOf("\") + 1)
+                ' As in Save As: dropping ".xml" leaves the project's own device folder, so only
+                ' *.dev files under it are deleted, and any delete failure propagates out of this
+                ' function.
+                ProjectNamePHP = ProjectNamePHP.Substring(0, ProjectNamePHP.Length - 4)
                 Dim item As Integer
 
                 If My.Computer.FileSystem.FileExists(Project.Info.ProjectName) Then
