@@ -48,6 +48,9 @@ Public Class BCU560Tests
         dev.Init_ListInfonumbers(dev.K5Paras, 1, clsDeviceBCU560.Listtag.Paras)
         Assert.Equal(3600.0, dev.K5Paras.ConvertDataType(36000, DatenTyp.UInt16) * 0.1, 6)
         Assert.Equal(3600.0, dev.K5Paras.ConvertDataType(36000, DatenTyp.Int16) * 0.1, 6)
+        ' The signed types: a byte and a word.
+        Assert.Equal(-10, dev.K5Paras.ConvertDataType(&HF6, 1))
+        Assert.Equal(-10, dev.K5Paras.ConvertDataType(&HFFF6, 3))
     End Sub
 
     <Fact>
@@ -192,6 +195,12 @@ Public Class BCU560Tests
             Threading.Thread.Sleep(500)
             Assert.Equal(clsDeviceBCU560.eStatePara.None, dev.StateParaRW)
             Assert.Equal(dev.K5Paras.ViewItemInfonumber(0).Busdata, dev.K5Paras.ViewItemInfonumber(0).Writedata)
+            ' A reset ends the same way.
+            dev.bWrongPin = False
+            dev.StartResetUserStat()
+            Assert.True(Until(Function() dev.bWrongPin))
+            Threading.Thread.Sleep(500)
+            Assert.Equal(clsDeviceBCU560.eStatePara.None, dev.StateUserStatRW)
         Finally
             EthernetTests.StopAll(m, standIn)
         End Try

@@ -334,6 +334,9 @@ Public Class FCU500Tests
             dev.DevicePin = 1111
             dev.StartWriteParas()
             Assert.True(WaitUntil(Function() dev.bWrongPin), "wrong PIN not refused")
+            ' The refused write is over: a K1 answer starts no new access check.
+            Threading.Thread.Sleep(500)
+            Assert.Equal(clsDeviceFCU500.eStatePara.None, dev.StateParaRW)
             dev.bWrongPin = False
 
             dev.K5Paras.ViewItemInfonumber(0).Writedata = 30

@@ -1540,6 +1540,7 @@ Public Class clsDeviceFCU500
                 bWrongPin = True
                 AnzSetPin = 0
                 If StateKdNameRW = eStatePara.Writing Then
+                    StateKdNameRW = eStatePara.None
                     For i As Integer = 0 To K5KundenName.ViewItemInfonumber.Length - 1
                         If K5KundenName.ViewItemInfonumber(i).Busdata <> K5KundenName.ViewItemInfonumber(i).Writedata Then
                             K5KundenName.ViewItemInfonumber(i).Writedata = K5KundenName.ViewItemInfonumber(i).Busdata
@@ -1548,6 +1549,7 @@ Public Class clsDeviceFCU500
                     Next
                 End If
                 If StatePINRW = eStatePara.Writing Then
+                    StatePINRW = eStatePara.None
                     For i As Integer = 0 To K5PIN.ViewItemInfonumber.Length - 1
                         If K5PIN.ViewItemInfonumber(i).Busdata <> K5PIN.ViewItemInfonumber(i).Writedata Then
                             K5PIN.ViewItemInfonumber(i).Writedata = K5PIN.ViewItemInfonumber(i).Busdata
@@ -1556,6 +1558,7 @@ Public Class clsDeviceFCU500
                     Next
                 End If
                 If StateParaRW = eStatePara.Writing Then
+                    StateParaRW = eStatePara.None
                     For i As Integer = 0 To K5Paras.ViewItemInfonumber.Length - 1
                         If K5Paras.ViewItemInfonumber(i).Busdata <> K5Paras.ViewItemInfonumber(i).Writedata Then
                             K5Paras.ViewItemInfonumber(i).Writedata = K5Paras.ViewItemInfonumber(i).Busdata
@@ -1563,6 +1566,8 @@ Public Class clsDeviceFCU500
                         End If
                     Next
                 End If
+                If StateUserStatRW = eStatePara.Writing Then StateUserStatRW = eStatePara.None
+                If StateHistRW = eStatePara.Writing Then StateHistRW = eStatePara.None
                 ' The chain ends here: another GetMode would log in with the wrong PIN again.
                 Exit Sub
             End If
@@ -2541,8 +2546,9 @@ Public Class clsDeviceFCU500
         End Function
 
         ''' <summary>
-        ''' Type 0 keeps only the low byte, so &amp;H1234 gives 52. Type 2 and unknown types
-        ''' keep the unsigned value 0..65535.
+        ''' Type 0 keeps only the low byte, so &amp;H1234 gives 52. Type 1 reads the low byte and
+        ''' type 3 the word as signed, so &amp;HFFF6 gives -10. Type 2 and unknown types keep the
+        ''' unsigned value 0..65535.
         ''' </summary>
         Public Function ConvertDataType(ByVal aContent As UInt16, ByVal aDataType As Byte) As Integer
             Dim ConvData As Integer
@@ -2553,13 +2559,14 @@ Public Class clsDeviceFCU500
                     ConvData = CType(aContent, Byte)
 
                 Case 1
-                    ConvData = CType(aContent, SByte)
+                    aContent = aContent And &HFF
+                    ConvData = If(aContent > 127, aContent - 256, aContent)
 
                 Case 2
                     ConvData = CType(aContent, Integer)
 
                 Case 3
-                    ConvData = CType(aContent, Short)
+                    ConvData = If(aContent > 32767, aContent - 65536, aContent)
 
                 Case Else
                     ConvData = aContent

@@ -2494,8 +2494,9 @@ Public Class clsDeviceIC40
         End Sub
 
         ''' <summary>
-        ''' Type 0 keeps only the low byte, so &amp;H1234 gives 52. Type 2 and unknown types
-        ''' keep the unsigned value 0..65535.
+        ''' Type 0 keeps only the low byte, so &amp;H1234 gives 52. Type 1 reads the low byte and
+        ''' type 3 the word as signed, so &amp;HFFF6 gives -10. Type 2 and unknown types keep the
+        ''' unsigned value 0..65535.
         ''' </summary>
         Public Function ConvertDataType(ByVal aContent As UInt16, ByVal aDataType As Byte) As Integer
             Dim ConvData As Integer
@@ -2506,13 +2507,14 @@ Public Class clsDeviceIC40
                     ConvData = CType(aContent, Byte)
 
                 Case 1
-                    ConvData = CType(aContent, SByte)
+                    aContent = aContent And &HFF
+                    ConvData = If(aContent > 127, aContent - 256, aContent)
 
                 Case 2
                     ConvData = CType(aContent, Integer)
 
                 Case 3
-                    ConvData = CType(aContent, Short)
+                    ConvData = If(aContent > 32767, aContent - 65536, aContent)
 
                 Case Else
                     ConvData = aContent
